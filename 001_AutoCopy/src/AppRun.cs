@@ -27,14 +27,14 @@ namespace AutoCopy
 				path=d;
 				// Keeps the leading backslash, so "...\Files\Sub" yields "\Sub", appended directly
 				// to target.
-				tempPath=path.Substring(path.LastIndexOf(@"\"));
+				tempPath=path.Substring(path.LastIndexOfAny(@"\/".ToCharArray()));
 				System.IO.Directory.CreateDirectory(target+tempPath);
 				copyDirAndFile(source+tempPath,target+tempPath);
 			}
 			foreach (string f in System.IO.Directory.GetFiles(source))
 			{
 				fileName=f;
-				tempPath=fileName.Substring(fileName.LastIndexOf(@"\"));
+				tempPath=fileName.Substring(fileName.LastIndexOfAny(@"\/".ToCharArray()));
 				System.IO.File.Copy(fileName,target+tempPath,true);
 			}
 		}

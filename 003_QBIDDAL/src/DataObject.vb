@@ -1,0 +1,16 @@
+''' <summary>
+''' Base of every data class: it carries the connection string, which comes from the program's
+''' ConnectSQLString setting.
+''' </summary>
+Public Class DataObject
+    Private mStrConnectionString As String = System.Configuration.ConfigurationSettings.AppSettings("ConnectSQLString")
+
+    Public Property ConnectionString() As String
+        Get
+            Return mStrConnectionString
+        End Get
+        Set(ByVal Value As String)
+            mStrConnectionString = Value
+        End Set
+    End Property
+End Class
