@@ -108,19 +108,20 @@ Public Class frmSelectData
         Dim sel As New QBIDDAL.SelectData
         If mKey = "OpenPurchase" Then sel.DataID = mOriDataID
         Dim ds As DataSet = sel.CreateDataSet(mKey)
-        Dim table As DataTable
-        If ds.Tables.Count > 0 Then table = ds.Tables(0) Else table = New DataTable
+        If ds.Tables.Count > 0 Then ShowTable(ds.Tables(0))
+    End Sub
+
+    Private Sub ShowTable(ByVal table As DataTable)
         grdData.DataSource = table
         If table.Columns.Count = 0 Then Exit Sub
 
         ' The code is the key's own column (the lot for OpenPurchase, else the first); the name
         ' is the first other column called ...Name, else the column after the code.
-        If mKey = "OpenPurchase" Then
+        mIDColumn = table.Columns(0).ColumnName
+        If mKey = "OpenPurchase" AndAlso table.Columns.Contains("LotNo") Then
             mIDColumn = "LotNo"
         ElseIf table.Columns.Contains(mKey) Then
             mIDColumn = table.Columns(mKey).ColumnName
-        Else
-            mIDColumn = table.Columns(0).ColumnName
         End If
         Dim idIndex As Integer = table.Columns(mIDColumn).Ordinal
         mNameColumn = mIDColumn

@@ -199,9 +199,10 @@ Public Class SingleFormBase
         RefreshToolbar()
     End Sub
 
-    ' The binding manager of the current master row's detail lines.
+    ' The binding manager of the current master row's detail lines (Mono can make one only while
+    ' there is a current master row).
     Private Function DetailManager() As BindingManagerBase
-        If mDetail Is Nothing Then Return Nothing
+        If mDetail Is Nothing OrElse mBM.Count = 0 Then Return Nothing
         For Each rel As DataRelation In mDS.Tables(mMaster).ChildRelations
             If rel.ChildTable.TableName = mDetail Then Return Me.BindingContext(mDS, mMaster & "." & rel.RelationName)
         Next
@@ -299,9 +300,8 @@ Public Class SingleFormBase
         Try
             ' Mono's EndCurrentEdit takes no values from the controls, so labels the form has set
             ' (frmQBF240's stage dates) are written here, as .NET's EndCurrentEdit would.
-            Dim current As DataRowView = CType(mBM.Current, DataRowView)
             For Each b As Binding In mBM.Bindings
-                If TypeOf b.Control Is Label AndAlso b.Control.Text <> Convert.ToString(current(b.BindingMemberInfo.BindingField)) Then b.WriteValue()
+                If TypeOf b.Control Is Label AndAlso b.Control.Text <> Convert.ToString(CType(mBM.Current, DataRowView)(b.BindingMemberInfo.BindingField)) Then b.WriteValue()
             Next
             mBM.EndCurrentEdit()
             Dim detail As BindingManagerBase = DetailManager()
@@ -321,9 +321,9 @@ Public Class SingleFormBase
 
     Private Sub DoCancel(ByVal sender As Object, ByVal e As EventArgs)
         If mBM Is Nothing Then Exit Sub
-        mBM.CancelCurrentEdit()
         Dim detail As BindingManagerBase = DetailManager()
         If Not detail Is Nothing Then detail.CancelCurrentEdit()
+        mBM.CancelCurrentEdit()
         mDS.RejectChanges()
         If TypeOf mBM Is CurrencyManager Then CType(mBM, CurrencyManager).Refresh()
         CurrActionMode = FormActionMode.Browse
