@@ -9,7 +9,7 @@ fi
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: *//')
 runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 xml=$(mktemp)
-MONO_IOMAP=all xvfb-run -a mono "$runner" tests/bin/Release/Tests.dll -xml "$xml"
+MONO_IOMAP=all xvfb-run -a mono "$runner" tests/bin/Release/Tests.dll -xml "$xml" -parallel none
 rc=$?
 # Sum the counts of every <assembly> the runner reports; errors (e.g. a fixture that fails) count as failed.
 read -r passed failed < <(python3 - "$xml" <<'PY'

@@ -1,0 +1,101 @@
+Imports System.Reflection
+Imports QBIDDAL
+Imports Xunit
+
+''' <summary>The rules the data classes rest on: numbering, rounding, dates, and how failures
+''' and unknown codes are answered.</summary>
+Public Class DalRuleTests
+
+    ''' <summary>Utility's numbering helpers are Friend: reached by reflection.</summary>
+    Private Shared Function Friendly(ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return GetType(Utility).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(New Utility, args)
+    End Function
+
+    <Theory>
+    <InlineData("A019", "A020")>
+    <InlineData("AB12X", "AB13")>
+    <InlineData("A99", "A990")>
+    <InlineData("ABC", Nothing)>
+    Public Sub AutoIncreseNo_NextNumber(ByVal number As String, ByVal expected As String)
+        Assert.Equal(expected, Friendly("AutoIncreseNo", number))
+    End Sub
+
+    <Theory>
+    <InlineData("AB", 5, "AB001")>
+    <InlineData("ABCDE", 5, "ABCDE")>
+    Public Sub FullString_FirstNumberOfAPrefix(ByVal prefix As String, ByVal width As Integer, ByVal expected As String)
+        Assert.Equal(expected, Friendly("FullString", prefix, width))
+    End Sub
+
+    <Theory>
+    <InlineData(2.345, 2, 2.35)>
+    <InlineData(-2.5, 0, -2.0)>
+    <InlineData(2.5, -1, 3.0)>
+    Public Sub RoundValue_HalfUp(ByVal value As Double, ByVal decimals As Integer, ByVal expected As Double)
+        Assert.Equal(expected, New Utility().RoundValue(value, decimals), 9)
+    End Sub
+
+    <Fact>
+    Public Sub Dates_AsTheCodeWritesThem()
+        Assert.Equal("20240305", Friendly("AutoDateToString", #3/5/2024#))
+        Assert.Equal("2024/03/05", New Utility().FormatDateString("2024/3/5"))
+        Assert.Throws(Of InvalidCastException)(Function() New Utility().FormatDateString("no date"))
+    End Sub
+
+    <Fact>
+    Public Sub UnknownCodes_GiveTheirOwnAnswer()
+        Dim ec As New ErrorCatch
+        Assert.Equal("等級編號", ec.GetCHFieldName("RankNo"))
+        Assert.Equal("Whatever", ec.GetCHFieldName("Whatever"))
+        Assert.Equal(0, New SelectData().CreateDataSet("Whatever").Tables.Count)
+        Assert.Equal(0, New BAReport().CreateDataSet("Whatever").Tables.Count)
+        Assert.Equal(0, New BAReport().CreateDataSet_MR("Whatever").Tables.Count)
+        Assert.Throws(Of NullReferenceException)(Function() New GetData().GetDataValue("1", "SiteName", "Whatever"))
+    End Sub
+End Class
+
+''' <summary>Failures are not thrown: the IDAL call gives False and ErrorMessage/ErrorNumber tell why.</summary>
+<Collection("Db")>
+Public Class DalErrorTests
+
+    <Fact>
+    Public Sub DuplicateKey_FalseWithTheServersMessage()
+        Dim dal As New QBF200 With {.BegID = "DAL201A", .EndID = "DAL201A"}
+        Dim ds As DataSet = dal.CreateDataSet()
+        NewRow(ds.Tables("QBF200"), "CategoryNo", "DAL201A", "CategoryName", "甲", "Notes", "")
+        Save(dal.AddData(ds), dal, ds)
+        Dim again As New QBF200 With {.BegID = "DAL201A", .EndID = "DAL201A"}
+        Dim ds2 As DataSet = again.CreateDataSet()
+        ds2.Tables("QBF200").Clear()
+        NewRow(ds2.Tables("QBF200"), "CategoryNo", "DAL201A", "CategoryName", "乙", "Notes", "")
+        Assert.False(again.AddData(ds2))
+        Assert.Contains("PRIMARY KEY", again.ErrorMessage)
+        Assert.Equal(2627, again.ErrorNumber)
+        ' The next call starts clean.
+        ds2.RejectChanges()
+        Assert.True(again.ModifyData(ds2))
+        Assert.Equal("", again.ErrorMessage)
+    End Sub
+
+    <Fact>
+    Public Sub RowGoneMeanwhile_FalseWithoutNumber()
+        Dim dal As New QBF210 With {.BegID = "DAL211A", .EndID = "DAL211A"}
+        Dim ds As DataSet = dal.CreateDataSet()
+        NewRow(ds.Tables("QBF210"), "BrandNo", "DAL211A", "BrandName", "甲", "Notes", "")
+        Save(dal.AddData(ds), dal, ds)
+        Exec("DELETE FROM QBF210 WHERE BrandNo = 'DAL211A'")
+        ds.Tables("QBF210").Rows(0)("BrandName") = "乙"
+        Assert.False(dal.ModifyData(ds))
+        Assert.Contains("Concurrency", dal.ErrorMessage)
+        Assert.Equal(0, dal.ErrorNumber)
+    End Sub
+
+    ''' <summary>The next-number query failing still proposes the prefix's first number.</summary>
+    <Fact>
+    Public Sub NextNumber_FallsBackWhenTheServerFails()
+        Dim dal As New QBF110
+        dal.ConnectionString = "Data Source=127.0.0.1,1;Initial Catalog=QBID;User ID=sa;Password=sa;Connect Timeout=2"
+        Assert.Equal("X000000001", dal.AddCustomerID("X"))
+        Assert.NotEqual("", dal.ErrorMessage)
+    End Sub
+End Class
