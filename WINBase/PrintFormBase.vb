@@ -36,6 +36,18 @@ Public Class PrintFormBase
         Me.StartPosition = FormStartPosition.CenterParent
     End Sub
 
+    ' A designer that leaves the box and the buttons where the base puts them gets the layout the
+    ' other dialogs' designers give: the box 34 narrower and 55 lower than the form, the buttons
+    ' below it on the right.
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        If bnOK.Location.IsEmpty AndAlso bnCancel.Location.IsEmpty Then
+            GroupBox1.Size = New Size(ClientSize.Width - 34, ClientSize.Height - 55)
+            bnOK.Location = New Point(ClientSize.Width - 186, ClientSize.Height - 39)
+            bnCancel.Location = New Point(ClientSize.Width - 98, ClientSize.Height - 39)
+        End If
+        MyBase.OnLoad(e)
+    End Sub
+
     ' A modal dialog closes through DialogResult; one shown with Show is closed here.
     Private Sub bnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bnCancel.Click
         If Not Me.Modal Then Me.Close()

@@ -196,7 +196,80 @@ Public Class SingleFormBase
         mDetail = detailTable
         mDAL = dal
         mBM = Me.BindingContext(ds, masterTable)
+        KeepGridColumns(Me)
+        For Each b As Binding In mBM.Bindings
+            RemoveHandler b.Control.TextChanged, AddressOf BoundTextChanged
+            RemoveHandler b.Control.KeyDown, AddressOf BoundKeyDown
+            RemoveHandler b.Control.KeyUp, AddressOf BoundKeyUp
+            If b.PropertyName = "Text" Then
+                AddHandler b.Control.TextChanged, AddressOf BoundTextChanged
+                AddHandler b.Control.KeyDown, AddressOf BoundKeyDown
+                AddHandler b.Control.KeyUp, AddressOf BoundKeyUp
+            End If
+        Next
         RefreshToolbar()
+    End Sub
+
+    ' Mono's DataGrid empties the designer's table style when the form gives it a new DataSet (each
+    ' query does), and then shows rows without columns. The columns met on the first load are
+    ' put back.
+    Private mGridColumns As New Dictionary(Of DataGridTableStyle, DataGridColumnStyle())
+
+    Private Sub KeepGridColumns(ByVal parent As Control)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is DataGrid Then
+                Dim grid As DataGrid = CType(c, DataGrid)
+                For Each style As DataGridTableStyle In grid.TableStyles
+                    If Not mGridColumns.ContainsKey(style) Then
+                        mGridColumns(style) = style.GridColumnStyles.Cast(Of DataGridColumnStyle)().ToArray()
+                    ElseIf style.GridColumnStyles.Count = 0 AndAlso mGridColumns(style).Length > 0 Then
+                        style.GridColumnStyles.AddRange(mGridColumns(style))
+                        grid.SetDataBinding(grid.DataSource, grid.DataMember)
+                    End If
+                Next
+            Else
+                KeepGridColumns(c)
+            End If
+        Next
+    End Sub
+
+    ' .NET's EndCurrentEdit takes the bound controls' values into the row; Mono's does not, and the
+    ' forms put a new number or date into a box in code, then call EndCurrentEdit themselves to
+    ' save it. So while adding or modifying, a value put into a box bound to the master other than
+    ' by a key goes into the row at once; what the user types still goes in when the box is left,
+    ' after its checks, as on .NET. A value the row refuses (a repeated key) is left to those
+    ' checks.
+    Private mKeyDown As Object
+
+    Private Sub BoundKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+        mKeyDown = sender
+    End Sub
+
+    Private Sub BoundKeyUp(ByVal sender As Object, ByVal e As KeyEventArgs)
+        mKeyDown = Nothing
+    End Sub
+
+    ' What has been typed into boxes and not yet taken into the row, by box.
+    Private mTyped As New Dictionary(Of Control, String)
+
+    Private Sub BoundTextChanged(ByVal sender As Object, ByVal e As EventArgs)
+        Dim c As Control = CType(sender, Control)
+        Dim b As Binding = c.DataBindings("Text")
+        If sender Is mKeyDown Then mTyped(c) = c.Text Else mTyped.Remove(c)
+        If sender Is mKeyDown OrElse Not IsEditing() OrElse b Is Nothing OrElse Not b.BindingManagerBase Is mBM OrElse mBM.Position < 0 Then Exit Sub
+        If c.Text = Convert.ToString(CType(mBM.Current, DataRowView)(b.BindingMemberInfo.BindingField)) Then Exit Sub
+        Dim typed As New List(Of KeyValuePair(Of Control, String))(mTyped)
+        Try
+            b.WriteValue()
+        Catch ex As Exception
+        End Try
+        ' The row's change has put its values back into the other boxes: what was typed there goes
+        ' in too, as .NET's EndCurrentEdit takes every changed box (frmQBF260's date, typed, then
+        ' numbered by the number box's check, would else be saved as the old date).
+        For Each t As KeyValuePair(Of Control, String) In typed
+            t.Key.Text = t.Value
+            BoundTextChanged(t.Key, EventArgs.Empty)
+        Next
     End Sub
 
     ' The binding manager of the current master row's detail lines (Mono can make one only while
@@ -207,6 +280,64 @@ Public Class SingleFormBase
             If rel.ChildTable.TableName = mDetail Then Return Me.BindingContext(mDS, mMaster & "." & rel.RelationName)
         Next
         Return Nothing
+    End Function
+
+    ' Mono binds "Master.Relation" (a detail grid) only while the master has a current row, and
+    ' its detail manager then fails whenever the master becomes empty. So when a control is first
+    ' bound to a DataSet, each relation's manager is made here (over a passing master row while
+    ' the master is empty), and made to skip the moves to no row.
+    Private mPrepared As DataSet
+
+    Private Sub WatchBindings(ByVal parent As Control)
+        For Each c As Control In parent.Controls
+            AddHandler c.DataBindings.CollectionChanged, AddressOf BindingAdded
+            WatchBindings(c)
+        Next
+    End Sub
+
+    Private Sub BindingAdded(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
+        Dim b As Binding = TryCast(e.Element, Binding)
+        ' .NET takes a bound control's value into the row only when it has changed; Mono takes it
+        ' whenever the control is validated, and a date picker that the row's new date has not
+        ' reached (frmQBF260's, when Save validates every field) would put the old date back. The
+        ' forms copy a picked date into the date box, which takes it into the row.
+        If TypeOf b Is Binding AndAlso TypeOf b.Control Is DateTimePicker AndAlso Not Type.GetType("Mono.Runtime") Is Nothing Then b.DataSourceUpdateMode = DataSourceUpdateMode.Never
+        If b Is Nothing OrElse Not TypeOf b.DataSource Is DataSet OrElse b.DataSource Is mPrepared Then Exit Sub
+        mPrepared = CType(b.DataSource, DataSet)
+        For Each rel As DataRelation In mPrepared.Relations
+            Dim member As String = rel.ParentTable.TableName & "." & rel.RelationName
+            Dim passing As DataRow = Nothing
+            If rel.ParentTable.Rows.Count = 0 Then
+                passing = rel.ParentTable.NewRow()
+                rel.ParentTable.Rows.Add(passing)
+            End If
+            Dim detail As BindingManagerBase = Me.BindingContext(mPrepared, member)
+            Dim t As Type = detail.GetType()
+            Dim master As Object = GetMember(t, "parent", detail)
+            Dim prop As ComponentModel.PropertyDescriptor = TryCast(GetMember(t, "prop_desc", detail), ComponentModel.PropertyDescriptor)
+            Dim moved As Reflection.MethodInfo = t.GetMethod("parent_PositionChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim setSource As Reflection.MethodInfo = GetType(CurrencyManager).GetMethod("SetDataSource", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If TypeOf master Is BindingManagerBase AndAlso Not prop Is Nothing AndAlso Not moved Is Nothing AndAlso Not setSource Is Nothing Then
+                Dim m As BindingManagerBase = CType(master, BindingManagerBase)
+                RemoveHandler m.PositionChanged, CType([Delegate].CreateDelegate(GetType(EventHandler), detail, moved), EventHandler)
+                AddHandler m.PositionChanged, Sub(s As Object, a As EventArgs)
+                                                  If m.Position >= 0 AndAlso m.Position < m.Count Then setSource.Invoke(detail, New Object() {prop.GetValue(m.Current)})
+                                              End Sub
+                ' Its lines are also those of the key the current master row takes (a new bill or
+                ' purchase gets its number after Add has made it current): new lines take that key.
+                Dim relation As DataRelation = rel
+                AddHandler rel.ParentTable.ColumnChanged, Sub(s As Object, a As DataColumnChangeEventArgs)
+                                                              If Array.IndexOf(relation.ParentColumns, a.Column) >= 0 AndAlso m.Position >= 0 AndAlso m.Position < m.Count AndAlso CType(m.Current, DataRowView).Row Is a.Row Then setSource.Invoke(detail, New Object() {prop.GetValue(m.Current)})
+                                                          End Sub
+            End If
+            If Not passing Is Nothing Then rel.ParentTable.Rows.Remove(passing)
+        Next
+    End Sub
+
+    Private Shared Function GetMember(ByVal t As Type, ByVal name As String, ByVal target As Object) As Object
+        Dim f As Reflection.FieldInfo = t.GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If f Is Nothing Then Return Nothing
+        Return f.GetValue(target)
     End Function
 
     ' Writes the DataSet's pending changes through the IDAL; on failure shows why and keeps them.
@@ -240,11 +371,23 @@ Public Class SingleFormBase
 
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
         If Not Me.DesignMode Then
+            WatchBindings(Me)
             mMode = FormActionMode.Query
             RunLoadData()
             CurrActionMode = FormActionMode.Browse
         End If
         MyBase.OnLoad(e)
+        ' .NET ignores Focus() on a form not yet shown (the forms call it in RunLoadData and on
+        ' Load) and focuses the first control in tab order; Mono takes it, and the box so focused
+        ' runs its checks when Add moves on (frmQBF240's bill number box then numbers the new bill
+        ' from today). So the focus goes, unchecked, where .NET puts it.
+        Dim early As Control = Me.ActiveControl
+        If Not Me.DesignMode AndAlso Not early Is Nothing Then
+            Dim checks As Boolean = early.CausesValidation
+            early.CausesValidation = False
+            Me.SelectNextControl(Nothing, True, True, True, False)
+            early.CausesValidation = checks
+        End If
     End Sub
 
     Private Sub DoQuery(ByVal sender As Object, ByVal e As EventArgs)
@@ -475,6 +618,7 @@ Public Class SingleFormBase
 
     ' The combo box listing the master table's codes (cboID) moves the record, not edits it.
     Private Function IsRecordChooser(ByVal cbo As ComboBox) As Boolean
+        If TypeOf mBM Is CurrencyManager AndAlso cbo.DataSource Is CType(mBM, CurrencyManager).List Then Return True ' as FormBase points it on Mono
         Return Not mDS Is Nothing AndAlso cbo.DataSource Is mDS AndAlso cbo.DisplayMember.StartsWith(mMaster & ".")
     End Function
 

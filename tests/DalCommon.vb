@@ -38,7 +38,7 @@ Friend Module DalDb
              "VALUES (@p0, @p1, '0', '', '', '', '', '', '', '', '4', '')", customerID, name)
     End Sub
 
-    ''' <summary>A bill on site 1 with one line a SaleAMT given; lines are numbered 1, 2, ….</summary>
+    ''' <summary>A bill on site 1 (state 0, ARAMT 10) with one line per SaleAMT given, numbered 1, 2, ….</summary>
     Sub AddBill(ByVal billNo As String, ByVal billDate As Date, ByVal customerID As Object, ByVal itemNo As String, ByVal ParamArray saleAMT() As Integer)
         Exec("INSERT INTO QBF240 (BillNo, BillDate, CustomerID, BillState, ARAMT, SiteNo) VALUES (@p0, @p1, @p2, '0', 10, '1')", billNo, billDate, customerID)
         For i As Integer = 0 To saleAMT.Length - 1

@@ -7,6 +7,7 @@ Imports Xunit
 ''' </summary>
 <Collection("Db")>
 Public Class DalDocumentTests
+    Implements IClassFixture(Of DbFixture)
 
     Private Shared Function Count(ByVal table As String, ByVal keyCol As String, ByVal key As String) As Integer
         Return CInt(Scalar("SELECT COUNT(*) FROM " & table & " WHERE " & keyCol & " = @p0", key))
@@ -198,6 +199,7 @@ Public Class DalDocumentTests
         NewRow(ds.Tables("QBF560"), "BackNo", "DAL560A01", "BackDate", "2030/09/10", "CustomerID", "DAL560C", "SumAMT", 300, "Notes", "")
         NewRow(ds.Tables("QBF570"), "BackNo", "DAL560A01", "SEQ", 1, "ItemNo", "DAL560I", "QTY", 1, "AMT", 300, "BillLotNo", "", "Notes", "")
         Save(dal.AddData(ds), dal, ds)
+        Assert.False(dal.CheckDuplicate("DAL560A01"))
         Assert.Equal("DAL560A02", dal.AddBackNo("DAL560A"))
 
         Dim hit As DataSet = New QBF560 With {.BegID = "DAL560A", .EndID = "DAL560A", .BegDate = "2030/9/1", .EndDate = "2030/9/30", .CustomerName = "李"}.CreateDataSet()

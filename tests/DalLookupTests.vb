@@ -7,6 +7,7 @@ Imports Xunit
 ''' </summary>
 <Collection("Db")>
 Public Class DalLookupTests
+    Implements IClassFixture(Of DbFixture)
 
     <Fact>
     Public Sub QBFPar_SettingsAndReminders()

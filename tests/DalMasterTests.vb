@@ -8,6 +8,7 @@ Imports Xunit
 ''' </summary>
 <Collection("Db")>
 Public Class DalMasterTests
+    Implements IClassFixture(Of DbFixture)
 
     <Fact>
     Public Sub QBF100_Ranks()

@@ -57,6 +57,7 @@ End Class
 ''' <summary>Failures are not thrown: the IDAL call gives False and ErrorMessage/ErrorNumber tell why.</summary>
 <Collection("Db")>
 Public Class DalErrorTests
+    Implements IClassFixture(Of DbFixture)
 
     <Fact>
     Public Sub DuplicateKey_FalseWithTheServersMessage()
@@ -64,9 +65,8 @@ Public Class DalErrorTests
         Dim ds As DataSet = dal.CreateDataSet()
         NewRow(ds.Tables("QBF200"), "CategoryNo", "DAL201A", "CategoryName", "甲", "Notes", "")
         Save(dal.AddData(ds), dal, ds)
-        Dim again As New QBF200 With {.BegID = "DAL201A", .EndID = "DAL201A"}
+        Dim again As New QBF200 With {.BegID = "DAL201Z", .EndID = "DAL201Z"}
         Dim ds2 As DataSet = again.CreateDataSet()
-        ds2.Tables("QBF200").Clear()
         NewRow(ds2.Tables("QBF200"), "CategoryNo", "DAL201A", "CategoryName", "乙", "Notes", "")
         Assert.False(again.AddData(ds2))
         Assert.Contains("PRIMARY KEY", again.ErrorMessage)

@@ -68,7 +68,8 @@ Public Module FormDriver
     End Sub
 
     Private Function HasButton(ByVal box As Form, ByVal result As DialogResult) As Boolean
-        Return box.Controls.OfType(Of Button)().Any(Function(b) b.DialogResult = result)
+        ' Mono's message box leaves DialogResult unset on its Yes button: it is known by its text.
+        Return box.Controls.OfType(Of Button)().Any(Function(b) b.DialogResult = result OrElse b.Text = result.ToString())
     End Function
 
     ''' <summary>Keeps the form's events going for a moment (focus, validation, bindings).</summary>

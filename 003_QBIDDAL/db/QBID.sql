@@ -189,6 +189,16 @@ CREATE TABLE QBF270 (
 )
 GO
 
+-- A new purchase line's lot number, when it comes without one: its purchase number and its SEQ in
+-- three digits (20310405001 + 002). The bill lines' lot picker and sp_GetLotPurchase look lots up by it.
+CREATE TRIGGER trQBF270LotNo ON QBF270 AFTER INSERT
+AS
+SET NOCOUNT ON;
+UPDATE QBF270 SET LotNo = PurchaseNo + '' + SUBSTRING(CONVERT(varchar(4), 1000 + SEQ), 2, 3)
+WHERE ISNULL(LotNo, '') = ''
+    AND EXISTS (SELECT * FROM inserted i WHERE i.PurchaseNo = QBF270.PurchaseNo AND i.SEQ = QBF270.SEQ);
+GO
+
 -- QBF340: auction listings
 CREATE TABLE QBF340 (
     SiteNo varchar(1) NOT NULL DEFAULT ('1'),
@@ -638,7 +648,7 @@ INSERT INTO QBFPar (ParName, ParValue) VALUES ('Password', N'');
 INSERT INTO QBFPar (ParName, ParValue) VALUES ('FromName', N'');
 INSERT INTO QBFPar (ParName, ParValue) VALUES ('FromAddress', N'');
 INSERT INTO QBFPar (ParName, ParValue) VALUES ('BodyFormat', N'HTML');
-INSERT INTO QBFPar (ParName, ParValue) VALUES ('StyleList', N'');
+INSERT INTO QBFPar (ParName, ParValue) VALUES ('StyleList', N'blue.css');
 INSERT INTO QBFPar (ParName, ParValue) VALUES ('Subject', N'訂單對帳單');
 INSERT INTO QBFPar (ParName, ParValue) VALUES ('Body', N'');
 INSERT INTO QBFRemind (RemindNo, Caption) VALUES ('0', N'今日到期之上架中商品');

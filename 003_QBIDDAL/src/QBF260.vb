@@ -369,14 +369,15 @@ Public Class QBF260
     Protected Overrides Function RunModifyData(ByRef inDS As System.Data.DataSet) As Boolean
         Try
             Dim Cstudent As DataTable
-            ' Only modified rows are sent, and added or deleted rows are left pending. Update runs
-            ' on the copy from GetChanges, so rows in inDS keep their Modified state.
+            ' The header's modified rows are sent (a new header is saved at once by UpdateMaster),
+            ' then every change of the lines: added, modified and deleted. Update runs on the copies
+            ' from GetChanges, so rows in inDS keep their states.
             Cstudent = inDS.Tables(MasterTableName).GetChanges(DataRowState.Modified)
             If Not Cstudent Is Nothing Then
                 sdaQBF260.Update(Cstudent)
             End If
 
-            Cstudent = inDS.Tables(DetailTableName).GetChanges(DataRowState.Modified)
+            Cstudent = inDS.Tables(DetailTableName).GetChanges()
             If Not Cstudent Is Nothing Then
                 sdaQBF270.Update(Cstudent)
             End If

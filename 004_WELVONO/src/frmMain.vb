@@ -8,7 +8,7 @@ Public Class frmMain
     Inherits Form
 
     Friend WithEvents mnuMain As New MenuStrip
-    Friend WithEvents grdNews As New DataGrid
+    Friend WithEvents lvNews As New ListView
     Friend WithEvents butCloseNews As New Button
     Friend WithEvents butCloseAllNews As New Button
     Private pnlNews As New Panel
@@ -25,12 +25,14 @@ Public Class frmMain
         butCloseAllNews.Text = "全部關閉"
         butCloseAllNews.Dock = DockStyle.Right
         butCloseAllNews.Width = 90
-        grdNews.Dock = DockStyle.Fill
-        grdNews.ReadOnly = True
-        grdNews.CaptionText = "最新消息"
+        lvNews.Dock = DockStyle.Fill
+        lvNews.View = View.Details
+        lvNews.FullRowSelect = True
+        lvNews.Columns.Add("日期", 100)
+        lvNews.Columns.Add("最新消息", 600)
         pnlNews.Height = 120
         pnlNews.Dock = DockStyle.Bottom
-        pnlNews.Controls.Add(grdNews)
+        pnlNews.Controls.Add(lvNews)
         pnlNews.Controls.Add(butCloseNews)
         pnlNews.Controls.Add(butCloseAllNews)
         Me.Controls.Add(pnlNews)
@@ -74,14 +76,17 @@ Public Class frmMain
     End Function
 
     Private Sub LoadNews()
-        Dim ds As DataSet = objNews.CreateDataset()
-        grdNews.DataSource = ds.Tables("DorneVexNews")
+        lvNews.Items.Clear()
+        For Each dr As DataRow In objNews.CreateDataset().Tables("DorneVexNews").Rows
+            Dim item As ListViewItem = lvNews.Items.Add(Format(dr("News_Date"), "yyyy/MM/dd"))
+            item.SubItems.Add(CStr(dr("News_Description")))
+            item.Tag = dr("News_ID")
+        Next
     End Sub
 
     Private Sub butCloseNews_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butCloseNews.Click
-        Dim dt As DataTable = grdNews.DataSource
-        If dt.Rows.Count = 0 Then Exit Sub
-        objNews.Original_News_ID = dt.Rows(grdNews.CurrentRowIndex)("News_ID")
+        If lvNews.SelectedItems.Count = 0 Then Exit Sub
+        objNews.Original_News_ID = lvNews.SelectedItems(0).Tag
         objNews.UpdateNews_Closed()
         LoadNews()
     End Sub

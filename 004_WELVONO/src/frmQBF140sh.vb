@@ -27,6 +27,10 @@ Public Class frmQBF140sh
     Private Sub InitializeComponent()
         Me.GroupBox1.SuspendLayout()
         Me.SuspendLayout()
+        ' The pickers pass their name without "cbo" to frmSelectData.
+        txBegDate.Name = "txBegDate" : txEndDate.Name = "txEndDate" : dtBegDate.Name = "dtBegDate" : dtEndDate.Name = "dtEndDate"
+        txBegID.Name = "txBegID" : txEndID.Name = "txEndID" : txItemName.Name = "txItemName"
+        cboBegItemNo.Name = "cboBegItemNo" : cboEndItemNo.Name = "cboEndItemNo" : cboItemName.Name = "cboItemName"
         AddQueryRow(GroupBox1, 0, "訂單日期", txBegDate, dtBegDate, txEndDate, dtEndDate)
         AddQueryRow(GroupBox1, 1, "商品代號", txBegID, cboBegItemNo, txEndID, cboEndItemNo)
         AddQueryRow(GroupBox1, 2, "商品名稱", txItemName, cboItemName, Nothing, Nothing)

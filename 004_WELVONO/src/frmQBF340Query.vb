@@ -25,6 +25,11 @@ Public Class frmQBF340Query
     End Sub
 
     Private Sub InitializeComponent()
+        ' The picker buttons are told apart by their names (cbo_MouseDown).
+        txBegID.Name = "txBegID" : txEndID.Name = "txEndID" : txSiteName.Name = "txSiteName"
+        txBegItemNo.Name = "txBegItemNo" : txEndItemNo.Name = "txEndItemNo"
+        cboBegBidNo.Name = "cboBegBidNo" : cboEndBidNo.Name = "cboEndBidNo" : cboSiteName.Name = "cboSiteName"
+        cboBegItemNo.Name = "cboBegItemNo" : cboEndItemNo.Name = "cboEndItemNo"
         Me.GroupBox1.SuspendLayout()
         Me.SuspendLayout()
         AddQueryRow(GroupBox1, 0, "上架編號", txBegID, cboBegBidNo, txEndID, cboEndBidNo)

@@ -15,7 +15,6 @@ Public Class frmQBF350
         InitializeComponent()
 
         '在 InitializeComponent() 呼叫之後加入任何初始設定
-        Me.InitButtonHide(WINBase.ButtonType.Save)
 
     End Sub
 

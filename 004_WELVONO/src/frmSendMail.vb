@@ -274,7 +274,7 @@ Public Class frmSendMail
         If System.IO.Directory.Exists(cssPath) Then
             Dim files() As String = System.IO.Directory.GetFiles(cssPath, "*.css")
             For Each item As String In files
-                StyleList.Items.Add(item.Substring(item.LastIndexOf("\") + 1))
+                StyleList.Items.Add(System.IO.Path.GetFileName(item))
             Next
         End If
         If StyleList.Items.Count > 0 Then

@@ -21,6 +21,7 @@ sealed class Engine : IDisposable
         db.CreateFunction("tsql_len", (string s) => s == null ? null : (long?)s.TrimEnd(' ').Length);
         db.CreateFunction("tsql_left", (string s, long? n) => s == null || n == null ? null : s[..(int)Math.Clamp(n.Value, 0, s.Length)]);
         Execute("CREATE TABLE IF NOT EXISTS __procs (name TEXT PRIMARY KEY COLLATE NOCASE, params TEXT NOT NULL, body TEXT NOT NULL)");
+        Execute("CREATE TABLE IF NOT EXISTS __triggers (name TEXT PRIMARY KEY COLLATE NOCASE, tbl TEXT NOT NULL COLLATE NOCASE, body TEXT NOT NULL)");
     }
 
     public void Dispose() => db.Dispose();
@@ -40,6 +41,7 @@ sealed class Engine : IDisposable
         {
             var t = TSql.Lex(sql);
             if (TSql.IsProcDef(t)) { StoreProc(sql, t); w.DoneToken(TdsWriter.Done, 0, 0, 0); return; }
+            if (IsTriggerDef(t)) { StoreTrigger(sql, t); w.DoneToken(TdsWriter.Done, 0, 0, 0); return; }
             var stmts = TSql.Statements(t);
             if (stmts.Count == 1 && TSql.Exec(stmts[0]) is var (proc, args) && proc != null)
             {
@@ -109,6 +111,7 @@ sealed class Engine : IDisposable
             var t = TSql.Lex(batch);
             if (t.Count == 0) continue;
             if (TSql.IsProcDef(t)) { Try(() => StoreProc(batch, t), batch); continue; }
+            if (IsTriggerDef(t)) { Try(() => StoreTrigger(batch, t), batch); continue; }
             foreach (var st in TSql.Statements(t))
                 Try(() => Run(TSql.Prepare(st), new(), new TdsWriter(), TdsWriter.Done, false), batch[st[0].Pos..]);
         }
@@ -141,6 +144,54 @@ sealed class Engine : IDisposable
         catch (SqliteException e) when (e.SqliteErrorCode == 19) { throw new SqlError(2714, $"There is already an object named '{name}' in the database."); }
     }
 
+    // CREATE TRIGGER name ON table AFTER|FOR INSERT AS statements: kept like a procedure, and run by Run after each
+    // INSERT into the table, with the rows it inserted in a table "inserted". Its statements report no counts.
+    static bool IsTriggerDef(List<Tok> t) => t.Count > 7 && t[0].Is("CREATE") && t[1].Is("TRIGGER");
+
+    void StoreTrigger(string src, List<Tok> t)
+    {
+        int i = 2;
+        string name = TSql.Name(t, ref i);
+        if (!t[i].Is("ON")) throw new SqlError(102, "Incorrect syntax near the trigger's name.");
+        i++;
+        string table = TSql.Name(t, ref i);
+        if (!(t[i].Is("AFTER") || t[i].Is("FOR")) || !t[i + 1].Is("INSERT") || !t[i + 2].Is("AS"))
+            throw new SqlError(156, "Only AFTER INSERT triggers are supported by the SQL stand-in.");
+        using var c = db.CreateCommand();
+        c.CommandText = "INSERT INTO __triggers (name, tbl, body) VALUES (@n, @t, @b)";
+        c.Parameters.AddWithValue("@n", name);
+        c.Parameters.AddWithValue("@t", table);
+        c.Parameters.AddWithValue("@b", src[(t[i + 2].Pos + 2)..]);
+        c.ExecuteNonQuery();
+    }
+
+    void Fire(string sql, int inserted)
+    {
+        var m = Regex.Match(sql, @"^\s*INSERT\s+(?:INTO\s+)?""?(\w+)", RegexOptions.IgnoreCase);
+        if (!m.Success || inserted <= 0) return;
+        var bodies = new List<string>();
+        long last;
+        using (var c = db.CreateCommand())
+        {
+            c.CommandText = "SELECT last_insert_rowid()";
+            last = (long)c.ExecuteScalar();
+            c.CommandText = "SELECT body FROM __triggers WHERE tbl = @t";
+            c.Parameters.AddWithValue("@t", m.Groups[1].Value);
+            using var r = c.ExecuteReader();
+            while (r.Read()) bodies.Add(r.GetString(0));
+        }
+        if (bodies.Count == 0) return;
+        bool wasNoCount = noCount;
+        Execute($"CREATE TEMP TABLE inserted AS SELECT * FROM \"{m.Groups[1].Value}\" WHERE rowid > {last - inserted} AND rowid <= {last}");
+        try
+        {
+            foreach (var body in bodies)
+                foreach (var st in TSql.Statements(TSql.Lex(body)))
+                    Run(TSql.Prepare(st), new(), new TdsWriter(), TdsWriter.DoneInProc, false);
+        }
+        finally { Execute("DROP TABLE temp.inserted"); noCount = wasNoCount; }
+    }
+
     /// <summary>One statement: its result set if it has one, then a DONE/DONEINPROC with its count.</summary>
     void Run(Stmt s, Dictionary<string, object> pars, TdsWriter w, byte done, bool last)
     {
@@ -160,6 +211,7 @@ sealed class Engine : IDisposable
             int cmd = s.Verb switch { "INSERT" => 0xC3, "DELETE" => 0xC4, "UPDATE" => 0xC5, _ => 0 };
             bool count = cmd != 0 && !noCount;
             w.DoneToken(done, more | (count ? 0x10 : 0), cmd, count ? r.RecordsAffected : 0);
+            if (cmd == 0xC3) Fire(s.Sql, r.RecordsAffected);
             return;
         }
         var schema = r.GetSchemaTable();
