@@ -447,6 +447,11 @@ Public Class SingleFormBase
                 If TypeOf b.Control Is Label AndAlso b.Control.Text <> Convert.ToString(CType(mBM.Current, DataRowView)(b.BindingMemberInfo.BindingField)) Then b.WriteValue()
             Next
             mBM.EndCurrentEdit()
+            ' A required column left blank counts as empty: a box writes "" where nothing was typed.
+            Dim cur As DataRowView = CType(mBM.Current, DataRowView)
+            For Each col As DataColumn In cur.Row.Table.Columns
+                If Not col.AllowDBNull AndAlso Not col.AutoIncrement AndAlso Convert.ToString(cur(col.ColumnName)).Trim = "" Then Throw New NoNullAllowedException("Column '" & col.ColumnName & "' does not allow nulls.")
+            Next
             Dim detail As BindingManagerBase = DetailManager()
             If Not detail Is Nothing Then detail.EndCurrentEdit()
         Catch ex As NoNullAllowedException

@@ -89,7 +89,8 @@ Public Class FormQBF100Test
     End Sub
 
     ''' <summary>A code already used: on a new row the box is emptied, on an existing row the
-    ''' edit rolls back; either way the message shows and the form stays in its edit.</summary>
+    ''' edit rolls back; either way the message shows and the form stays in its edit. A new row
+    ''' with no code is refused on save.</summary>
     <Fact>
     Public Sub RepeatedCode()
         FormDriver.Run(
@@ -99,6 +100,16 @@ Public Class FormQBF100Test
                 Type(f, "txRankNo", "1")
                 Assert.Equal({"等級編號輸入重覆"}, Messages.ToArray())
                 Assert.Equal("", Ctl(Of TextBox)(f, "txRankNo").Text)
+                Assert.Equal(WINBase.FormActionMode.Add, f.CurrActionMode)
+                Press(f, "tbCancel")
+
+                ' No code at all: the save is refused with the empty-field message.
+                Press(f, "tbAdd")
+                Type(f, "txRankNo", "")
+                Type(f, "txRankName", "無編號")
+                Messages.Clear()
+                Press(f, "tbSave")
+                Assert.Equal({"「RankNo」不可空白，請輸入資料！"}, Messages.ToArray())
                 Assert.Equal(WINBase.FormActionMode.Add, f.CurrActionMode)
                 Press(f, "tbCancel")
 
