@@ -1,6 +1,6 @@
 ' Stand-in for MyXPButton, a third-party XP-style button control the forms were designed with.
-' It is a plain Windows Forms Button that keeps the properties the designers set; the shapes and
-' styles are not drawn.
+' It is a Windows Forms Button that keeps the properties the designers set and draws a plain face with
+' its caption; the shapes and styles are not drawn.
 
 ''' <summary>The shapes and styles the designers choose from.</summary>
 Public Class emunType
