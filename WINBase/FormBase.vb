@@ -6,7 +6,7 @@
 Public Class FormBase
     Inherits Form
 
-    Private Shared ReadOnly OnMono As Boolean = Not Type.GetType("Mono.Runtime") Is Nothing
+    Protected Shared ReadOnly OnMono As Boolean = Not Type.GetType("Mono.Runtime") Is Nothing
     Private mPointing As Boolean
 
     ' Watched as the designer adds them, so that they are pointed before the form's load code

@@ -301,7 +301,7 @@ Public Class SingleFormBase
         ' whenever the control is validated, and a date picker that the row's new date has not
         ' reached (frmQBF260's, when Save validates every field) would put the old date back. The
         ' forms copy a picked date into the date box, which takes it into the row.
-        If TypeOf b Is Binding AndAlso TypeOf b.Control Is DateTimePicker AndAlso Not Type.GetType("Mono.Runtime") Is Nothing Then b.DataSourceUpdateMode = DataSourceUpdateMode.Never
+        If TypeOf b Is Binding AndAlso TypeOf b.Control Is DateTimePicker AndAlso OnMono Then b.DataSourceUpdateMode = DataSourceUpdateMode.Never
         If b Is Nothing OrElse Not TypeOf b.DataSource Is DataSet OrElse b.DataSource Is mPrepared Then Exit Sub
         mPrepared = CType(b.DataSource, DataSet)
         For Each rel As DataRelation In mPrepared.Relations
@@ -320,14 +320,13 @@ Public Class SingleFormBase
             If TypeOf master Is BindingManagerBase AndAlso Not prop Is Nothing AndAlso Not moved Is Nothing AndAlso Not setSource Is Nothing Then
                 Dim m As BindingManagerBase = CType(master, BindingManagerBase)
                 RemoveHandler m.PositionChanged, CType([Delegate].CreateDelegate(GetType(EventHandler), detail, moved), EventHandler)
-                AddHandler m.PositionChanged, Sub(s As Object, a As EventArgs)
-                                                  If m.Position >= 0 AndAlso m.Position < m.Count Then setSource.Invoke(detail, New Object() {prop.GetValue(m.Current)})
-                                              End Sub
+                Dim follow As Action = Sub() If m.Position >= 0 AndAlso m.Position < m.Count Then setSource.Invoke(detail, New Object() {prop.GetValue(m.Current)})
+                AddHandler m.PositionChanged, Sub(s As Object, a As EventArgs) follow()
                 ' Its lines are also those of the key the current master row takes (a new bill or
                 ' purchase gets its number after Add has made it current): new lines take that key.
                 Dim relation As DataRelation = rel
                 AddHandler rel.ParentTable.ColumnChanged, Sub(s As Object, a As DataColumnChangeEventArgs)
-                                                              If Array.IndexOf(relation.ParentColumns, a.Column) >= 0 AndAlso m.Position >= 0 AndAlso m.Position < m.Count AndAlso CType(m.Current, DataRowView).Row Is a.Row Then setSource.Invoke(detail, New Object() {prop.GetValue(m.Current)})
+                                                              If Array.IndexOf(relation.ParentColumns, a.Column) >= 0 AndAlso m.Position >= 0 AndAlso m.Position < m.Count AndAlso CType(m.Current, DataRowView).Row Is a.Row Then follow()
                                                           End Sub
             End If
             If Not passing Is Nothing Then rel.ParentTable.Rows.Remove(passing)

@@ -82,14 +82,7 @@ Public Class frmQBF140sh
 
     Private Sub cbo_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboBegItemNo.MouseDown, cboEndItemNo.MouseDown, cboItemName.MouseDown
         Dim tx As TextBox = IIf(sender Is cboBegItemNo, txBegID, IIf(sender Is cboEndItemNo, txEndID, txItemName))
-        Dim sf As New QBIDPub.frmSelectData(3 + Me.Location.X + GroupBox1.Location.X + txBegID.Location.X, _
-            23 + Me.Location.Y + GroupBox1.Location.Y + sender.Location.Y + sender.Height, Mid(sender.Name, 4))
-        sf.SetParentForm = Me
-        sf.OriDataID = IIf(tx Is txItemName, "", tx.Text.Trim)
-        If sf.ShowDialog() = DialogResult.OK AndAlso sf.DataID <> "" Then
-            ' The item name box takes the chosen item's name, the range boxes its code.
-            tx.Text = IIf(tx Is txItemName, sf.DataName, sf.DataID)
-            tx.Focus()
-        End If
+        ' The item name box takes the chosen item's name, the range boxes its code.
+        ShowPicker(Me, GroupBox1, txBegID, sender, tx, tx Is txItemName)
     End Sub
 End Class

@@ -85,14 +85,7 @@ Public Class frmQBF340Query
             Case "cboBegItemNo" : tx = txBegItemNo
             Case Else : tx = txEndItemNo
         End Select
-        Dim sf As New QBIDPub.frmSelectData(3 + Me.Location.X + GroupBox1.Location.X + txBegID.Location.X, _
-            23 + Me.Location.Y + GroupBox1.Location.Y + sender.Location.Y + sender.Height, Mid(sender.Name, 4))
-        sf.SetParentForm = Me
-        sf.OriDataID = IIf(tx Is txSiteName, "", tx.Text.Trim)
-        If sf.ShowDialog() = DialogResult.OK AndAlso sf.DataID <> "" Then
-            ' The site is searched by its name, the other boxes by their codes.
-            tx.Text = IIf(tx Is txSiteName, sf.DataName, sf.DataID)
-            tx.Focus()
-        End If
+        ' The site is searched by its name, the other boxes by their codes.
+        ShowPicker(Me, GroupBox1, txBegID, sender, tx, tx Is txSiteName)
     End Sub
 End Class
