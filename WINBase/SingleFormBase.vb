@@ -196,6 +196,8 @@ Public Class SingleFormBase
         mDetail = detailTable
         mDAL = dal
         mBM = Me.BindingContext(ds, masterTable)
+        RemoveHandler ds.Tables(masterTable).RowChanged, AddressOf MasterRowChanged
+        AddHandler ds.Tables(masterTable).RowChanged, AddressOf MasterRowChanged
         KeepGridColumns(Me)
         For Each b As Binding In mBM.Bindings
             RemoveHandler b.Control.TextChanged, AddressOf BoundTextChanged
@@ -255,7 +257,15 @@ Public Class SingleFormBase
     Private Sub BoundTextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Dim c As Control = CType(sender, Control)
         Dim b As Binding = c.DataBindings("Text")
-        If sender Is mKeyDown Then mTyped(c) = c.Text Else mTyped.Remove(c)
+        If sender Is mKeyDown Then
+            mTyped(c) = c.Text
+            If IsEditing() AndAlso b.BindingManagerBase Is mBM AndAlso mBM.Position >= 0 AndAlso mBM.Position < mBM.Count Then
+                Dim dr As DataRow = CType(mBM.Current, DataRowView).Row
+                If dr.RowState <> DataRowState.Detached Then dr.BeginEdit()
+            End If
+        Else
+            mTyped.Remove(c)
+        End If
         If sender Is mKeyDown OrElse Not IsEditing() OrElse b Is Nothing OrElse Not b.BindingManagerBase Is mBM OrElse mBM.Position < 0 Then Exit Sub
         If c.Text = Convert.ToString(CType(mBM.Current, DataRowView)(b.BindingMemberInfo.BindingField)) Then Exit Sub
         Dim typed As New List(Of KeyValuePair(Of Control, String))(mTyped)
@@ -269,6 +279,21 @@ Public Class SingleFormBase
         For Each t As KeyValuePair(Of Control, String) In typed
             t.Key.Text = t.Value
             BoundTextChanged(t.Key, EventArgs.Empty)
+        Next
+    End Sub
+
+    ' .NET keeps the current row in its edit while its boxes are typed into, and its EndCurrentEdit
+    ' takes what was typed and not yet taken before it ends that edit; Mono's only ends an edit. So
+    ' typing begins the row's edit (BoundTextChanged), and what was typed goes in when the edit
+    ' ends. frmQBF240's check of a typed bill number saves the row at once: without this the save
+    ' would put the old number back into the box.
+    Private Sub MasterRowChanged(ByVal sender As Object, ByVal e As DataRowChangeEventArgs)
+        If e.Action <> DataRowAction.Change OrElse mTyped.Count = 0 OrElse mBM.Position < 0 OrElse mBM.Position >= mBM.Count Then Exit Sub
+        If Not CType(mBM.Current, DataRowView).Row Is e.Row Then Exit Sub
+        Dim arrTyped As New ArrayList(mTyped.Keys)
+        mTyped.Clear()
+        For Each ctl As Control In arrTyped
+            ctl.DataBindings("Text").WriteValue()
         Next
     End Sub
 
@@ -436,10 +461,14 @@ Public Class SingleFormBase
     ''' modifies through the IDAL. Any failure keeps the form in its edit.</summary>
     Private Sub DoSave(ByVal sender As Object, ByVal e As EventArgs)
         If mBM Is Nothing OrElse Not IsEditing() Then Exit Sub
-        ' Validating every field also runs the checks of the one in hand, which a toolbar click
-        ' does not leave, and writes the fields' values into the row.
-        If Not Me.ValidateChildren() Then Exit Sub
         Try
+            ' The line being typed goes into its table first: validating the fields writes the
+            ' master row, which drops a new line still in its edit.
+            Dim detail As BindingManagerBase = DetailManager()
+            If Not detail Is Nothing Then detail.EndCurrentEdit()
+            ' Validating every field also runs the checks of the one in hand, which a toolbar click
+            ' does not leave, and writes the fields' values into the row.
+            If Not Me.ValidateChildren() Then Exit Sub
             ' Mono's EndCurrentEdit takes no values from the controls, so labels the form has set
             ' (frmQBF240's stage dates) are written here, as .NET's EndCurrentEdit would.
             For Each b As Binding In mBM.Bindings
@@ -451,7 +480,6 @@ Public Class SingleFormBase
             For Each col As DataColumn In cur.Row.Table.Columns
                 If Not col.AllowDBNull AndAlso Not col.AutoIncrement AndAlso Convert.ToString(cur(col.ColumnName)).Trim = "" Then Throw New NoNullAllowedException("Column '" & col.ColumnName & "' does not allow nulls.")
             Next
-            Dim detail As BindingManagerBase = DetailManager()
             If Not detail Is Nothing Then detail.EndCurrentEdit()
         Catch ex As NoNullAllowedException
             ' The message names the column: Column 'RankName' does not allow nulls.

@@ -11,12 +11,12 @@ Public Class FormTransTests
     Implements IClassFixture(Of DbFixture)
 
     ' The detail lines of a form's grid, as the grid's new row and cell edits reach them.
-    Private Shared Function Lines(ByVal f As Form) As CurrencyManager
+    Friend Shared Function Lines(ByVal f As Form) As CurrencyManager
         Dim g As DataGrid = Ctl(Of DataGrid)(f, "DataGrid1")
         Return CType(f.BindingContext(g.DataSource, g.DataMember), CurrencyManager)
     End Function
 
-    Private Shared Sub AddLine(ByVal f As Form, ByVal ParamArray pairs() As Object)
+    Friend Shared Sub AddLine(ByVal f As Form, ByVal ParamArray pairs() As Object)
         Dim cm As CurrencyManager = Lines(f)
         cm.AddNew()
         Dim r As DataRowView = CType(cm.Current, DataRowView)
@@ -28,7 +28,7 @@ Public Class FormTransTests
     End Sub
 
     ' Clicks one of the form's own buttons (MyXPButton).
-    Private Shared Sub Click(ByVal f As Form, ByVal name As String)
+    Friend Shared Sub Click(ByVal f As Form, ByVal name As String)
         Dim b As Control = Ctl(Of Control)(f, name)
         b.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
         Pump()
@@ -36,7 +36,7 @@ Public Class FormTransTests
 
     ' Types into a box as a user does: the text comes with a key held down, and goes into the row
     ' when the box is left.
-    Private Shared Sub Key(ByVal f As Form, ByVal name As String, ByVal text As String)
+    Friend Shared Sub Key(ByVal f As Form, ByVal name As String, ByVal text As String)
         Dim c As TextBox = Ctl(Of TextBox)(f, name)
         Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         c.Focus()
@@ -48,7 +48,7 @@ Public Class FormTransTests
         Pump()
     End Sub
 
-    Private Shared Function Db(ByVal sql As String) As String
+    Friend Shared Function Db(ByVal sql As String) As String
         Return Convert.ToString(Scalar(sql))
     End Function
 

@@ -155,7 +155,8 @@ CREATE TABLE QBF250 (
     ProfitAMT decimal(18,0) NOT NULL DEFAULT (0),
     LotNo varchar(15) NULL DEFAULT (''),
     Notes varchar(50) NULL DEFAULT (''),
-    PRIMARY KEY (BillNo, SEQ)
+    PRIMARY KEY (BillNo, SEQ),
+    FOREIGN KEY (BillNo) REFERENCES QBF240 (BillNo) ON UPDATE CASCADE
 )
 GO
 
@@ -185,18 +186,27 @@ CREATE TABLE QBF270 (
     LotNo varchar(15) NULL DEFAULT (''),
     SaleQTY int NOT NULL DEFAULT (0),
     Notes varchar(50) NULL DEFAULT (''),
-    PRIMARY KEY (PurchaseNo, SEQ)
+    PRIMARY KEY (PurchaseNo, SEQ),
+    FOREIGN KEY (PurchaseNo) REFERENCES QBF260 (PurchaseNo) ON UPDATE CASCADE
 )
 GO
 
--- A new purchase line's lot number, when it comes without one: its purchase number and its SEQ in
--- three digits (20310405001 + 002). The bill lines' lot picker and sp_GetLotPurchase look lots up by it.
-CREATE TRIGGER trQBF270LotNo ON QBF270 AFTER INSERT
+-- A purchase line's lot number, when it is saved without one: its purchase number and its SEQ in three
+-- digits (20310405001 + 002). The bill lines' lot picker and sp_GetLotPurchase look lots up by it.
+-- A lot's SaleQTY is the quantity of the bill lines that name it.
+CREATE TRIGGER trQBF270LotNo ON QBF270 AFTER INSERT, UPDATE
 AS
 SET NOCOUNT ON;
 UPDATE QBF270 SET LotNo = PurchaseNo + '' + SUBSTRING(CONVERT(varchar(4), 1000 + SEQ), 2, 3)
-WHERE ISNULL(LotNo, '') = ''
-    AND EXISTS (SELECT * FROM inserted i WHERE i.PurchaseNo = QBF270.PurchaseNo AND i.SEQ = QBF270.SEQ);
+WHERE ISNULL(LotNo, '') = '';
+UPDATE QBF270 SET SaleQTY = ISNULL((SELECT SUM(b.QTY) FROM QBF250 b WHERE b.LotNo = QBF270.LotNo), 0);
+GO
+
+-- A bill line added, changed or deleted keeps the SaleQTY of the lots.
+CREATE TRIGGER trQBF250SaleQTY ON QBF250 AFTER INSERT, UPDATE, DELETE
+AS
+SET NOCOUNT ON;
+UPDATE QBF270 SET SaleQTY = ISNULL((SELECT SUM(b.QTY) FROM QBF250 b WHERE b.LotNo = QBF270.LotNo), 0);
 GO
 
 -- QBF340: auction listings
@@ -226,7 +236,8 @@ CREATE TABLE QBF350 (
     EndAMT decimal(18,0) NOT NULL DEFAULT (0),
     BillNo varchar(12) NULL DEFAULT (''),
     Notes varchar(100) NULL DEFAULT (''),
-    PRIMARY KEY (BidNo, SEQ)
+    PRIMARY KEY (BidNo, SEQ),
+    FOREIGN KEY (BidNo) REFERENCES QBF340 (BidNo) ON UPDATE CASCADE
 )
 GO
 
@@ -250,7 +261,8 @@ CREATE TABLE QBF570 (
     AMT decimal(18,0) NOT NULL DEFAULT (0),
     BillLotNo varchar(15) NULL DEFAULT (''),
     Notes varchar(100) NULL DEFAULT (''),
-    PRIMARY KEY (BackNo, SEQ)
+    PRIMARY KEY (BackNo, SEQ),
+    FOREIGN KEY (BackNo) REFERENCES QBF560 (BackNo) ON UPDATE CASCADE
 )
 GO
 

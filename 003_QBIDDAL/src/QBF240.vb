@@ -236,8 +236,8 @@ Public Class QBF240
 		End With
 
 		AddDetailParameters(cmd)
-		cmd.Parameters.Add("@oldBillNo", SqlDbType.VarChar, 12, "BillNo").SourceVersion = DataRowVersion.Original
-		cmd.Parameters.Add("@oldSEQ", SqlDbType.Int, 4, "SEQ").SourceVersion = DataRowVersion.Original
+		cmd.Parameters.Add("@oldBillNo", SqlDbType.VarChar, 12, "BillNo")
+		cmd.Parameters.Add("@oldSEQ", SqlDbType.Int, 4, "SEQ")
 		sdaQBF250.UpdateCommand = cmd
 		cn.Close()
 	End Sub

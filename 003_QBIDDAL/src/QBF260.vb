@@ -209,8 +209,8 @@ Public Class QBF260
 
         cmd = New SqlClient.SqlCommand(sbSql.ToString, myConnection)
         AddDetailParameters(cmd)
-        cmd.Parameters.Add("@oldPurchaseNo", SqlDbType.VarChar, 12, "PurchaseNo").SourceVersion = DataRowVersion.Original
-        cmd.Parameters.Add("@oldSEQ", SqlDbType.Int, 4, "SEQ").SourceVersion = DataRowVersion.Original
+        cmd.Parameters.Add("@oldPurchaseNo", SqlDbType.VarChar, 12, "PurchaseNo")
+        cmd.Parameters.Add("@oldSEQ", SqlDbType.Int, 4, "SEQ")
 
         sdaQBF270.UpdateCommand = cmd
 

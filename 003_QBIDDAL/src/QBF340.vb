@@ -158,8 +158,8 @@ Public Class QBF340
             .Append("WHERE (BidNo = @oldBidNo) AND  (SEQ = @oldSEQ) ")
             cmd = New SqlClient.SqlCommand(.ToString, cnt)
             Call AddDetailParameters(cmd)
-            cmd.Parameters.Add("@oldBidNo", SqlDbType.VarChar, 12, "BidNo").SourceVersion = DataRowVersion.Original
-            cmd.Parameters.Add("@oldSEQ", SqlDbType.Int, 4, "SEQ").SourceVersion = DataRowVersion.Original
+            cmd.Parameters.Add("@oldBidNo", SqlDbType.VarChar, 12, "BidNo")
+            cmd.Parameters.Add("@oldSEQ", SqlDbType.Int, 4, "SEQ")
             sdaQBF350.UpdateCommand = cmd
         End With
         cnt.Close()

@@ -181,8 +181,8 @@ Public Class QBF560
 
             objCmd = New SqlClient.SqlCommand(.ToString(), cnUS)
             AddDetailParameters(objCmd)
-            objCmd.Parameters.Add("@oldBackNo", SqlDbType.VarChar, 12, "BackNo").SourceVersion = DataRowVersion.Original
-            objCmd.Parameters.Add("@oldSEQ", SqlDbType.Int, 4, "SEQ").SourceVersion = DataRowVersion.Original
+            objCmd.Parameters.Add("@oldBackNo", SqlDbType.VarChar, 12, "BackNo")
+            objCmd.Parameters.Add("@oldSEQ", SqlDbType.Int, 4, "SEQ")
             sdaQBF570.UpdateCommand = objCmd
         End With
         cnUS.Close()

@@ -15,13 +15,14 @@ sealed class Engine : IDisposable
         db = new SqliteConnection(new SqliteConnectionStringBuilder { DataSource = file, Pooling = false, DefaultTimeout = 20 }.ToString());
         db.Open();
         Execute("PRAGMA busy_timeout = 20000");
+        Execute("PRAGMA foreign_keys = ON");
         db.CreateFunction("tsql_date", (object v) => Dates.Text(v));
         db.CreateFunction("tsql_fmt", (object v, long style) => Dates.Style(v, style));
         db.CreateFunction("tsql_getdate", () => DateTime.Now.ToString(Dates.Format, CultureInfo.InvariantCulture), isDeterministic: false);
         db.CreateFunction("tsql_len", (string s) => s == null ? null : (long?)s.TrimEnd(' ').Length);
         db.CreateFunction("tsql_left", (string s, long? n) => s == null || n == null ? null : s[..(int)Math.Clamp(n.Value, 0, s.Length)]);
         Execute("CREATE TABLE IF NOT EXISTS __procs (name TEXT PRIMARY KEY COLLATE NOCASE, params TEXT NOT NULL, body TEXT NOT NULL)");
-        Execute("CREATE TABLE IF NOT EXISTS __triggers (name TEXT PRIMARY KEY COLLATE NOCASE, tbl TEXT NOT NULL COLLATE NOCASE, body TEXT NOT NULL)");
+        Execute("CREATE TABLE IF NOT EXISTS __triggers (name TEXT PRIMARY KEY COLLATE NOCASE, tbl TEXT NOT NULL COLLATE NOCASE, events TEXT NOT NULL, body TEXT NOT NULL)");
     }
 
     public void Dispose() => db.Dispose();
@@ -144,8 +145,9 @@ sealed class Engine : IDisposable
         catch (SqliteException e) when (e.SqliteErrorCode == 19) { throw new SqlError(2714, $"There is already an object named '{name}' in the database."); }
     }
 
-    // CREATE TRIGGER name ON table AFTER|FOR INSERT AS statements: kept like a procedure, and run by Run after each
-    // INSERT into the table, with the rows it inserted in a table "inserted". Its statements report no counts.
+    // CREATE TRIGGER name ON table AFTER|FOR INSERT, UPDATE, DELETE AS statements: kept like a procedure, and run
+    // by Run after each statement of those kinds on the table that changes rows. Its statements report no counts;
+    // the stand-in gives them no tables "inserted" and "deleted", and a trigger does not fire itself again.
     static bool IsTriggerDef(List<Tok> t) => t.Count > 7 && t[0].Is("CREATE") && t[1].Is("TRIGGER");
 
     void StoreTrigger(string src, List<Tok> t)
@@ -155,41 +157,43 @@ sealed class Engine : IDisposable
         if (!t[i].Is("ON")) throw new SqlError(102, "Incorrect syntax near the trigger's name.");
         i++;
         string table = TSql.Name(t, ref i);
-        if (!(t[i].Is("AFTER") || t[i].Is("FOR")) || !t[i + 1].Is("INSERT") || !t[i + 2].Is("AS"))
-            throw new SqlError(156, "Only AFTER INSERT triggers are supported by the SQL stand-in.");
+        if (!(t[i].Is("AFTER") || t[i].Is("FOR"))) throw new SqlError(156, "Only AFTER triggers are supported by the SQL stand-in.");
+        var events = new List<string>();
+        for (i++; t[i].Is("INSERT") || t[i].Is("UPDATE") || t[i].Is("DELETE") || t[i].Is(","); i++)
+            if (!t[i].Is(",")) events.Add(t[i].Text.ToUpperInvariant());
+        if (!t[i].Is("AS")) throw new SqlError(102, $"Incorrect syntax near '{t[i].Text}'.");
         using var c = db.CreateCommand();
-        c.CommandText = "INSERT INTO __triggers (name, tbl, body) VALUES (@n, @t, @b)";
+        c.CommandText = "INSERT INTO __triggers (name, tbl, events, body) VALUES (@n, @t, @e, @b)";
         c.Parameters.AddWithValue("@n", name);
         c.Parameters.AddWithValue("@t", table);
-        c.Parameters.AddWithValue("@b", src[(t[i + 2].Pos + 2)..]);
+        c.Parameters.AddWithValue("@e", string.Join(",", events));
+        c.Parameters.AddWithValue("@b", src[(t[i].Pos + 2)..]);
         c.ExecuteNonQuery();
     }
 
-    void Fire(string sql, int inserted)
+    readonly HashSet<string> firing = new(StringComparer.OrdinalIgnoreCase);
+
+    void Fire(string verb, string sql, int changed)
     {
-        var m = Regex.Match(sql, @"^\s*INSERT\s+(?:INTO\s+)?""?(\w+)", RegexOptions.IgnoreCase);
-        if (!m.Success || inserted <= 0) return;
+        var m = Regex.Match(sql, @"^\s*(?:INSERT\s+(?:INTO\s+)?|UPDATE\s+|DELETE\s+(?:FROM\s+)?)""?(\w+)", RegexOptions.IgnoreCase);
+        if (!m.Success || changed <= 0 || !firing.Add(m.Groups[1].Value)) return;
         var bodies = new List<string>();
-        long last;
         using (var c = db.CreateCommand())
         {
-            c.CommandText = "SELECT last_insert_rowid()";
-            last = (long)c.ExecuteScalar();
-            c.CommandText = "SELECT body FROM __triggers WHERE tbl = @t";
+            c.CommandText = "SELECT body FROM __triggers WHERE tbl = @t AND ',' || events || ',' LIKE @e";
             c.Parameters.AddWithValue("@t", m.Groups[1].Value);
+            c.Parameters.AddWithValue("@e", "%," + verb + ",%");
             using var r = c.ExecuteReader();
             while (r.Read()) bodies.Add(r.GetString(0));
         }
-        if (bodies.Count == 0) return;
         bool wasNoCount = noCount;
-        Execute($"CREATE TEMP TABLE inserted AS SELECT * FROM \"{m.Groups[1].Value}\" WHERE rowid > {last - inserted} AND rowid <= {last}");
         try
         {
             foreach (var body in bodies)
                 foreach (var st in TSql.Statements(TSql.Lex(body)))
                     Run(TSql.Prepare(st), new(), new TdsWriter(), TdsWriter.DoneInProc, false);
         }
-        finally { Execute("DROP TABLE temp.inserted"); noCount = wasNoCount; }
+        finally { firing.Remove(m.Groups[1].Value); noCount = wasNoCount; }
     }
 
     /// <summary>One statement: its result set if it has one, then a DONE/DONEINPROC with its count.</summary>
@@ -211,7 +215,7 @@ sealed class Engine : IDisposable
             int cmd = s.Verb switch { "INSERT" => 0xC3, "DELETE" => 0xC4, "UPDATE" => 0xC5, _ => 0 };
             bool count = cmd != 0 && !noCount;
             w.DoneToken(done, more | (count ? 0x10 : 0), cmd, count ? r.RecordsAffected : 0);
-            if (cmd == 0xC3) Fire(s.Sql, r.RecordsAffected);
+            if (cmd != 0) Fire(s.Verb, s.Sql, r.RecordsAffected);
             return;
         }
         var schema = r.GetSchemaTable();
