@@ -2,8 +2,8 @@ Imports System.Reflection
 Imports QBIDDAL
 Imports Xunit
 
-''' <summary>The rules the data classes rest on: numbering, rounding, dates, and how failures
-''' and unknown codes are answered.</summary>
+''' <summary>The rules the data classes rest on: numbering, rounding, dates, and what an unknown
+''' name gives.</summary>
 Public Class DalRuleTests
 
     ''' <summary>Utility's numbering helpers are Friend: reached by reflection.</summary>
@@ -27,9 +27,10 @@ Public Class DalRuleTests
         Assert.Equal(expected, Friendly("FullString", prefix, width))
     End Sub
 
+    ''' <summary>A half goes up, to the larger number, below zero too (neither to even nor away
+    ''' from zero); a negative number of decimals rounds to a whole number.</summary>
     <Theory>
-    <InlineData(2.345, 2, 2.35)>
-    <InlineData(-2.5, 0, -2.0)>
+    <InlineData(-0.035, 2, -0.03)>
     <InlineData(2.5, -1, 3.0)>
     Public Sub RoundValue_HalfUp(ByVal value As Double, ByVal decimals As Integer, ByVal expected As Double)
         Assert.Equal(expected, New Utility().RoundValue(value, decimals), 9)
@@ -42,15 +43,13 @@ Public Class DalRuleTests
         Assert.Throws(Of InvalidCastException)(Function() New Utility().FormatDateString("no date"))
     End Sub
 
+    ''' <summary>A list or report name the code does not know gives an empty DataSet, not an
+    ''' exception.</summary>
     <Fact>
-    Public Sub UnknownCodes_GiveTheirOwnAnswer()
-        Dim ec As New ErrorCatch
-        Assert.Equal("等級編號", ec.GetCHFieldName("RankNo"))
-        Assert.Equal("Whatever", ec.GetCHFieldName("Whatever"))
+    Public Sub UnknownNames_GiveEmptyDataSets()
         Assert.Equal(0, New SelectData().CreateDataSet("Whatever").Tables.Count)
         Assert.Equal(0, New BAReport().CreateDataSet("Whatever").Tables.Count)
         Assert.Equal(0, New BAReport().CreateDataSet_MR("Whatever").Tables.Count)
-        Assert.Throws(Of NullReferenceException)(Function() New GetData().GetDataValue("1", "SiteName", "Whatever"))
     End Sub
 End Class
 

@@ -5,7 +5,8 @@ Imports QBIDDAL
 ''' <summary>
 ''' The master-data screens (issue 6) driven as a user would: query dialog, add with the next
 ''' number, the screen's own duplicate message, change, delete; the item screen's code lookups
-''' and pictures; the expense screen and its sharing over sold lines; each print button's dialog.
+''' and pictures; the expense screen and its sharing over sold lines. (Each print button is
+''' taken by ReportTests.)
 ''' Codes the tests type start with "FM".
 ''' </summary>
 <Collection("Db")>
@@ -273,25 +274,4 @@ Public Class FormMasterTests
     End Sub
 
 #End Region
-
-    ''' <summary>Each print button opens its report dialog.</summary>
-    <Fact>
-    Public Sub PrintButtons_OpenTheirDialogs()
-        Dim shown As New List(Of String)
-        FormDriver.Run(Sub()
-                           FormDriver.Answer = Function(d As Form)
-                                                   shown.Add(d.GetType().FullName)
-                                                   d.DialogResult = DialogResult.Cancel
-                                                   Return True
-                                               End Function
-                           For Each f As Form In New Form() {New frmQBF110, New frmQBF120, New frmQBF140, New frmQBF200, New frmQBF210, New frmQBF220}
-                               f.Show()
-                               Pump()
-                               Press(f, "tbPrint")
-                               f.Close()
-                           Next
-                       End Sub)
-        Assert.Equal({"TelveNor.frmQBF110Dlg", "TelveNor.frmQBF120Dlg", "TelveNor.frmQBF140Dlg", "TelveNor.frmQBF200Dlg",
-                      "TelveNor.frmQBF210Dlg", "TelveNor.frmQBF220Dlg"}, shown.ToArray())
-    End Sub
 End Class

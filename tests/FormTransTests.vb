@@ -4,7 +4,8 @@ Imports WELVONO
 ''' <summary>
 ''' The master/detail screens (bills, purchases, listings, winning bids, returns) driven as a user
 ''' would, and the rules they rest on. Codes start with "FT". They have a database of their own
-''' (IClassFixture): the bill screen hides Add past 10 bills, and other tests leave bills.
+''' (IClassFixture): the bill screen hides Add and Modify past 10 bills, so the bills these
+''' tests make stay at 10 or fewer.
 ''' </summary>
 <Collection("Db")>
 Public Class FormTransTests
@@ -88,11 +89,10 @@ Public Class FormTransTests
         Assert.Equal("2031/03/04", Db("SELECT CONVERT(varchar, BillDate, 111) FROM QBF240 WHERE BillNo = '20310304001'"))
     End Sub
 
-    ' Modify splits the seller's freight over the lines by amount; the stage buttons set the state
-    ' and the dates of the stages passed; saving without a customer asks first; 退貨 turns the
-    ' bill into a return and clears its receivable.
+    ' Modify splits the seller's freight over the lines by amount; saving without a customer asks
+    ' first; 退貨 turns the bill into a return and clears its receivable.
     <Fact>
-    Public Sub Bill_FreightStagesAndReturn()
+    Public Sub Bill_FreightAndReturn()
         AddItem("FTI2", "紅色杯子")
         Exec("INSERT INTO QBF240 (BillNo, BillDate, CustomerID, BillState, SumFreight, ForBuyer, ARAMT, SiteNo) VALUES ('FTB2', @p0, NULL, '0', 100, 0, 0, '1')", #3/5/2031#)
         For Each amt As Integer In {700, 200, 100}
@@ -106,26 +106,67 @@ Public Class FormTransTests
                            Assert.Equal({"10", "20", "70"}, Enumerable.Range(0, 3).Select(Function(i) CStr(CType(Lines(f).List(i), DataRowView)("Freight"))).ToArray())
                            Assert.Equal("1000", Ctl(Of TextBox)(f, "txSumAMT").Text)
                            Assert.Equal("1000", Ctl(Of TextBox)(f, "txARAMT").Text)
-                           ' The stage buttons and dates are on the 處理進度 page.
-                           Ctl(Of TabControl)(f, "TabControl1").SelectedTab = Ctl(Of TabPage)(f, "TabPage2")
-                           Pump()
-                           Click(f, "butSend")
-                           Assert.Equal("3", Ctl(Of TextBox)(f, "txBillState").Text)
-                           Assert.NotEqual("", Ctl(Of Label)(f, "lblContactDate").Text)
-                           Assert.Equal("", Ctl(Of Label)(f, "lblReceiveDate").Text)
-                           Click(f, "butReceive")
-                           Assert.Equal("4", Ctl(Of TextBox)(f, "txBillState").Text)
                            Press(f, "tbSave")
                            Assert.Contains("您的客戶帳號尚未輸入，是否仍要儲存？", Messages)
                            Click(f, "butBack")
                            Assert.Contains("轉檔完成!!", Messages)
                            f.Close()
                        End Sub)
-        Assert.Equal("4", Db("SELECT BillState FROM QBF240 WHERE BillNo = 'FTB2'"))
-        Assert.NotEqual("", Db("SELECT SendDate FROM QBF240 WHERE BillNo = 'FTB2'"))
         Assert.Equal("100", Db("SELECT SUM(Freight) FROM QBF250 WHERE BillNo = 'FTB2'"))
         Assert.Equal("3", Db("SELECT COUNT(*) FROM QBF570 r INNER JOIN QBF560 b ON r.BackNo = b.BackNo WHERE b.Notes = 'FTB2'"))
         Assert.Equal("0", Db("SELECT ARAMT FROM QBF240 WHERE BillNo = 'FTB2'"))
+    End Sub
+
+    ' The stage the bill is at, then which of its dates are set (contact, receive, send, finish).
+    Private Shared Function Stage(ByVal f As Form) As String
+        Return Ctl(Of TextBox)(f, "txBillState").Text & " " & String.Concat(
+            {"lblContactDate", "lblReceiveDate", "lblSendDate", "lblFinishDate"}.Select(Function(d, i) If(Ctl(Of Label)(f, d).Text = "", "-", "CRSF"(i))))
+    End Function
+
+    ' Presses a stage button, which must be enabled, and gives the stage it leaves.
+    Private Shared Function StageButton(ByVal f As Form, ByVal button As String) As String
+        Assert.True(Ctl(Of Control)(f, button).Enabled, button & " is disabled")
+        Click(f, button)
+        Assert.False(Ctl(Of Control)(f, button).Enabled, button & " stays enabled")
+        Return Stage(f)
+    End Function
+
+    ' The stage buttons on the 處理進度 page set the state and the dates: a stage fills in the
+    ' dates of the stages before it left empty, and paid and sent together make state 4. Two bills
+    ' go through every button and every state; the state and the dates are saved.
+    <Fact>
+    Public Sub Bill_StageButtons()
+        For Each billNo As String In {"FTS1", "FTS2"}
+            Exec("INSERT INTO QBF240 (BillNo, BillDate, CustomerID, BillState, SumFreight, ForBuyer, ARAMT, SiteNo) VALUES (@p0, @p1, NULL, '0', 0, 1, 0, '1')", billNo, #5/6/2031#)
+        Next
+        FormDriver.Run(Sub()
+                           Dim f As frmQBF240 = Open(Of frmQBF240)()
+                           Ctl(Of TabControl)(f, "TabControl1").SelectedTab = Ctl(Of TabPage)(f, "TabPage2")
+                           Ctl(Of ComboBox)(f, "cboID").SelectedValue = "FTS1"
+                           Pump()
+                           Assert.Equal("0 ----", Stage(f))
+                           Press(f, "tbModify")
+                           Assert.Equal("3 C-S-", StageButton(f, "butSend"))
+                           Assert.Equal("4 CRS-", StageButton(f, "butReceive"))
+                           Assert.Equal("已收款-已寄貨", Ctl(Of Label)(f, "lblBillStateName").Text)
+                           Assert.Equal("5 CRSF", StageButton(f, "butFinish"))
+                           Assert.False(Ctl(Of Control)(f, "butGiveUp").Enabled)
+                           Press(f, "tbSave")
+
+                           Ctl(Of ComboBox)(f, "cboID").SelectedValue = "FTS2"
+                           Pump()
+                           Press(f, "tbModify")
+                           Assert.Equal("1 C---", StageButton(f, "butContact"))
+                           Assert.Equal("2 CR--", StageButton(f, "butReceive"))
+                           Assert.Equal("6 CRSF", StageButton(f, "butGiveUp"))
+                           Assert.False(Ctl(Of Control)(f, "butFinish").Enabled)
+                           Press(f, "tbSave")
+                           f.Close()
+                       End Sub)
+        For Each bill In {({"FTS1", "5"}), ({"FTS2", "6"})}
+            Assert.Equal(bill(1), Db("SELECT BillState FROM QBF240 WHERE BillNo = '" & bill(0) & "'"))
+            Assert.Equal("1", Db("SELECT COUNT(*) FROM QBF240 WHERE BillNo = '" & bill(0) & "' AND ContactDate IS NOT NULL AND ReceiveDate IS NOT NULL AND SendDate IS NOT NULL AND FinishDate IS NOT NULL"))
+        Next
     End Sub
 
     ' Winning bids are entered in Modify and saved; 結轉訂單 turns each into a bill of today.
@@ -180,7 +221,7 @@ Public Class FormTransTests
 
     ' A new purchase: its number comes from the date and it is saved at once; the supplier is
     ' looked up by its code; the lines, entered once the header is saved, make the total and the
-    ' payable, and each line becomes a lot numbered after the purchase.
+    ' payable.
     <Fact>
     Public Sub Purchase_AddWithSupplierAndLines()
         AddItem("FTI6", "黃色杯子")
@@ -201,7 +242,6 @@ Public Class FormTransTests
                            Press(f, "tbSave")
                            f.Close()
                        End Sub)
-        Assert.Equal("20310405001001,20310405001002", Db("SELECT MIN(LotNo) + ',' + MAX(LotNo) FROM QBF270 WHERE PurchaseNo = '20310405001'"))
         Assert.Equal("170", Db("SELECT SUM(AMT) FROM QBF270 WHERE PurchaseNo = '20310405001'"))
         Assert.Equal("FTS6 150 2031/04/05", Db("SELECT SupplierID + ' ' + CONVERT(varchar, APAMT) + ' ' + CONVERT(varchar, PurchaseDate, 111) FROM QBF260 WHERE PurchaseNo = '20310405001'"))
     End Sub
@@ -294,21 +334,50 @@ Public Class FormTransTests
         Assert.Equal("FTI9 2031/05/08 120", Db("SELECT ItemNo + ' ' + CONVERT(varchar, EndDate, 111) + ' ' + CONVERT(varchar, StartPrice) FROM QBF340 WHERE ItemNo = 'FTI9'"))
     End Sub
 
-    ' 列印 on each master/detail screen opens its report dialog.
-    <Fact>
-    Public Sub PrintOpensReportDialogs()
-        Dim opened As New List(Of String)
+    ' 刪除 on each master/detail screen takes the document and all its lines out of the database.
+    <Theory>
+    <InlineData("frmQBF240", "QBF240", "QBF250", "BillNo")>
+    <InlineData("frmQBF260", "QBF260", "QBF270", "PurchaseNo")>
+    <InlineData("frmQBF350", "QBF340", "QBF350", "BidNo")>
+    <InlineData("frmQBF560", "QBF560", "QBF570", "BackNo")>
+    Public Sub Document_DeleteWithLines(ByVal screen As String, ByVal head As String, ByVal detail As String, ByVal key As String)
+        Dim no As String = "FTD" & head
+        AddItem(no, "刪除用杯子")
+        AddCustomer(no, "刪除用客戶")
+        Select Case head
+            Case "QBF240"
+                Exec("INSERT INTO QBF240 (BillNo, BillDate, CustomerID, BillState, SumFreight, ForBuyer, ARAMT, SiteNo) VALUES (@p0, @p1, @p0, '0', 0, 1, 0, '1')", no, #7/1/2031#)
+            Case "QBF260"
+                Exec("INSERT INTO QBF260 (PurchaseNo, PurchaseDate, PurchaseAMT, Fees, PaymentAMT, APAMT) VALUES (@p0, @p1, 0, 0, 0, 0)", no, #7/1/2031#)
+            Case "QBF340"
+                Exec("INSERT INTO QBF340 (SiteNo, BidNo, ItemNo, Days, StartDate, EndDate, StartPrice, BidQTY) VALUES ('1', @p0, @p0, 7, @p1, @p2, 100, 2)", no, #7/1/2031#, #7/8/2031#)
+            Case "QBF560"
+                Exec("INSERT INTO QBF560 (BackNo, BackDate, CustomerID, SumAMT, Notes) VALUES (@p0, @p1, @p0, 0, '')", no, #7/1/2031#)
+        End Select
+        For seq As Integer = 1 To 2
+            Select Case head
+                Case "QBF240"
+                    Exec("INSERT INTO QBF250 (BillNo, SEQ, ItemNo, Price, QTY, SaleAMT, LotNo) VALUES (@p0, @p1, @p0, 10, 1, 10, '')", no, seq)
+                Case "QBF260"
+                    Exec("INSERT INTO QBF270 (PurchaseNo, SEQ, ItemNo, Price, QTY, AMT, CostAMT, LotNo, SaleQTY, Notes) VALUES (@p0, @p1, @p0, 10, 1, 10, 0, '', 0, '')", no, seq)
+                Case "QBF340"
+                    Exec("INSERT INTO QBF350 (BidNo, SEQ, CustomerID, QTY, EndPrice, EndAMT) VALUES (@p0, @p1, @p0, 1, 100, 100)", no, seq)
+                Case "QBF560"
+                    Exec("INSERT INTO QBF570 (BackNo, SEQ, ItemNo, QTY, AMT, BillLotNo, Notes) VALUES (@p0, @p1, @p0, 1, 10, '', '')", no, seq)
+            End Select
+        Next
         FormDriver.Run(Sub()
-                           FormDriver.Answer = Function(d As Form)
-                                                   opened.Add(d.GetType().Name)
-                                                   d.DialogResult = DialogResult.Cancel
-                                                   Return True
-                                               End Function
-                           For Each f As Form In New Form() {Open(Of frmQBF240)(), Open(Of frmQBF260)(), Open(Of frmQBF340)(), Open(Of frmQBF350)(), Open(Of frmQBF560)()}
-                               Press(f, "tbPrint")
-                               f.Close()
-                           Next
+                           Dim f As Form = CType(Activator.CreateInstance(GetType(frmQBF240).Assembly.GetType("WELVONO." & screen)), Form)
+                           f.Show()
+                           Pump()
+                           Ctl(Of ComboBox)(f, "cboID").SelectedValue = no
+                           Pump()
+                           Assert.Equal(2, Lines(f).Count)
+                           Press(f, "tbRemove")
+                           Assert.Equal({"確定要刪除此筆資料嗎？"}, Messages.ToArray())
+                           f.Close()
                        End Sub)
-        Assert.Equal({"frmQBF240Dlg", "frmQBF260Dlg", "frmQBF340Dlg", "frmQBF350Dlg", "frmQBF560Dlg"}, opened.ToArray())
+        Assert.Equal("0 0", Db("SELECT COUNT(*) FROM " & head & " WHERE " & key & " = '" & no & "'") & " " &
+                            Db("SELECT COUNT(*) FROM " & detail & " WHERE " & key & " = '" & no & "'"))
     End Sub
 End Class

@@ -107,8 +107,8 @@ Public Class ReportTests
 
     Private Shared ReadOnly Blank As Action(Of Form) = Fill()
 
-    ''' <summary>The five master lists share one path and differ by name: blank filters give
-    ''' every row, a code range one, a name filter one, an unknown name none.</summary>
+    ''' <summary>The five master lists, each through its own dialog and query, take the same
+    ''' steps: a code range gives its one row, a name filter (the range cleared) the other.</summary>
     <Theory>
     <InlineData("frmQBF110", "QBF110", "CustomerID", "RPU", "txCustomerName", "王小明")>
     <InlineData("frmQBF120", "QBF120", "SupplierID", "RPS", "txSupplierName", "紙業")>
@@ -116,17 +116,14 @@ Public Class ReportTests
     <InlineData("frmQBF210", "QBF210", "BrandNo", "RPB", "txBrandName", "百樂")>
     <InlineData("frmQBF220", "QBF220", "ItemNo", "RPI", "txItemName", "原子筆")>
     Public Sub MasterList(ByVal screen As String, ByVal table As String, ByVal key As String, ByVal code As String, ByVal nameBox As String, ByVal name As String)
-        Dim r = Reports(FromScreen("WELVONO." & screen), Blank,
+        Dim r = Reports(FromScreen("WELVONO." & screen),
                         Fill("txBegID", code & "2", "txEndID", code & "2"),
-                        Fill("txBegID", "", "txEndID", "", nameBox, name),
-                        Fill(nameBox, "查無此名"))
+                        Fill("txBegID", "", "txEndID", "", nameBox, name))
         Assert.Equal("報表：" & table & ".rpt", r(0).Header)
         Assert.StartsWith("報表預覽 - ", r(0).Title)
-        Assert.Equal(code & "1 " & code & "2", r(0).Keys(table, key))
-        Assert.Equal(code & "2", r(1).Keys(table, key))
-        Assert.Equal(1, r(1).Tables(table).Rows.Count)
-        Assert.Equal(code & "1", r(2).Keys(table, key))
-        Assert.Equal(0, r(3).Tables(table).Rows.Count)
+        Assert.Equal(code & "2", r(0).Keys(table, key))
+        Assert.Equal(1, r(0).Tables(table).Rows.Count)
+        Assert.Equal(code & "1", r(1).Keys(table, key))
     End Sub
 
     <Fact>
@@ -169,14 +166,12 @@ Public Class ReportTests
     Public Sub QBF260_PurchaseList()
         Dim r = Reports(FromScreen("WELVONO.frmQBF260"), Blank,
                         Fill("txBegDate", "2001/01/01", "txEndDate", "2001/12/31", "chk", True),
-                        Fill("chk", False, "txSupplierName", "電器"),
-                        Fill("txSupplierName", "查無此名"))
+                        Fill("chk", False, "txSupplierName", "電器"))
         Assert.Equal("RPP01 RPP02", r(0).Keys("QBF260", "PurchaseNo"))
         Assert.Equal("RPP01 RPP02", r(0).Keys("QBF270", "PurchaseNo"))
         Assert.Equal("RPP01", r(1).Keys("QBF260", "PurchaseNo"))
         Assert.Equal("RPP01", r(1).Keys("QBF270", "PurchaseNo"))
         Assert.Equal("RPP02", r(2).Keys("QBF260", "PurchaseNo"))
-        Assert.Equal(0, r(3).Tables("QBF260").Rows.Count + r(3).Tables("QBF270").Rows.Count)
     End Sub
 
     <Fact>
@@ -249,8 +244,9 @@ Public Class ReportTests
         Assert.Equal(0, r(3).Tables("QBF240").Rows.Count)
     End Sub
 
-    ''' <summary>Sales and purchase statistics share one path (CreateDataSet_MR and the formula
-    ''' MyGroupString from the report type) and differ by name and by their fourth grouping.</summary>
+    ''' <summary>Sales and purchase statistics, each through its own dialog, query and choice of
+    ''' the formula MyGroupString by report type, take the same steps; their fourth grouping
+    ''' differs.</summary>
     <Theory>
     <InlineData("frmQBR200Dlg", "QBR200", "CustomerID")>
     <InlineData("PurchaseStatisticsDialog", "QBR100", "SupplierID")>

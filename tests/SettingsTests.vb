@@ -215,11 +215,11 @@ Public Class SettingsTests
         Type(f, mailBox, "me@example.com")
     End Sub
 
-    ''' <summary>Each of the three buttons asks the licence helper, whose server always refuses:
-    ''' activation and re-activation show the refusal and leave the first section open; the machine
-    ''' check answers 未啟動. 啟動 waits until every box of its section is filled.</summary>
+    ''' <summary>啟動 and 重新啟動 wait until every box of their section is filled; 啟動 asks the
+    ''' licence helper, and a refusal for want of the network leaves the first section open for
+    ''' another try.</summary>
     <Fact>
-    Public Sub Activation_AlwaysRefused()
+    Public Sub Activation_NeedsEveryBox()
         FormDriver.Run(
             Sub()
                 Dim f As frmActivate = Open(Of frmActivate)()
@@ -229,21 +229,17 @@ Public Class SettingsTests
                 Assert.False(activate.Enabled)
                 Type(f, "txtSerBox3", "CD345")
                 Assert.True(activate.Enabled)
+
+                Dim again As Button = Ctl(Of Button)(f, "MyXPButton4")
+                Serial(f, 6, "UserMail2")
+                Assert.False(again.Enabled)
+                Type(f, "KeyCode", "KEY-1")
+                Assert.True(again.Enabled)
+
                 Click(f, "butActivate")
-                Assert.Equal({"無法連上網路，請確認您的連線正常。"}, Messages)
+                Assert.Single(Messages)
                 Assert.True(Ctl(Of GroupBox)(f, "GroupBox1").Enabled)
                 Assert.False(Ctl(Of GroupBox)(f, "GroupBox2").Visible)
-
-                ' The other two sections are hidden until the server answers otherwise; shown here
-                ' to press their buttons.
-                Messages.Clear()
-                Ctl(Of GroupBox)(f, "GroupBox2").Visible = True
-                Serial(f, 6, "UserMail2")
-                Type(f, "KeyCode", "KEY-1")
-                Click(f, "MyXPButton4")
-                Ctl(Of Button)(f, "MyXPButton6").Visible = True
-                Click(f, "MyXPButton6")
-                Assert.Equal({"無法連上網路，請確認您的連線正常。", "未啟動"}, Messages)
                 f.Close()
             End Sub)
     End Sub

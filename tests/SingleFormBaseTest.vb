@@ -6,7 +6,7 @@ Imports QBIDDAL
 ''' <summary>
 ''' The rules of the maintenance forms' base (WINBase.SingleFormBase) that the screens rest on,
 ''' seen through the real screens: what each mode lets the user touch, cancel, the combo box that
-''' picks the record, and the trial limit on 新增.
+''' picks the record, and the trial limit past 10 rows.
 ''' </summary>
 <Collection("Db")>
 Public Class SingleFormBaseTest
@@ -80,58 +80,68 @@ Public Class SingleFormBaseTest
             End Sub)
     End Sub
 
-    ''' <summary>Not activated (the helper always refuses), the customer screen hides 新增 once it
-    ''' loads more than 10 customers, and shows it with 10.</summary>
-    <Fact>
-    Public Sub TrialLimitHidesAddPastTenCustomers()
-        ' The other tests' customers are taken out meanwhile and put back after.
-        Dim dal As New QBF110
-        Dim all As DataSet = dal.CreateDataSet()
-        Dim others As DataTable = all.Tables("QBF110").Copy()
-        For Each r As DataRow In all.Tables("QBF110").Rows
-            r.Delete()
+    ''' <summary>
+    ''' Not activated (the licence helper refuses), a screen that loads more than 10 rows hides
+    ''' what it keeps for the licensed: customers and items 新增, bills 新增 and 修改, purchases
+    ''' Excel and 下一步. With 10 rows all are there; with 11 those are gone and the rest stay.
+    ''' F3 adds while 新增 is there and not once it is gone (the bill screen takes no toolbar keys).
+    ''' </summary>
+    <Theory>
+    <InlineData("frmQBF110", "tbAdd")>
+    <InlineData("frmQBF220", "tbAdd")>
+    <InlineData("frmQBF240", "tbAdd tbModify")>
+    <InlineData("frmQBF260", "tbExcel tbNextStep")>
+    Public Sub TrialLimitPastTenRows(ByVal screen As String, ByVal hidden As String)
+        For i As Integer = 1 To 10
+            AddRow(screen, i)
         Next
-        DalDb.Save(dal.DeleteData(all), dal, all)
-        Try
-            Dim mine As DataSet = New QBF110().CreateDataSet()
-            For i As Integer = 1 To 10
-                Customer(mine, "TRIAL" & i.ToString("00"))
-            Next
-            DalDb.Save(dal.AddData(mine), dal, mine)
-            Assert.True(AddShown())
-            Customer(mine, "TRIAL11")
-            DalDb.Save(dal.AddData(mine), dal, mine)
-            Assert.False(AddShown())
-        Finally
-            DalDb.Exec("DELETE FROM QBF110")
-            Dim back As DataSet = New QBF110().CreateDataSet()
-            back.Tables("QBF110").Merge(others)
-            For Each r As DataRow In back.Tables("QBF110").Rows
-                r.SetAdded()
-            Next
-            DalDb.Save(dal.AddData(back), dal, back)
-        End Try
+        Assert.Equal(Limited, Shown(screen))
+        AddRow(screen, 11)
+        Assert.Equal(Limited.Except(hidden.Split(" "c)).ToArray(), Shown(screen))
     End Sub
 
-    ' A customer as the screen makes one: the texts it leaves empty are empty, not null.
-    Private Shared Sub Customer(ByVal ds As DataSet, ByVal id As String)
-        DalDb.NewRow(ds.Tables("QBF110"), "CustomerID", id, "CustomerName", "試用", "FM", "0", "RankNo", "4",
-                     "Email", "", "TEL1", "", "TEL2", "", "Mobile", "", "Address1", "", "Address2", "", "Fax", "", "Notes", "")
+    ' The toolbar buttons looked at: those the screens hide past 10 rows, and 刪除, which none hides.
+    Private Shared ReadOnly Limited() As String = {"tbAdd", "tbModify", "tbRemove", "tbExcel", "tbNextStep"}
+
+    ' A row of the screen's table, numbered i, as the screen would load it.
+    Private Shared Sub AddRow(ByVal screen As String, ByVal i As Integer)
+        Dim code As String = "TRIAL" & i.ToString("00")
+        Select Case screen
+            Case "frmQBF110"
+                DalDb.AddCustomer(code, "試用")
+            Case "frmQBF220"
+                DalDb.AddItem(code, "試用")
+            Case "frmQBF240"
+                DalDb.Exec("INSERT INTO QBF240 (BillNo, BillDate, BillState, SumFreight, ForBuyer, ARAMT, SiteNo) VALUES (@p0, '2031-01-01', '0', 0, 1, 0, '1')", code)
+            Case "frmQBF260"
+                DalDb.Exec("INSERT INTO QBF260 (PurchaseNo, PurchaseDate, PurchaseAMT, Fees, PaymentAMT, APAMT) VALUES (@p0, '2031-01-01', 0, 0, 0, 0)", code)
+        End Select
     End Sub
 
-    ' Opens the customer screen, lets its check of the limit (a thread of its own) finish.
-    Private Shared Function AddShown() As Boolean
-        Dim shown As Boolean
+    ' Opens the screen and lets its check of the limit (a thread of its own) finish; gives the
+    ' buttons of Limited still there. F3 must start an add while 新增 is there, and do nothing
+    ' once it is gone.
+    Private Shared Function Shown(ByVal screen As String) As String()
+        Dim names As New List(Of String)
         FormDriver.Run(
             Sub()
-                Dim f As frmQBF110 = Open(Of frmQBF110)()
-                Dim check As Thread = CType(GetType(frmQBF110).GetField("newThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Thread)
+                Dim t As Type = GetType(frmQBF100).Assembly.GetType("WELVONO." & screen)
+                Dim f As WINBase.SingleFormBase = CType(Activator.CreateInstance(t), WINBase.SingleFormBase)
+                f.Show()
+                Pump()
+                Dim check As Thread = CType(t.GetField("newThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Thread)
                 check.Join(10000)
                 Pump()
-                shown = Button(f, "tbAdd").Available
+                names.AddRange(Limited.Where(Function(b) Button(f, b).Available))
+                If screen <> "frmQBF240" Then
+                    GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {New KeyEventArgs(Keys.F3)})
+                    Pump()
+                    Assert.Equal(names.Contains("tbAdd"), f.CurrActionMode = WINBase.FormActionMode.Add)
+                    If f.CurrActionMode = WINBase.FormActionMode.Add Then Press(f, "tbCancel")
+                End If
                 f.Close()
             End Sub)
-        Return shown
+        Return names.ToArray()
     End Function
 
 End Class
