@@ -9,5 +9,4 @@ Public Interface IDAL
     Function ModifyData(ByRef inDS As DataSet) As Boolean
     Function DeleteData(ByRef inDS As DataSet) As Boolean
     ReadOnly Property ErrorMessage() As String
-    ReadOnly Property ErrorNumber() As Integer
 End Interface

@@ -54,7 +54,7 @@ Public Class DalRuleTests
     End Sub
 End Class
 
-''' <summary>Failures are not thrown: the IDAL call gives False and ErrorMessage/ErrorNumber tell why.</summary>
+''' <summary>Failures are not thrown: the IDAL call gives False and ErrorMessage tells why.</summary>
 <Collection("Db")>
 Public Class DalErrorTests
     Implements IClassFixture(Of DbFixture)
@@ -70,7 +70,6 @@ Public Class DalErrorTests
         NewRow(ds2.Tables("QBF200"), "CategoryNo", "DAL201A", "CategoryName", "乙", "Notes", "")
         Assert.False(again.AddData(ds2))
         Assert.Contains("PRIMARY KEY", again.ErrorMessage)
-        Assert.Equal(2627, again.ErrorNumber)
         ' The next call starts clean.
         ds2.RejectChanges()
         Assert.True(again.ModifyData(ds2))
@@ -78,7 +77,7 @@ Public Class DalErrorTests
     End Sub
 
     <Fact>
-    Public Sub RowGoneMeanwhile_FalseWithoutNumber()
+    Public Sub RowGoneMeanwhile_FalseWithConcurrencyMessage()
         Dim dal As New QBF210 With {.BegID = "DAL211A", .EndID = "DAL211A"}
         Dim ds As DataSet = dal.CreateDataSet()
         NewRow(ds.Tables("QBF210"), "BrandNo", "DAL211A", "BrandName", "甲", "Notes", "")
@@ -87,15 +86,5 @@ Public Class DalErrorTests
         ds.Tables("QBF210").Rows(0)("BrandName") = "乙"
         Assert.False(dal.ModifyData(ds))
         Assert.Contains("Concurrency", dal.ErrorMessage)
-        Assert.Equal(0, dal.ErrorNumber)
-    End Sub
-
-    ''' <summary>The next-number query failing still proposes the prefix's first number.</summary>
-    <Fact>
-    Public Sub NextNumber_FallsBackWhenTheServerFails()
-        Dim dal As New QBF110
-        dal.ConnectionString = "Data Source=127.0.0.1,1;Initial Catalog=QBID;User ID=sa;Password=sa;Connect Timeout=2"
-        Assert.Equal("X000000001", dal.AddCustomerID("X"))
-        Assert.NotEqual("", dal.ErrorMessage)
     End Sub
 End Class

@@ -3,14 +3,13 @@ Imports System.Data.SqlClient
 ''' <summary>
 ''' Base of the maintenance data classes (QBF100 … QBF560). A form reaches it through IDAL:
 ''' CreateDataSet loads, AddData/ModifyData/DeleteData write the pending changes back, and a
-''' failure leaves its text and number in ErrorMessage and ErrorNumber.
+''' failure leaves its text in ErrorMessage.
 ''' </summary>
 Public MustInherit Class DALBase
     Inherits DataObject
     Implements QBOSSIDAL.IDAL
 
     Private mStrErrorMsg As String = ""
-    Private mIntErrorNo As Integer
 
     Public MustOverride Function CreateDataSet() As DataSet Implements QBOSSIDAL.IDAL.CreateDataSet
     Public MustOverride Function CheckDuplicate(ByVal xValue As String) As Boolean Implements QBOSSIDAL.IDAL.CheckDuplicate
@@ -43,15 +42,9 @@ Public MustInherit Class DALBase
         End Get
     End Property
 
-    Public ReadOnly Property ErrorNumber() As Integer Implements QBOSSIDAL.IDAL.ErrorNumber
-        Get
-            Return mIntErrorNo
-        End Get
-    End Property
-
-    Protected Sub SetErrorMsg(ByVal message As String, Optional ByVal number As Integer = 0)
-        mStrErrorMsg = message
-        mIntErrorNo = number
+    ' The data classes pass the error's number too; the forms show only its text.
+    Protected Sub SetErrorMsg(ByVal strMessage As String, Optional ByVal intNumber As Integer = 0)
+        mStrErrorMsg = strMessage
     End Sub
 
     ''' <summary>

@@ -5,12 +5,9 @@
 Public Class DataObject
     Private mStrConnectionString As String = System.Configuration.ConfigurationSettings.AppSettings("ConnectSQLString")
 
-    Public Property ConnectionString() As String
+    Public ReadOnly Property ConnectionString() As String
         Get
             Return mStrConnectionString
         End Get
-        Set(ByVal Value As String)
-            mStrConnectionString = Value
-        End Set
     End Property
 End Class

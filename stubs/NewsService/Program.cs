@@ -5,9 +5,6 @@
 // and requests arrive as "POST http://host/ResourceQBID.asmx" with a SOAPAction header; the host is ignored.
 //   GetNews(News_ID)        -> DataSet (schema + diffgram), table DorneVexNews_QBID, the items of news.xml
 //                              with News_ID greater than the one asked
-//   CheckValid(code, name)  -> False (a licence server's answer: it always refuses)
-//   AddNew()                -> True
-//   GetProductInfoUrl()     -> a plain URL
 //   anything else           -> HTTP 500 SOAP fault
 // Usage: NewsService PORT [news.xml]
 using System.Data;
@@ -101,9 +98,6 @@ string Answer(string action, byte[] body)
                 ds.WriteXmlSchema(w);
                 ds.WriteXml(w, XmlWriteMode.DiffGram);
             });
-        case Ns + "/CheckValid": return Response("CheckValid", w => w.WriteString("false"));
-        case Ns + "/AddNew": return Response("AddNew", w => w.WriteString("true"));
-        case Ns + "/GetProductInfoUrl": return Response("GetProductInfoUrl", w => w.WriteString("http://news.example/product/"));
         default: throw new SoapFault("soap:Client", $"Server did not recognize the value of HTTP Header SOAPAction: {action}.");
     }
 }

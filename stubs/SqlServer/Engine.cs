@@ -18,7 +18,6 @@ sealed class Engine : IDisposable
         db.CreateFunction("tsql_date", (object v) => Dates.Text(v));
         db.CreateFunction("tsql_fmt", (object v, long style) => Dates.Style(v, style));
         db.CreateFunction("tsql_getdate", () => DateTime.Now.ToString(Dates.Format, CultureInfo.InvariantCulture), isDeterministic: false);
-        db.CreateFunction("tsql_len", (string s) => s == null ? null : (long?)s.TrimEnd(' ').Length);
         db.CreateFunction("tsql_left", (string s, long? n) => s == null || n == null ? null : s[..(int)Math.Clamp(n.Value, 0, s.Length)]);
         Execute("CREATE TABLE IF NOT EXISTS __procs (name TEXT PRIMARY KEY COLLATE NOCASE, params TEXT NOT NULL, body TEXT NOT NULL)");
         Execute("CREATE TABLE IF NOT EXISTS __triggers (name TEXT PRIMARY KEY COLLATE NOCASE, tbl TEXT NOT NULL COLLATE NOCASE, body TEXT NOT NULL)");
@@ -43,12 +42,6 @@ sealed class Engine : IDisposable
             if (TSql.IsProcDef(t)) { StoreProc(sql, t); w.DoneToken(TdsWriter.Done, 0, 0, 0); return; }
             if (IsTriggerDef(t)) { StoreTrigger(sql, t); w.DoneToken(TdsWriter.Done, 0, 0, 0); return; }
             var stmts = TSql.Statements(t);
-            if (stmts.Count == 1 && TSql.Exec(stmts[0]) is var (proc, args) && proc != null)
-            {
-                Rpc(proc, args, w, more: true);
-                w.DoneToken(TdsWriter.Done, 0, 0, 0);
-                return;
-            }
             if (stmts.Count == 0) w.DoneToken(TdsWriter.Done, 0, 0, 0);
             for (int i = 0; i < stmts.Count; i++) Run(TSql.Prepare(stmts[i]), new(), w, TdsWriter.Done, i == stmts.Count - 1);
         }
@@ -57,7 +50,7 @@ sealed class Engine : IDisposable
 
     /// <summary>An RPC: sp_executesql (its statements end with DONE) or a stored procedure (DONEINPROC a statement,
     /// then RETURNSTATUS 0 and DONEPROC without a count: ExecuteNonQuery then gives the sum).</summary>
-    public void Rpc(string name, List<(string name, object value)> args, TdsWriter w, bool more = false)
+    public void Rpc(string name, List<(string name, object value)> args, TdsWriter w)
     {
         noCount = false;
         int dot = name.LastIndexOf('.');
@@ -82,7 +75,6 @@ sealed class Engine : IDisposable
                 if (!r.Read()) throw new SqlError(2812, $"Could not find stored procedure '{name}'.");
                 var decl = TSql.ParseParams(r.GetString(0));
                 var body = TSql.Lex(r.GetString(1));
-                if (body.Count > 1 && body[0].Is("BEGIN") && body[^1].Is("END")) body = body.GetRange(1, body.Count - 2);
                 stmts = TSql.Statements(body);
                 for (int i = 0; i < args.Count; i++)
                 {
@@ -94,11 +86,11 @@ sealed class Engine : IDisposable
                 foreach (var p in decl) pars.TryAdd(p.Name, p.Default);   // missing ones take their default or NULL
             }
             for (int i = 0; i < stmts.Count; i++)
-                Run(TSql.Prepare(stmts[i]), pars, w, isProc ? TdsWriter.DoneInProc : TdsWriter.Done, !isProc && !more && i == stmts.Count - 1);
-            if (!isProc && stmts.Count == 0) w.DoneToken(TdsWriter.Done, more ? 1 : 0, 0, 0);
-            if (isProc) { w.ReturnStatus(0); w.DoneToken(TdsWriter.DoneProc, more ? 1 : 0, 0, 0); }
+                Run(TSql.Prepare(stmts[i]), pars, w, isProc ? TdsWriter.DoneInProc : TdsWriter.Done, !isProc && i == stmts.Count - 1);
+            if (!isProc && stmts.Count == 0) w.DoneToken(TdsWriter.Done, 0, 0, 0);
+            if (isProc) { w.ReturnStatus(0); w.DoneToken(TdsWriter.DoneProc, 0, 0, 0); }
         }
-        catch (Exception e) { Fail(e, w, isProc ? TdsWriter.DoneProc : TdsWriter.Done, isProc ? name : "", more); }
+        catch (Exception e) { Fail(e, w, isProc ? TdsWriter.DoneProc : TdsWriter.Done, isProc ? name : ""); }
     }
 
     /// <summary>Runs a schema script: batches split at lines holding only GO. Returns the number of failures.</summary>
@@ -134,9 +126,7 @@ sealed class Engine : IDisposable
         var (name, pars, body) = TSql.ProcDef(src, t);
         TSql.ParseParams(pars);   // fail now rather than at the first call
         using var c = db.CreateCommand();
-        c.CommandText = t[0].Is("ALTER") || t[1].Is("OR")
-            ? "INSERT OR REPLACE INTO __procs (name, params, body) VALUES (@n, @p, @b)"
-            : "INSERT INTO __procs (name, params, body) VALUES (@n, @p, @b)";
+        c.CommandText = "INSERT INTO __procs (name, params, body) VALUES (@n, @p, @b)";
         c.Parameters.AddWithValue("@n", name);
         c.Parameters.AddWithValue("@p", pars);
         c.Parameters.AddWithValue("@b", body);
@@ -245,12 +235,12 @@ sealed class Engine : IDisposable
         return cols.TryGetValue(column, out var type) && type != "" ? type : null;
     }
 
-    static void Fail(Exception e, TdsWriter w, byte done, string proc = "", bool more = false)
+    static void Fail(Exception e, TdsWriter w, byte done, string proc = "")
     {
         if (e is not SqlError and not SqliteException) Console.Error.WriteLine(e);
         var (number, message) = Translate(e);
         w.Error(number, message, proc);
-        w.DoneToken(done, more ? 0x03 : 0x02, 0, 0);
+        w.DoneToken(done, 0x02, 0, 0);
     }
 
     /// <summary>SQLite's messages in SQL Server's words and numbers, for the errors the program may meet.</summary>

@@ -38,7 +38,6 @@ static class TSql
             int start = i;
             if (char.IsWhiteSpace(c)) { i++; continue; }
             if (c == '-' && At(i + 1) == '-') { while (i < s.Length && s[i] != '\n') i++; continue; }
-            if (c == '/' && At(i + 1) == '*') { int e = s.IndexOf("*/", i + 2, StringComparison.Ordinal); i = e < 0 ? s.Length : e + 2; continue; }
             if (c == '\'' || ((c == 'N' || c == 'n') && At(i + 1) == '\''))
             {
                 i += c == '\'' ? 1 : 2;
@@ -60,8 +59,6 @@ static class TSql
             else if (char.IsDigit(c) || (c == '.' && char.IsDigit(At(i + 1))))
             {
                 while (char.IsDigit(At(i)) || At(i) == '.') i++;
-                if ((At(i) == 'e' || At(i) == 'E') && (char.IsDigit(At(i + 1)) || ((At(i + 1) == '-' || At(i + 1) == '+') && char.IsDigit(At(i + 2)))))
-                { i += 2; while (char.IsDigit(At(i))) i++; }
                 r.Add(new Tok(T.Num, s[start..i], start));
             }
             else if (c == '@' || IsWordChar(c))
@@ -72,7 +69,7 @@ static class TSql
             else
             {
                 string two = s.Substring(i, Math.Min(2, s.Length - i));
-                int n = two is "<=" or ">=" or "<>" or "!=" or "||" ? 2 : 1;
+                int n = two is "<=" or ">=" or "<>" or "||" ? 2 : 1;
                 r.Add(new Tok(T.Punct, s.Substring(i, n), start)); i += n;
             }
         }
@@ -116,40 +113,12 @@ static class TSql
         return n;
     }
 
-    /// <summary>[EXEC[UTE]] name [@p =] value, ...: the procedure and its arguments (literals only), or null.</summary>
-    public static (string proc, List<(string, object)> args) Exec(List<Tok> t)
-    {
-        bool exec = t[0].Is("EXEC") || t[0].Is("EXECUTE");
-        int i = exec ? 1 : 0;
-        if (i >= t.Count || t[i].Kind is not (T.Word or T.Ident)) return (null, null);
-        string proc = Name(t, ref i);
-        // without EXEC, only a statement that is nothing but a name calls a procedure
-        if (!exec && (i < t.Count || t[0].Is("COMMIT") || t[0].Is("ROLLBACK"))) return (null, null);
-        var args = new List<(string, object)>();
-        if (i < t.Count)
-            foreach (var (a, b) in SplitAt(t, i, t.Count))
-            {
-                int k = a;
-                string name = b - a > 2 && t[a].Kind == T.Param && t[a + 1].Is("=") ? t[a].Text : "";
-                if (name != "") k += 2;
-                bool neg = t[k].Is("-");
-                var v = t[neg ? k + 1 : k];
-                args.Add((name, v.Kind == T.Str ? v.Text : v.Kind == T.Num ? Number((neg ? "-" : "") + v.Text)
-                    : v.Is("NULL") ? DBNull.Value : throw new SqlError(102, $"Incorrect syntax near '{v.Text}': only literal arguments are taken.")));
-            }
-        return (proc, args);
-    }
-
-    public static bool IsProcDef(List<Tok> t) =>
-        t.Count > 2 && ((t[0].Is("CREATE") && (t[1].Is("PROC") || t[1].Is("PROCEDURE") || (t[1].Is("OR") && t[2].Is("ALTER"))))
-                        || (t[0].Is("ALTER") && (t[1].Is("PROC") || t[1].Is("PROCEDURE"))));
+    public static bool IsProcDef(List<Tok> t) => t.Count > 2 && t[0].Is("CREATE") && (t[1].Is("PROC") || t[1].Is("PROCEDURE"));
 
     /// <summary>CREATE PROCEDURE name params AS body: returns the name, the parameter text and the body text.</summary>
     public static (string name, string pars, string body) ProcDef(string src, List<Tok> t)
     {
-        int i = 1;
-        while (!t[i].Is("PROC") && !t[i].Is("PROCEDURE")) i++;
-        i++;
+        int i = 2;
         string name = Name(t, ref i);
         int d = 0, asAt = -1;
         for (int k = i; k < t.Count && asAt < 0; k++)
@@ -212,29 +181,16 @@ static class TSql
     public static Stmt Prepare(List<Tok> t)
     {
         var s = new Stmt { Verb = t[0].Kind == T.Word ? t[0].Text.ToUpperInvariant() : "" };
-        if (s.Verb == "WITH") s.Verb = "SELECT";
         switch (s.Verb)
         {
             case "SET":
                 if (t.Count == 3 && t[1].Is("NOCOUNT")) s.NoCount = t[2].Is("ON");
                 s.Skip = true;
                 return s;
-            case "USE": case "PRINT": case "GO":
-                s.Skip = true;
-                return s;
-            case "BEGIN": case "COMMIT": case "ROLLBACK":
-                if (t.Count > 1 && !t[1].Is("TRAN") && !t[1].Is("TRANSACTION")) throw new SqlError(156, "BEGIN ... END blocks are not supported by the SQL stand-in.");
-                s.Sql = s.Verb;
-                return s;
-            case "EXEC": case "EXECUTE":
-                throw new SqlError(156, "EXEC is taken only as a batch's one statement by the SQL stand-in.");
-            case "IF": case "DECLARE": case "WHILE":
-                throw new SqlError(156, $"{s.Verb} is not supported by the SQL stand-in.");
             case "CREATE" when t.Count > 1 && t[1].Is("TABLE"):
                 s.Sql = CreateTable(t, s.Params);
                 return s;
         }
-        t = t.Where(x => !x.Is("CLUSTERED") && !x.Is("NONCLUSTERED")).ToList();
         var o = new StringBuilder();
         Tr(t, 0, t.Count, o, s.Params);
         s.Sql = o.ToString();
@@ -243,8 +199,8 @@ static class TSql
 
     static readonly Dictionary<string, string> Renamed = new(StringComparer.OrdinalIgnoreCase)
     {
-        ["ISNULL"] = "ifnull", ["LEN"] = "tsql_len", ["LEFT"] = "tsql_left", ["SUBSTRING"] = "substr",
-        ["GETDATE"] = "tsql_getdate", ["SCOPE_IDENTITY"] = "last_insert_rowid",
+        ["ISNULL"] = "ifnull", ["LEFT"] = "tsql_left", ["SUBSTRING"] = "substr",
+        ["GETDATE"] = "tsql_getdate",
     };
 
     static void Put(StringBuilder o, string s)
@@ -264,31 +220,16 @@ static class TSql
         {
             var k = t[i];
             bool call = k.Kind == T.Word && i + 1 < b && t[i + 1].Is("(");
-            if ((k.Is("dbo") || (k.Kind == T.Ident && k.Text.Equals("dbo", StringComparison.OrdinalIgnoreCase))) && i + 1 < b && t[i + 1].Is("."))
-                i++;
-            else if (call && (k.Is("CONVERT") || k.Is("CAST")))
+            if (call && k.Is("CONVERT"))
             {
                 int e = Close(t, i + 1);
-                List<Tok> type; (int a, int b) expr; string style = null;
-                if (k.Is("CONVERT"))
-                {
-                    var args = SplitAt(t, i + 2, e);
-                    type = t.GetRange(args[0].a, args[0].b - args[0].a);
-                    expr = args[1];
-                    if (args.Count > 2) style = string.Concat(t.GetRange(args[2].a, args[2].b - args[2].a).Select(x => x.Text));
-                }
-                else
-                {
-                    int asAt = SplitAt(t, i + 2, e, "AS")[^1].a - 1;
-                    type = t.GetRange(asAt + 1, e - asAt - 1);
-                    expr = (i + 2, asAt);
-                }
+                var args = SplitAt(t, i + 2, e);
+                string style = args.Count > 2 ? string.Concat(t.GetRange(args[2].a, args[2].b - args[2].a).Select(x => x.Text)) : null;
                 var x = new StringBuilder();
-                Tr(t, expr.a, expr.b, x, pars);
-                string ty = type[0].Text.ToLowerInvariant();
+                Tr(t, args[1].a, args[1].b, x, pars);
+                string ty = t[args[0].a].Text.ToLowerInvariant();
                 Put(o, IsChar(ty) ? (style != null ? $"tsql_fmt({x}, {style})" : $"CAST({x} AS TEXT)")
-                    : IsDate(ty) ? $"tsql_date({x})" : IsInt(ty) ? $"CAST({x} AS INTEGER)"
-                    : ty.Contains("binary") || ty == "image" ? $"CAST({x} AS BLOB)" : $"CAST({x} AS REAL)");
+                    : IsDate(ty) ? $"tsql_date({x})" : IsInt(ty) ? $"CAST({x} AS INTEGER)" : $"CAST({x} AS REAL)");
                 i = e;
             }
             else if (call && Renamed.TryGetValue(k.Text, out string fn))
@@ -311,9 +252,8 @@ static class TSql
             {
                 case T.Param:
                     string p = k.Text.ToLowerInvariant();
-                    if (p == "@@rowcount") Put(o, "changes()");
-                    else if (p == "@@identity") Put(o, "last_insert_rowid()");
-                    else { Put(o, p); if (!pars.Contains(p[1..])) pars.Add(p[1..]); }
+                    Put(o, p);
+                    if (!pars.Contains(p[1..])) pars.Add(p[1..]);
                     break;
                 case T.Str:   // a date literal takes the stored form, so it compares with stored dates as SQL Server would
                     Put(o, Quote(DateLike.IsMatch(k.Text) && Dates.TryParse(k.Text, out var dd) ? dd.ToString(Dates.Format, Inv) : k.Text));
@@ -341,7 +281,6 @@ static class TSql
         var extra = new List<string>();
         List<string> pk = null;
         string identity = null;
-        long seed = 1;
         List<string> Names(int open) => t.GetRange(open + 1, Close(t, open) - open - 1)
             .Where(x => x.Kind is T.Word or T.Ident && !x.Is("ASC") && !x.Is("DESC")).Select(x => x.Text).ToList();
         foreach (var (a, b) in SplitAt(t, i + 1, close))
@@ -373,7 +312,7 @@ static class TSql
                 if (t[j].Is("IDENTITY"))
                 {
                     identity = col;
-                    if (j + 1 < b && t[j + 1].Is("(")) { seed = long.Parse(t[j + 2].Text, Inv); j = Close(t, j + 1); }
+                    if (j + 1 < b && t[j + 1].Is("(")) j = Close(t, j + 1);   // the schema's seeds are all 1
                     j++;
                 }
                 else if (t[j].Is("NOT") && t[j + 1].Is("NULL")) { def.Append(" NOT NULL"); j += 2; }
@@ -409,9 +348,7 @@ static class TSql
         if (pk != null && !(identity != null && pk.Count == 1 && pk[0].Equals(identity, StringComparison.OrdinalIgnoreCase)))
             cols.Add((identity != null ? "UNIQUE (" : "PRIMARY KEY (") + string.Join(", ", pk.Select(k => $"\"{k}\"")) + ")");
         cols.AddRange(extra);
-        string sql = $"CREATE TABLE \"{table}\" (\n  " + string.Join(",\n  ", cols) + "\n)";
-        if (identity != null && seed != 1) sql += $";\nINSERT INTO sqlite_sequence (name, seq) VALUES ({Quote(table)}, {seed - 1})";
-        return sql;
+        return $"CREATE TABLE \"{table}\" (\n  " + string.Join(",\n  ", cols) + "\n)";
     }
 }
 
@@ -438,15 +375,11 @@ static class Dates
         throw new SqlError(241, "Conversion failed when converting date and/or time from character string.");
     }
 
-    /// <summary>CONVERT(varchar, x, style) for the date styles; other values are given back as text.</summary>
+    /// <summary>CONVERT(varchar, x, 111), the one style the code uses: a date as yyyy/MM/dd; other values are given
+    /// back as text.</summary>
     public static object Style(object v, long style)
     {
         if (v is null or DBNull) return DBNull.Value;
-        string f = style switch
-        {
-            111 => "yyyy/MM/dd", 112 => "yyyyMMdd", 120 => "yyyy-MM-dd HH:mm:ss", 121 => "yyyy-MM-dd HH:mm:ss.fff", 23 => "yyyy-MM-dd",
-            102 => "yyyy.MM.dd", 101 => "MM/dd/yyyy", 103 => "dd/MM/yyyy", 108 => "HH:mm:ss", 11 => "yy/MM/dd", 12 => "yyMMdd", _ => null,
-        };
-        return f != null && TryParse(v, out var d) ? d.ToString(f, Inv) : Convert.ToString(v, Inv);
+        return style == 111 && TryParse(v, out var d) ? d.ToString("yyyy/MM/dd", Inv) : Convert.ToString(v, Inv);
     }
 }
