@@ -1,5 +1,3 @@
-Imports System.Text
-
 Namespace Mail
 
     Public Enum BodyFormat
@@ -31,41 +29,95 @@ Namespace Mail
     ''' body go out as UTF-8; each entry of Attachments is a file path.
     ''' </summary>
     Public Class SmtpClient
-        Public Property FromName As String
-        Public Property FromAddress As String
-        Public Property ToName As String
-        Public Property ToAddress As String
-        Public Property Subject As String
-        Public Property Body As String
-        Public Property BodyFormat As BodyFormat = BodyFormat.HTML
-        Public Property ConnectionArgs As ConnectionArgs
-        Public ReadOnly Property Attachments As New ArrayList
+        Private mStrFromName As String
+        Private mStrFromAddress As String
+        Private mStrToName As String
+        Private mStrToAddress As String
+        Private mStrSubject As String
+        Private mStrBody As String
+        Private mBodyFormat As BodyFormat = Mail.BodyFormat.HTML
+        Private mConnectionArgs As ConnectionArgs
+        Private mAttachments As New ArrayList
 
         ' UTF-8 without the byte-order mark, which Mono would otherwise put at the head of the body.
-        Private Shared ReadOnly Utf8 As New UTF8Encoding(False)
+        Private Shared ReadOnly Utf8 As New System.Text.UTF8Encoding(False)
+
+        Public WriteOnly Property FromName() As String
+            Set(ByVal Value As String)
+                mStrFromName = Value
+            End Set
+        End Property
+
+        Public WriteOnly Property FromAddress() As String
+            Set(ByVal Value As String)
+                mStrFromAddress = Value
+            End Set
+        End Property
+
+        Public WriteOnly Property ToName() As String
+            Set(ByVal Value As String)
+                mStrToName = Value
+            End Set
+        End Property
+
+        Public WriteOnly Property ToAddress() As String
+            Set(ByVal Value As String)
+                mStrToAddress = Value
+            End Set
+        End Property
+
+        Public WriteOnly Property Subject() As String
+            Set(ByVal Value As String)
+                mStrSubject = Value
+            End Set
+        End Property
+
+        Public WriteOnly Property Body() As String
+            Set(ByVal Value As String)
+                mStrBody = Value
+            End Set
+        End Property
+
+        Public WriteOnly Property BodyFormat() As BodyFormat
+            Set(ByVal Value As BodyFormat)
+                mBodyFormat = Value
+            End Set
+        End Property
+
+        Public WriteOnly Property ConnectionArgs() As ConnectionArgs
+            Set(ByVal Value As ConnectionArgs)
+                mConnectionArgs = Value
+            End Set
+        End Property
+
+        Public ReadOnly Property Attachments() As ArrayList
+            Get
+                Return mAttachments
+            End Get
+        End Property
 
         Public Sub Send()
-            If ConnectionArgs Is Nothing Then Throw New InvalidOperationException("ConnectionArgs is not set.")
-            Using msg As New System.Net.Mail.MailMessage
-                msg.From = New System.Net.Mail.MailAddress(FromAddress, FromName, Utf8)
-                msg.To.Add(New System.Net.Mail.MailAddress(ToAddress, ToName, Utf8))
-                msg.Subject = Subject
-                msg.SubjectEncoding = Utf8
-                msg.Body = Body
-                msg.BodyEncoding = Utf8
-                msg.IsBodyHtml = (BodyFormat = BodyFormat.HTML)
-                For Each path As String In Attachments
-                    msg.Attachments.Add(New System.Net.Mail.Attachment(path))
+            If mConnectionArgs Is Nothing Then Throw New InvalidOperationException("ConnectionArgs is not set.")
+            Using msgMail As New System.Net.Mail.MailMessage
+                msgMail.From = New System.Net.Mail.MailAddress(mStrFromAddress, mStrFromName, Utf8)
+                msgMail.To.Add(New System.Net.Mail.MailAddress(mStrToAddress, mStrToName, Utf8))
+                msgMail.Subject = mStrSubject
+                msgMail.SubjectEncoding = Utf8
+                msgMail.Body = mStrBody
+                msgMail.BodyEncoding = Utf8
+                msgMail.IsBodyHtml = (mBodyFormat = Mail.BodyFormat.HTML)
+                For Each strPath As String In mAttachments
+                    msgMail.Attachments.Add(New System.Net.Mail.Attachment(strPath))
                 Next
 
-                Using client As New System.Net.Mail.SmtpClient(ConnectionArgs.Host, ConnectionArgs.Port)
-                    client.DeliveryMethod = System.Net.Mail.SmtpDeliveryMethod.Network
-                    If ConnectionArgs.User <> "" Then
-                        client.Credentials = New System.Net.NetworkCredential(ConnectionArgs.User, ConnectionArgs.Password)
+                Using objSmtp As New System.Net.Mail.SmtpClient(mConnectionArgs.Host, mConnectionArgs.Port)
+                    objSmtp.DeliveryMethod = System.Net.Mail.SmtpDeliveryMethod.Network
+                    If mConnectionArgs.User <> "" Then
+                        objSmtp.Credentials = New System.Net.NetworkCredential(mConnectionArgs.User, mConnectionArgs.Password)
                         ' The submission port (587) expects STARTTLS before the log-in.
-                        client.EnableSsl = (ConnectionArgs.Port = 587)
+                        objSmtp.EnableSsl = (mConnectionArgs.Port = 587)
                     End If
-                    client.Send(msg)
+                    objSmtp.Send(msgMail)
                 End Using
             End Using
         End Sub

@@ -25,15 +25,15 @@ Public Class Form1
 
         Me.caller = caller & ""
         Me.Text = "圖片合成 - " & caller
-        Dim last() As Object = lastStamp(Me.caller)
-        If Not last Is Nothing Then
+        Dim objLast() As Object = lastStamp(Me.caller)
+        If Not objLast Is Nothing Then
             Try
-                OpenStamp(last(0))
-                numSize.Value = last(1)
-                numAlpha.Value = last(2)
-                chkWhite.Checked = last(3)
-                numX.Tag = last(4)
-                numY.Tag = last(5)
+                OpenStamp(objLast(0))
+                numSize.Value = objLast(1)
+                numAlpha.Value = objLast(2)
+                chkWhite.Checked = objLast(3)
+                numX.Tag = objLast(4)
+                numY.Tag = objLast(5)
             Catch
                 ' The stamp file is gone or unreadable: start without one.
             End Try
@@ -49,9 +49,9 @@ Public Class Form1
 
     Private Shared Function LoadImage(ByVal path As String) As Bitmap
         ' Copied into a new Bitmap so the file is not held open.
-        Using fs As New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.Read)
-            Using img As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
-                Return New Bitmap(img)
+        Using fsImage As New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.Read)
+            Using imgFile As System.Drawing.Image = System.Drawing.Image.FromStream(fsImage)
+                Return New Bitmap(imgFile)
             End Using
         End Using
     End Function
@@ -83,14 +83,14 @@ Public Class Form1
     ' A copy of the stamp whose near-white pixels are see-through.
     Private Shared Function WhiteToClear(ByVal src As Bitmap) As Bitmap
         Dim bmp As New Bitmap(src)
-        Dim data As BitmapData = bmp.LockBits(New Rectangle(0, 0, bmp.Width, bmp.Height), ImageLockMode.ReadWrite, PixelFormat.Format32bppArgb)
-        Dim px(data.Stride * bmp.Height - 1) As Byte
-        Runtime.InteropServices.Marshal.Copy(data.Scan0, px, 0, px.Length)
-        For i As Integer = 0 To px.Length - 4 Step 4
-            If px(i) >= 220 AndAlso px(i + 1) >= 220 AndAlso px(i + 2) >= 220 Then px(i + 3) = 0
+        Dim bmpData As BitmapData = bmp.LockBits(New Rectangle(0, 0, bmp.Width, bmp.Height), ImageLockMode.ReadWrite, PixelFormat.Format32bppArgb)
+        Dim bytPixels(bmpData.Stride * bmp.Height - 1) As Byte
+        Runtime.InteropServices.Marshal.Copy(bmpData.Scan0, bytPixels, 0, bytPixels.Length)
+        For intLoop As Integer = 0 To bytPixels.Length - 4 Step 4
+            If bytPixels(intLoop) >= 220 AndAlso bytPixels(intLoop + 1) >= 220 AndAlso bytPixels(intLoop + 2) >= 220 Then bytPixels(intLoop + 3) = 0
         Next
-        Runtime.InteropServices.Marshal.Copy(px, 0, data.Scan0, px.Length)
-        bmp.UnlockBits(data)
+        Runtime.InteropServices.Marshal.Copy(bytPixels, 0, bmpData.Scan0, bytPixels.Length)
+        bmp.UnlockBits(bmpData)
         Return bmp
     End Function
 
@@ -101,20 +101,20 @@ Public Class Form1
 
     Private Function Compose() As Bitmap
         Dim bmp As New Bitmap(baseImage.Width, baseImage.Height)
-        Using g As Graphics = Graphics.FromImage(bmp)
-            g.DrawImage(baseImage, 0, 0, baseImage.Width, baseImage.Height)
+        Using grp As Graphics = Graphics.FromImage(bmp)
+            grp.DrawImage(baseImage, 0, 0, baseImage.Width, baseImage.Height)
             If Not stampImage Is Nothing Then
-                Dim stamp As Bitmap = stampImage
+                Dim bmpStamp As Bitmap = stampImage
                 If chkWhite.Checked Then
                     If keyedStamp Is Nothing Then keyedStamp = WhiteToClear(stampImage)
-                    stamp = keyedStamp
+                    bmpStamp = keyedStamp
                 End If
-                Dim cm As New ColorMatrix
-                cm.Matrix33 = numAlpha.Value / 100
-                Using ia As New ImageAttributes
-                    ia.SetColorMatrix(cm)
-                    g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-                    g.DrawImage(stamp, StampRect, 0, 0, stamp.Width, stamp.Height, GraphicsUnit.Pixel, ia)
+                Dim cmAlpha As New ColorMatrix
+                cmAlpha.Matrix33 = numAlpha.Value / 100
+                Using iaAlpha As New ImageAttributes
+                    iaAlpha.SetColorMatrix(cmAlpha)
+                    grp.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+                    grp.DrawImage(bmpStamp, StampRect, 0, 0, bmpStamp.Width, bmpStamp.Height, GraphicsUnit.Pixel, iaAlpha)
                 End Using
             End If
         End Using
@@ -123,14 +123,14 @@ Public Class Form1
 
     Private Sub ShowPreview()
         If baseImage Is Nothing Then Exit Sub
-        Dim old As System.Drawing.Image = PictureBox1.Image
+        Dim imgOld As System.Drawing.Image = PictureBox1.Image
         PictureBox1.Image = Compose()
-        If Not old Is Nothing Then old.Dispose()
+        If Not imgOld Is Nothing Then imgOld.Dispose()
     End Sub
 
-    Private Sub MoveStamp(ByVal x As Integer, ByVal y As Integer)
-        numX.Value = Math.Max(numX.Minimum, Math.Min(numX.Maximum, x))
-        numY.Value = Math.Max(numY.Minimum, Math.Min(numY.Maximum, y))
+    Private Sub MoveStamp(ByVal intX As Integer, ByVal intY As Integer)
+        numX.Value = Math.Max(numX.Minimum, Math.Min(numX.Maximum, intX))
+        numY.Value = Math.Max(numY.Minimum, Math.Min(numY.Maximum, intY))
     End Sub
 
     Private Sub butOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOpen.Click
@@ -158,13 +158,13 @@ Public Class Form1
 
     Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PictureBox1.MouseDown
         If stampImage Is Nothing OrElse e.Button <> MouseButtons.Left Then Exit Sub
-        Dim r As Rectangle = StampRect()
+        Dim rectStamp As Rectangle = StampRect()
         ' A press outside the stamp first centres it there.
-        If Not r.Contains(e.Location) Then
-            MoveStamp(e.X - r.Width \ 2, e.Y - r.Height \ 2)
-            r = StampRect()
+        If Not rectStamp.Contains(e.Location) Then
+            MoveStamp(e.X - rectStamp.Width \ 2, e.Y - rectStamp.Height \ 2)
+            rectStamp = StampRect()
         End If
-        dragOffset = New Point(e.X - r.X, e.Y - r.Y)
+        dragOffset = New Point(e.X - rectStamp.X, e.Y - rectStamp.Y)
         dragging = True
     End Sub
 

@@ -6,9 +6,11 @@
 Public Class frmSelectData
     Inherits Form
 
-    Private WithEvents grdData As New DataGridView
-    Private WithEvents bnOK As New Button
-    Private bnCancel As New Button
+    Friend WithEvents grdData As DataGridView
+    Friend WithEvents pnlButtons As Panel
+    Friend WithEvents bnOK As Button
+    Friend WithEvents bnCancel As Button
+
     Private mKey As String
     Private mIDColumn As String = ""
     Private mNameColumn As String = ""
@@ -20,53 +22,78 @@ Public Class frmSelectData
     ''' SiteName or QBF220Notes, or a SelectData key itself.</summary>
     Public Sub New(ByVal left As Integer, ByVal top As Integer, ByVal kind As String)
         MyBase.New()
+        InitializeComponent()
         mKey = SelectKey(kind)
-        Me.Text = "資料選擇"
+        Dim rectArea As Rectangle = Screen.GetWorkingArea(New Point(left, top))
+        Me.Location = New Point(Math.Max(rectArea.Left, Math.Min(left, rectArea.Right - Me.Width)), Math.Max(rectArea.Top, Math.Min(top, rectArea.Bottom - Me.Height)))
+    End Sub
+
+    Private Sub InitializeComponent()
+        Me.grdData = New DataGridView
+        Me.pnlButtons = New Panel
+        Me.bnOK = New Button
+        Me.bnCancel = New Button
+        CType(Me.grdData, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnlButtons.SuspendLayout()
+        Me.SuspendLayout()
+        Me.grdData.AllowUserToAddRows = False
+        Me.grdData.AllowUserToDeleteRows = False
+        Me.grdData.Dock = DockStyle.Fill
+        Me.grdData.MultiSelect = False
+        Me.grdData.Name = "grdData"
+        Me.grdData.ReadOnly = True
+        Me.grdData.RowHeadersVisible = False
+        Me.grdData.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        Me.pnlButtons.Controls.Add(Me.bnOK)
+        Me.pnlButtons.Controls.Add(Me.bnCancel)
+        Me.pnlButtons.Dock = DockStyle.Bottom
+        Me.pnlButtons.Name = "pnlButtons"
+        Me.pnlButtons.Size = New Size(412, 36)
+        Me.bnOK.Anchor = AnchorStyles.Top Or AnchorStyles.Right
+        Me.bnOK.Location = New Point(236, 4)
+        Me.bnOK.Name = "bnOK"
+        Me.bnOK.Size = New Size(80, 28)
+        Me.bnOK.Text = "確定"
+        Me.bnCancel.Anchor = AnchorStyles.Top Or AnchorStyles.Right
+        Me.bnCancel.DialogResult = DialogResult.Cancel
+        Me.bnCancel.Location = New Point(324, 4)
+        Me.bnCancel.Name = "bnCancel"
+        Me.bnCancel.Size = New Size(80, 28)
+        Me.bnCancel.Text = "取消"
+        Me.CancelButton = Me.bnCancel
+        Me.Controls.Add(Me.grdData)
+        Me.Controls.Add(Me.pnlButtons)
         Me.FormBorderStyle = FormBorderStyle.SizableToolWindow
+        Me.Size = New Size(420, 280)
+        Me.Name = "frmSelectData"
         Me.ShowInTaskbar = False
         Me.StartPosition = FormStartPosition.Manual
-        Me.Size = New Size(420, 280)
-        Dim area As Rectangle = Screen.GetWorkingArea(New Point(left, top))
-        Me.Location = New Point(Math.Max(area.Left, Math.Min(left, area.Right - Me.Width)), Math.Max(area.Top, Math.Min(top, area.Bottom - Me.Height)))
-
-        grdData.Dock = DockStyle.Fill
-        grdData.ReadOnly = True
-        grdData.AllowUserToAddRows = False
-        grdData.AllowUserToDeleteRows = False
-        grdData.MultiSelect = False
-        grdData.RowHeadersVisible = False
-        grdData.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        Dim pnlButtons As New Panel
-        pnlButtons.Dock = DockStyle.Bottom
-        pnlButtons.Height = 36
-        bnOK.Text = "確定"
-        bnCancel.Text = "取消"
-        bnCancel.DialogResult = DialogResult.Cancel
-        bnOK.Size = New Size(80, 28)
-        bnCancel.Size = New Size(80, 28)
-        bnOK.Anchor = AnchorStyles.Top Or AnchorStyles.Right
-        bnCancel.Anchor = AnchorStyles.Top Or AnchorStyles.Right
-        bnOK.Location = New Point(pnlButtons.Width - 176, 4)
-        bnCancel.Location = New Point(pnlButtons.Width - 88, 4)
-        pnlButtons.Controls.Add(bnOK)
-        pnlButtons.Controls.Add(bnCancel)
-        Me.Controls.Add(grdData)
-        Me.Controls.Add(pnlButtons)
-        Me.CancelButton = bnCancel
+        Me.Text = "資料選擇"
+        CType(Me.grdData, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnlButtons.ResumeLayout(False)
+        Me.ResumeLayout(False)
     End Sub
 
     ' The SelectData key of a kind: Beg/End are dropped and a name asks for its code's list.
     Private Shared Function SelectKey(ByVal kind As String) As String
         If kind.StartsWith("Beg") OrElse kind.StartsWith("End") Then kind = kind.Substring(3)
         Select Case kind
-            Case "RankName" : Return "RankNo"
-            Case "CustomerName" : Return "CustomerID"
-            Case "SupplierName" : Return "SupplierID"
-            Case "SiteName" : Return "SiteNo"
-            Case "CategoryName" : Return "CategoryNo"
-            Case "BrandName" : Return "BrandNo"
-            Case "ItemName" : Return "ItemNo"
-            Case "RName", "RTel" : Return "rData"
+            Case "RankName"
+                Return "RankNo"
+            Case "CustomerName"
+                Return "CustomerID"
+            Case "SupplierName"
+                Return "SupplierID"
+            Case "SiteName"
+                Return "SiteNo"
+            Case "CategoryName"
+                Return "CategoryNo"
+            Case "BrandName"
+                Return "BrandNo"
+            Case "ItemName"
+                Return "ItemNo"
+            Case "RName", "RTel"
+                Return "rData"
         End Select
         Return kind
     End Function
@@ -105,41 +132,41 @@ Public Class frmSelectData
 
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
         MyBase.OnLoad(e)
-        Dim sel As New QBIDDAL.SelectData
-        If mKey = "OpenPurchase" Then sel.DataID = mOriDataID
-        Dim ds As DataSet = sel.CreateDataSet(mKey)
+        Dim objSelectData As New QBIDDAL.SelectData
+        If mKey = "OpenPurchase" Then objSelectData.DataID = mOriDataID
+        Dim ds As DataSet = objSelectData.CreateDataSet(mKey)
         If ds.Tables.Count > 0 Then ShowTable(ds.Tables(0))
     End Sub
 
-    Private Sub ShowTable(ByVal table As DataTable)
-        grdData.DataSource = table
-        If table.Columns.Count = 0 Then Exit Sub
+    Private Sub ShowTable(ByVal dt As DataTable)
+        grdData.DataSource = dt
+        If dt.Columns.Count = 0 Then Exit Sub
 
         ' The code is the key's own column (the lot for OpenPurchase, else the first); the name
         ' is the first other column called ...Name, else the column after the code.
-        mIDColumn = table.Columns(0).ColumnName
-        If mKey = "OpenPurchase" AndAlso table.Columns.Contains("LotNo") Then
+        mIDColumn = dt.Columns(0).ColumnName
+        If mKey = "OpenPurchase" AndAlso dt.Columns.Contains("LotNo") Then
             mIDColumn = "LotNo"
-        ElseIf table.Columns.Contains(mKey) Then
-            mIDColumn = table.Columns(mKey).ColumnName
+        ElseIf dt.Columns.Contains(mKey) Then
+            mIDColumn = dt.Columns(mKey).ColumnName
         End If
-        Dim idIndex As Integer = table.Columns(mIDColumn).Ordinal
+        Dim intID As Integer = dt.Columns(mIDColumn).Ordinal
         mNameColumn = mIDColumn
-        If idIndex + 1 < table.Columns.Count Then mNameColumn = table.Columns(idIndex + 1).ColumnName
-        For Each col As DataColumn In table.Columns
-            If col.Ordinal <> idIndex AndAlso col.ColumnName.EndsWith("Name") Then
-                mNameColumn = col.ColumnName
+        If intID + 1 < dt.Columns.Count Then mNameColumn = dt.Columns(intID + 1).ColumnName
+        For Each dc As DataColumn In dt.Columns
+            If dc.Ordinal <> intID AndAlso dc.ColumnName.EndsWith("Name") Then
+                mNameColumn = dc.ColumnName
                 Exit For
             End If
         Next
 
         ' Start on the row whose code or name is OriDataID.
-        Dim ori As String = mOriDataID.Trim
-        If ori = "" Then Exit Sub
-        For Each row As DataGridViewRow In grdData.Rows
-            Dim drv As DataRowView = CType(row.DataBoundItem, DataRowView)
-            If Convert.ToString(drv(mIDColumn)).Trim = ori OrElse Convert.ToString(drv(mNameColumn)).Trim = ori Then
-                grdData.CurrentCell = row.Cells(0)
+        Dim strOri As String = mOriDataID.Trim
+        If strOri = "" Then Exit Sub
+        For Each dgvRow As DataGridViewRow In grdData.Rows
+            Dim drv As DataRowView = CType(dgvRow.DataBoundItem, DataRowView)
+            If Convert.ToString(drv(mIDColumn)).Trim = strOri OrElse Convert.ToString(drv(mNameColumn)).Trim = strOri Then
+                grdData.CurrentCell = dgvRow.Cells(0)
                 Exit For
             End If
         Next

@@ -22,9 +22,9 @@ Public Class DataHelper
         Using conn As New SqlConnection(connString)
             PrepareCommand(conn, procName, cmd)
             conn.Open()
-            Dim count As Integer = cmd.ExecuteNonQuery()
+            Dim intCount As Integer = cmd.ExecuteNonQuery()
             cmd.Connection = Nothing
-            Return count
+            Return intCount
         End Using
     End Function
 

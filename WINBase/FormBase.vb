@@ -27,19 +27,19 @@ Public Class FormBase
     ' record picks the item. Mono lists the DataSet itself (one meaningless item). So each list
     ' control is pointed at that manager's own list with the plain column names, and the form's
     ' BindingContext is told that this list's manager is that same manager.
-    Private Sub WatchLists(ByVal c As Control)
-        If TypeOf c Is ListControl Then
-            Dim l As ListControl = CType(c, ListControl)
-            RemoveHandler l.DataSourceChanged, AddressOf ListSourceChanged
-            RemoveHandler l.DisplayMemberChanged, AddressOf ListSourceChanged
-            RemoveHandler l.ValueMemberChanged, AddressOf ListSourceChanged
-            AddHandler l.DataSourceChanged, AddressOf ListSourceChanged
-            AddHandler l.DisplayMemberChanged, AddressOf ListSourceChanged
-            AddHandler l.ValueMemberChanged, AddressOf ListSourceChanged
-            PointList(l)
+    Private Sub WatchLists(ByVal ctl As Control)
+        If TypeOf ctl Is ListControl Then
+            Dim lst As ListControl = CType(ctl, ListControl)
+            RemoveHandler lst.DataSourceChanged, AddressOf ListSourceChanged
+            RemoveHandler lst.DisplayMemberChanged, AddressOf ListSourceChanged
+            RemoveHandler lst.ValueMemberChanged, AddressOf ListSourceChanged
+            AddHandler lst.DataSourceChanged, AddressOf ListSourceChanged
+            AddHandler lst.DisplayMemberChanged, AddressOf ListSourceChanged
+            AddHandler lst.ValueMemberChanged, AddressOf ListSourceChanged
+            PointList(lst)
         Else
-            For Each child As Control In c.Controls
-                WatchLists(child)
+            For Each ctlChild As Control In ctl.Controls
+                WatchLists(ctlChild)
             Next
         End If
     End Sub
@@ -48,43 +48,43 @@ Public Class FormBase
         PointList(CType(sender, ListControl))
     End Sub
 
-    Private Sub PointList(ByVal l As ListControl)
-        If mPointing OrElse l.DataSource Is Nothing Then Exit Sub
-        Dim table As String
-        If TypeOf l.DataSource Is DataSet Then
-            Dim member As String = IIf(l.DisplayMember <> "", l.DisplayMember, l.ValueMember)
-            If member.IndexOf("."c) < 0 Then Exit Sub
-            table = member.Substring(0, member.IndexOf("."c))
-            If Not CType(l.DataSource, DataSet).Tables.Contains(table) Then Exit Sub
-        ElseIf TypeOf l.DataSource Is DataView Then
+    Private Sub PointList(ByVal lst As ListControl)
+        If mPointing OrElse lst.DataSource Is Nothing Then Exit Sub
+        Dim strTable As String
+        If TypeOf lst.DataSource Is DataSet Then
+            Dim strMember As String = IIf(lst.DisplayMember <> "", lst.DisplayMember, lst.ValueMember)
+            If strMember.IndexOf("."c) < 0 Then Exit Sub
+            strTable = strMember.Substring(0, strMember.IndexOf("."c))
+            If Not CType(lst.DataSource, DataSet).Tables.Contains(strTable) Then Exit Sub
+        ElseIf TypeOf lst.DataSource Is DataView Then
             ' Already pointed: a member the form sets afterwards still names the table.
-            table = CType(l.DataSource, DataView).Table.TableName
-            If Not l.DisplayMember.StartsWith(table & ".") AndAlso Not l.ValueMember.StartsWith(table & ".") Then Exit Sub
+            strTable = CType(lst.DataSource, DataView).Table.TableName
+            If Not lst.DisplayMember.StartsWith(strTable & ".") AndAlso Not lst.ValueMember.StartsWith(strTable & ".") Then Exit Sub
         Else
             Exit Sub
         End If
         mPointing = True
         Try
-            Dim source As Object = l.DataSource
-            If TypeOf source Is DataSet Then
-                Dim manager As CurrencyManager = CType(l.BindingContext(source, table), CurrencyManager)
-                ' BindingContext.Add is protected: it files a manager under a data source.
-                GetType(BindingContext).GetMethod("Add", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(l.BindingContext, New Object() {manager.List, manager})
-                source = manager.List
+            Dim objSource As Object = lst.DataSource
+            If TypeOf objSource Is DataSet Then
+                Dim cmTable As CurrencyManager = CType(lst.BindingContext(objSource, strTable), CurrencyManager)
+                ' BindingContext.Add (protected) files the manager under the list: without it picking a code in a screen's cboID does not move its record.
+                GetType(BindingContext).GetMethod("Add", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lst.BindingContext, New Object() {cmTable.List, cmTable})
+                objSource = cmTable.List
             End If
-            Dim display As String = ColumnOf(l.DisplayMember, table)
-            Dim value As String = ColumnOf(l.ValueMember, table)
-            l.DataSource = source
-            l.DisplayMember = display
-            l.ValueMember = value
+            Dim strDisplay As String = ColumnOf(lst.DisplayMember, strTable)
+            Dim strValue As String = ColumnOf(lst.ValueMember, strTable)
+            lst.DataSource = objSource
+            lst.DisplayMember = strDisplay
+            lst.ValueMember = strValue
         Finally
             mPointing = False
         End Try
     End Sub
 
-    Private Shared Function ColumnOf(ByVal member As String, ByVal table As String) As String
-        If member.StartsWith(table & ".") Then Return member.Substring(table.Length + 1)
-        Return member
+    Private Shared Function ColumnOf(ByVal strMember As String, ByVal strTable As String) As String
+        If strMember.StartsWith(strTable & ".") Then Return strMember.Substring(strTable.Length + 1)
+        Return strMember
     End Function
 
 End Class

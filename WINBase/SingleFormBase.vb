@@ -12,9 +12,11 @@ Public Class SingleFormBase
     Private sbMain As New StatusStrip
     Private lbStatus As New ToolStripStatusLabel
     Private tbQuery, tbAdd, tbModify, tbRemove, tbSave, tbCancel, tbPrint As ToolStripButton
-    Private tbFirst, tbPrevious, tbNext, tbLast, tbExcel, tbEMAIL, tbQueue, tbNextStep, tbExit As ToolStripButton
+    Private tbFirst, tbPrevious, tbNext, tbLast, tbExit As ToolStripButton
     ' The buttons InitButtonHide can hide, by their ButtonType flag.
-    Private mButtons As New Dictionary(Of ButtonType, ToolStripButton)
+    Private mButtons As New Hashtable
+    ' The action of each button that has one, by button.
+    Private mActions As New Hashtable
 
     Private mMode As FormActionMode = FormActionMode.Browse
     Private mDS As DataSet
@@ -24,7 +26,7 @@ Public Class SingleFormBase
     Private WithEvents mBM As BindingManagerBase
     Private mRunKeydown As Boolean = True
     ' Each text box SetControlEnabled has met, with whether the designer made it read-only.
-    Private mTextBoxes As New Dictionary(Of Control, Boolean)
+    Private mTextBoxes As New Hashtable
 
     Public Sub New()
         MyBase.New()
@@ -43,12 +45,12 @@ Public Class SingleFormBase
         tbMain.Items.Add(New ToolStripSeparator)
         tbExit = AddButton("tbExit", "離開", Keys.None, 0, AddressOf DoExit)
         tbMain.Items.Add(New ToolStripSeparator)
-        ' Last, as they go first into the overflow of a narrow form. Mail, queue and next step have
-        ' no function in this program: they are shown disabled, and can be hidden.
-        tbExcel = AddButton("tbExcel", "Excel", Keys.None, ButtonType.XLS, AddressOf DoExcel)
-        tbEMAIL = AddButton("tbEMAIL", "郵件", Keys.None, ButtonType.EMAIL, Nothing)
-        tbQueue = AddButton("tbQueue", "佇列", Keys.None, ButtonType.Queue, Nothing)
-        tbNextStep = AddButton("tbNextStep", "下一步", Keys.None, ButtonType.cmdNext, Nothing)
+        ' Last, as they go first into the overflow of a narrow form. Excel, mail, queue and next
+        ' step have no function in this program: they are shown disabled, and can be hidden.
+        AddButton("tbExcel", "Excel", Keys.None, ButtonType.XLS, Nothing)
+        AddButton("tbEMAIL", "郵件", Keys.None, ButtonType.EMAIL, Nothing)
+        AddButton("tbQueue", "佇列", Keys.None, ButtonType.Queue, Nothing)
+        AddButton("tbNextStep", "下一步", Keys.None, ButtonType.cmdNext, Nothing)
         tbMain.Name = "tbMain"
         tbMain.GripStyle = ToolStripGripStyle.Hidden
         sbMain.Items.Add(lbStatus)
@@ -60,20 +62,27 @@ Public Class SingleFormBase
     End Sub
 
     Private Function AddButton(ByVal name As String, ByVal text As String, ByVal key As Keys, ByVal type As ButtonType, ByVal action As EventHandler) As ToolStripButton
-        Dim b As New ToolStripButton(text)
-        b.Name = name
-        b.Tag = key
-        If key <> Keys.None Then b.ToolTipText = text & " (" & key.ToString() & ")"
+        Dim tbButton As New ToolStripButton(text)
+        tbButton.Name = name
+        tbButton.Tag = key
+        If key <> Keys.None Then tbButton.ToolTipText = text & " (" & key.ToString() & ")"
         If action Is Nothing Then
-            b.Enabled = False
-            b.ToolTipText = "此版本未提供此功能"
+            tbButton.Enabled = False
+            tbButton.ToolTipText = "此版本未提供此功能"
         Else
-            AddHandler b.Click, Sub(sender As Object, e As EventArgs) If b.Enabled AndAlso b.Available Then action(sender, e)
+            mActions(tbButton) = action
+            AddHandler tbButton.Click, AddressOf tbButton_Click
         End If
-        tbMain.Items.Add(b)
-        If type <> 0 Then mButtons(type) = b
-        Return b
+        tbMain.Items.Add(tbButton)
+        If type <> 0 Then mButtons(type) = tbButton
+        Return tbButton
     End Function
+
+    ' A button runs its action only while it is enabled and shown.
+    Private Sub tbButton_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim tbButton As ToolStripButton = CType(sender, ToolStripButton)
+        If tbButton.Enabled AndAlso tbButton.Available Then CType(mActions(tbButton), EventHandler).Invoke(sender, e)
+    End Sub
 
 #Region " Mode "
 
@@ -104,42 +113,43 @@ Public Class SingleFormBase
     End Function
 
     Private Sub RefreshToolbar()
-        Dim browse As Boolean = (mMode = FormActionMode.Browse)
-        Dim count As Integer = 0
-        If Not mBM Is Nothing Then count = mBM.Count
-        tbQuery.Enabled = browse
-        tbAdd.Enabled = browse AndAlso Not mDAL Is Nothing
-        tbModify.Enabled = browse AndAlso Not mDAL Is Nothing AndAlso count > 0
+        Dim blnBrowse As Boolean = (mMode = FormActionMode.Browse)
+        Dim intCount As Integer = 0
+        If Not mBM Is Nothing Then intCount = mBM.Count
+        tbQuery.Enabled = blnBrowse
+        tbAdd.Enabled = blnBrowse AndAlso Not mDAL Is Nothing
+        tbModify.Enabled = blnBrowse AndAlso Not mDAL Is Nothing AndAlso intCount > 0
         tbRemove.Enabled = tbModify.Enabled
         tbSave.Enabled = IsEditing()
         tbCancel.Enabled = IsEditing()
-        tbPrint.Enabled = browse
-        tbFirst.Enabled = browse AndAlso count > 0
+        tbPrint.Enabled = blnBrowse
+        tbFirst.Enabled = blnBrowse AndAlso intCount > 0
         tbPrevious.Enabled = tbFirst.Enabled
         tbNext.Enabled = tbFirst.Enabled
         tbLast.Enabled = tbFirst.Enabled
-        tbExcel.Enabled = browse AndAlso Not mDS Is Nothing
-        Dim names() As String = {"瀏覽", "查詢", "新增", "修改", "刪除"}
-        lbStatus.Text = names(mMode)
-        If count > 0 Then lbStatus.Text &= "　第 " & (mBM.Position + 1) & " / " & count & " 筆"
+        Dim strModes() As String = {"瀏覽", "查詢", "新增", "修改", "刪除"}
+        lbStatus.Text = strModes(mMode)
+        If intCount > 0 Then lbStatus.Text &= "　第 " & (mBM.Position + 1) & " / " & intCount & " 筆"
     End Sub
 
     Private Sub mBM_PositionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles mBM.PositionChanged
         RefreshToolbar()
     End Sub
 
+    Private Delegate Sub ButtonHideHandler(ByVal buttons As ButtonType)
+
     ''' <summary>Hides toolbar buttons; callable from another thread.</summary>
     Protected Sub InitButtonHide(ByVal buttons As ButtonType)
         If Me.InvokeRequired Then
             Try
-                Me.BeginInvoke(New Action(Of ButtonType)(AddressOf InitButtonHide), buttons)
+                Me.BeginInvoke(New ButtonHideHandler(AddressOf InitButtonHide), buttons)
             Catch ex As InvalidOperationException
                 ' The form has closed meanwhile.
             End Try
             Exit Sub
         End If
-        For Each pair As KeyValuePair(Of ButtonType, ToolStripButton) In mButtons
-            If (buttons And pair.Key) <> 0 Then pair.Value.Visible = False
+        For Each entry As DictionaryEntry In mButtons
+            If (buttons And CType(entry.Key, ButtonType)) <> 0 Then CType(entry.Value, ToolStripButton).Visible = False
         Next
     End Sub
 
@@ -148,9 +158,9 @@ Public Class SingleFormBase
     ''' rows when it is False.</summary>
     Public ReadOnly Property AddButtonEnabled() As Boolean
         Get
-            Dim h As New QbossHelper.Helper
-            Dim state As Integer = h.CheckMachine(h.GetCheckMachineParam())
-            Return state = 1 OrElse state = 2
+            Dim objHelper As New QbossHelper.Helper
+            Dim intState As Integer = objHelper.CheckMachine(objHelper.GetCheckMachineParam())
+            Return intState = 1 OrElse intState = 2
         End Get
     End Property
 
@@ -166,10 +176,10 @@ Public Class SingleFormBase
 
     Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
         If mRunKeydown Then
-            For Each item As ToolStripItem In tbMain.Items
-                If TypeOf item.Tag Is Keys AndAlso CType(item.Tag, Keys) = e.KeyData AndAlso e.KeyData <> Keys.None Then
-                    If item.Available AndAlso item.Enabled Then
-                        item.PerformClick()
+            For Each tbItem As ToolStripItem In tbMain.Items
+                If TypeOf tbItem.Tag Is Keys AndAlso CType(tbItem.Tag, Keys) = e.KeyData AndAlso e.KeyData <> Keys.None Then
+                    If tbItem.Available AndAlso tbItem.Enabled Then
+                        tbItem.PerformClick()
                         e.Handled = True
                     End If
                 End If
@@ -197,14 +207,14 @@ Public Class SingleFormBase
         mDAL = dal
         mBM = Me.BindingContext(ds, masterTable)
         KeepGridColumns(Me)
-        For Each b As Binding In mBM.Bindings
-            RemoveHandler b.Control.TextChanged, AddressOf BoundTextChanged
-            RemoveHandler b.Control.KeyDown, AddressOf BoundKeyDown
-            RemoveHandler b.Control.KeyUp, AddressOf BoundKeyUp
-            If b.PropertyName = "Text" Then
-                AddHandler b.Control.TextChanged, AddressOf BoundTextChanged
-                AddHandler b.Control.KeyDown, AddressOf BoundKeyDown
-                AddHandler b.Control.KeyUp, AddressOf BoundKeyUp
+        For Each objBinding As Binding In mBM.Bindings
+            RemoveHandler objBinding.Control.TextChanged, AddressOf BoundTextChanged
+            RemoveHandler objBinding.Control.KeyDown, AddressOf BoundKeyDown
+            RemoveHandler objBinding.Control.KeyUp, AddressOf BoundKeyUp
+            If objBinding.PropertyName = "Text" Then
+                AddHandler objBinding.Control.TextChanged, AddressOf BoundTextChanged
+                AddHandler objBinding.Control.KeyDown, AddressOf BoundKeyDown
+                AddHandler objBinding.Control.KeyUp, AddressOf BoundKeyUp
             End If
         Next
         RefreshToolbar()
@@ -213,22 +223,24 @@ Public Class SingleFormBase
     ' Mono's DataGrid empties the designer's table style when the form gives it a new DataSet (each
     ' query does), and then shows rows without columns. The columns met on the first load are
     ' put back.
-    Private mGridColumns As New Dictionary(Of DataGridTableStyle, DataGridColumnStyle())
+    Private mGridColumns As New Hashtable
 
     Private Sub KeepGridColumns(ByVal parent As Control)
-        For Each c As Control In parent.Controls
-            If TypeOf c Is DataGrid Then
-                Dim grid As DataGrid = CType(c, DataGrid)
-                For Each style As DataGridTableStyle In grid.TableStyles
-                    If Not mGridColumns.ContainsKey(style) Then
-                        mGridColumns(style) = style.GridColumnStyles.Cast(Of DataGridColumnStyle)().ToArray()
-                    ElseIf style.GridColumnStyles.Count = 0 AndAlso mGridColumns(style).Length > 0 Then
-                        style.GridColumnStyles.AddRange(mGridColumns(style))
-                        grid.SetDataBinding(grid.DataSource, grid.DataMember)
+        For Each ctl As Control In parent.Controls
+            If TypeOf ctl Is DataGrid Then
+                Dim grd As DataGrid = CType(ctl, DataGrid)
+                For Each dgStyle As DataGridTableStyle In grd.TableStyles
+                    If Not mGridColumns.ContainsKey(dgStyle) Then
+                        Dim arrColumns(dgStyle.GridColumnStyles.Count - 1) As DataGridColumnStyle
+                        dgStyle.GridColumnStyles.CopyTo(arrColumns, 0)
+                        mGridColumns(dgStyle) = arrColumns
+                    ElseIf dgStyle.GridColumnStyles.Count = 0 AndAlso CType(mGridColumns(dgStyle), DataGridColumnStyle()).Length > 0 Then
+                        dgStyle.GridColumnStyles.AddRange(CType(mGridColumns(dgStyle), DataGridColumnStyle()))
+                        grd.SetDataBinding(grd.DataSource, grd.DataMember)
                     End If
                 Next
             Else
-                KeepGridColumns(c)
+                KeepGridColumns(ctl)
             End If
         Next
     End Sub
@@ -250,25 +262,29 @@ Public Class SingleFormBase
     End Sub
 
     ' What has been typed into boxes and not yet taken into the row, by box.
-    Private mTyped As New Dictionary(Of Control, String)
+    Private mTyped As New Hashtable
 
     Private Sub BoundTextChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Dim c As Control = CType(sender, Control)
-        Dim b As Binding = c.DataBindings("Text")
-        If sender Is mKeyDown Then mTyped(c) = c.Text Else mTyped.Remove(c)
-        If sender Is mKeyDown OrElse Not IsEditing() OrElse b Is Nothing OrElse Not b.BindingManagerBase Is mBM OrElse mBM.Position < 0 Then Exit Sub
-        If c.Text = Convert.ToString(CType(mBM.Current, DataRowView)(b.BindingMemberInfo.BindingField)) Then Exit Sub
-        Dim typed As New List(Of KeyValuePair(Of Control, String))(mTyped)
+        Dim ctl As Control = CType(sender, Control)
+        Dim objBinding As Binding = ctl.DataBindings("Text")
+        If sender Is mKeyDown Then
+            mTyped(ctl) = ctl.Text
+        Else
+            mTyped.Remove(ctl)
+        End If
+        If sender Is mKeyDown OrElse Not IsEditing() OrElse objBinding Is Nothing OrElse Not objBinding.BindingManagerBase Is mBM OrElse mBM.Position < 0 Then Exit Sub
+        If ctl.Text = Convert.ToString(CType(mBM.Current, DataRowView)(objBinding.BindingMemberInfo.BindingField)) Then Exit Sub
+        Dim htTyped As Hashtable = CType(mTyped.Clone(), Hashtable)
         Try
-            b.WriteValue()
+            objBinding.WriteValue()
         Catch ex As Exception
         End Try
         ' The row's change has put its values back into the other boxes: what was typed there goes
         ' in too, as .NET's EndCurrentEdit takes every changed box (frmQBF260's date, typed, then
         ' numbered by the number box's check, would else be saved as the old date).
-        For Each t As KeyValuePair(Of Control, String) In typed
-            t.Key.Text = t.Value
-            BoundTextChanged(t.Key, EventArgs.Empty)
+        For Each entry As DictionaryEntry In htTyped
+            CType(entry.Key, Control).Text = CStr(entry.Value)
+            BoundTextChanged(entry.Key, EventArgs.Empty)
         Next
     End Sub
 
@@ -289,79 +305,102 @@ Public Class SingleFormBase
     Private mPrepared As DataSet
 
     Private Sub WatchBindings(ByVal parent As Control)
-        For Each c As Control In parent.Controls
-            AddHandler c.DataBindings.CollectionChanged, AddressOf BindingAdded
-            WatchBindings(c)
+        For Each ctl As Control In parent.Controls
+            AddHandler ctl.DataBindings.CollectionChanged, AddressOf BindingAdded
+            WatchBindings(ctl)
         Next
     End Sub
 
     Private Sub BindingAdded(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
-        Dim b As Binding = TryCast(e.Element, Binding)
+        If Not TypeOf e.Element Is Binding Then Exit Sub
+        Dim objBinding As Binding = CType(e.Element, Binding)
         ' .NET takes a bound control's value into the row only when it has changed; Mono takes it
         ' whenever the control is validated, and a date picker that the row's new date has not
         ' reached (frmQBF260's, when Save validates every field) would put the old date back. The
         ' forms copy a picked date into the date box, which takes it into the row.
-        If TypeOf b Is Binding AndAlso TypeOf b.Control Is DateTimePicker AndAlso OnMono Then b.DataSourceUpdateMode = DataSourceUpdateMode.Never
-        If b Is Nothing OrElse Not TypeOf b.DataSource Is DataSet OrElse b.DataSource Is mPrepared Then Exit Sub
-        mPrepared = CType(b.DataSource, DataSet)
+        If TypeOf objBinding.Control Is DateTimePicker AndAlso OnMono Then objBinding.DataSourceUpdateMode = DataSourceUpdateMode.Never
+        If Not TypeOf objBinding.DataSource Is DataSet OrElse objBinding.DataSource Is mPrepared Then Exit Sub
+        mPrepared = CType(objBinding.DataSource, DataSet)
         For Each rel As DataRelation In mPrepared.Relations
-            Dim member As String = rel.ParentTable.TableName & "." & rel.RelationName
-            Dim passing As DataRow = Nothing
+            Dim drPassing As DataRow = Nothing
             If rel.ParentTable.Rows.Count = 0 Then
-                passing = rel.ParentTable.NewRow()
-                rel.ParentTable.Rows.Add(passing)
+                drPassing = rel.ParentTable.NewRow()
+                rel.ParentTable.Rows.Add(drPassing)
             End If
-            Dim detail As BindingManagerBase = Me.BindingContext(mPrepared, member)
-            Dim t As Type = detail.GetType()
-            Dim master As Object = GetMember(t, "parent", detail)
-            Dim prop As ComponentModel.PropertyDescriptor = TryCast(GetMember(t, "prop_desc", detail), ComponentModel.PropertyDescriptor)
-            Dim moved As Reflection.MethodInfo = t.GetMethod("parent_PositionChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Dim setSource As Reflection.MethodInfo = GetType(CurrencyManager).GetMethod("SetDataSource", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            If TypeOf master Is BindingManagerBase AndAlso Not prop Is Nothing AndAlso Not moved Is Nothing AndAlso Not setSource Is Nothing Then
-                Dim m As BindingManagerBase = CType(master, BindingManagerBase)
-                RemoveHandler m.PositionChanged, CType([Delegate].CreateDelegate(GetType(EventHandler), detail, moved), EventHandler)
-                Dim follow As Action = Sub() If m.Position >= 0 AndAlso m.Position < m.Count Then setSource.Invoke(detail, New Object() {prop.GetValue(m.Current)})
-                AddHandler m.PositionChanged, Sub(s As Object, a As EventArgs) follow()
-                ' Its lines are also those of the key the current master row takes (a new bill or
-                ' purchase gets its number after Add has made it current): new lines take that key.
-                Dim relation As DataRelation = rel
-                AddHandler rel.ParentTable.ColumnChanged, Sub(s As Object, a As DataColumnChangeEventArgs)
-                                                              If Array.IndexOf(relation.ParentColumns, a.Column) >= 0 AndAlso m.Position >= 0 AndAlso m.Position < m.Count AndAlso CType(m.Current, DataRowView).Row Is a.Row Then follow()
-                                                          End Sub
+            Dim bmDetail As BindingManagerBase = Me.BindingContext(mPrepared, rel.ParentTable.TableName & "." & rel.RelationName)
+            ' Mono's private members: without them adding then cancelling, or deleting, the only bill, purchase, return or listing throws, and a new purchase loses its first line.
+            Dim typDetail As Type = bmDetail.GetType()
+            Dim fiMaster As Reflection.FieldInfo = typDetail.GetField("parent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim fiKey As Reflection.FieldInfo = typDetail.GetField("prop_desc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim miMoved As Reflection.MethodInfo = typDetail.GetMethod("parent_PositionChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim miSetSource As Reflection.MethodInfo = GetType(CurrencyManager).GetMethod("SetDataSource", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If Not fiMaster Is Nothing AndAlso Not fiKey Is Nothing AndAlso Not miMoved Is Nothing AndAlso Not miSetSource Is Nothing Then
+                Dim bmMaster As BindingManagerBase = CType(fiMaster.GetValue(bmDetail), BindingManagerBase)
+                RemoveHandler bmMaster.PositionChanged, CType([Delegate].CreateDelegate(GetType(EventHandler), bmDetail, miMoved), EventHandler)
+                Dim objFollower As New DetailFollower(bmMaster, bmDetail, CType(fiKey.GetValue(bmDetail), ComponentModel.PropertyDescriptor), miSetSource, rel)
+                AddHandler bmMaster.PositionChanged, AddressOf objFollower.Master_PositionChanged
+                AddHandler rel.ParentTable.ColumnChanged, AddressOf objFollower.Parent_ColumnChanged
             End If
-            If Not passing Is Nothing Then rel.ParentTable.Rows.Remove(passing)
+            If Not drPassing Is Nothing Then rel.ParentTable.Rows.Remove(drPassing)
         Next
     End Sub
 
-    Private Shared Function GetMember(ByVal t As Type, ByVal name As String, ByVal target As Object) As Object
-        Dim f As Reflection.FieldInfo = t.GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        If f Is Nothing Then Return Nothing
-        Return f.GetValue(target)
-    End Function
+    ' Moves a detail manager onto the lines of its master's current row, in place of Mono's own
+    ' handler, and never onto no row.
+    Private Class DetailFollower
+        Private mMaster As BindingManagerBase
+        Private mDetail As BindingManagerBase
+        Private mKey As ComponentModel.PropertyDescriptor
+        Private mSetSource As Reflection.MethodInfo
+        Private mRelation As DataRelation
+
+        Public Sub New(ByVal bmMaster As BindingManagerBase, ByVal bmDetail As BindingManagerBase, ByVal pdKey As ComponentModel.PropertyDescriptor, ByVal miSetSource As Reflection.MethodInfo, ByVal rel As DataRelation)
+            mMaster = bmMaster
+            mDetail = bmDetail
+            mKey = pdKey
+            mSetSource = miSetSource
+            mRelation = rel
+        End Sub
+
+        Private Function HasCurrent() As Boolean
+            Return mMaster.Position >= 0 AndAlso mMaster.Position < mMaster.Count
+        End Function
+
+        Public Sub Master_PositionChanged(ByVal sender As Object, ByVal e As EventArgs)
+            If HasCurrent() Then mSetSource.Invoke(mDetail, New Object() {mKey.GetValue(mMaster.Current)})
+        End Sub
+
+        ' The lines are also those of the key the current master row takes (a new bill or
+        ' purchase gets its number after Add has made it current): new lines take that key.
+        Public Sub Parent_ColumnChanged(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
+            If Array.IndexOf(mRelation.ParentColumns, e.Column) < 0 OrElse Not HasCurrent() Then Exit Sub
+            If CType(mMaster.Current, DataRowView).Row Is e.Row Then Master_PositionChanged(sender, EventArgs.Empty)
+        End Sub
+    End Class
 
     ' Writes the DataSet's pending changes through the IDAL; on failure shows why and keeps them.
     Private Function UpdateDataBase(ByVal mode As FormActionMode) As Boolean
-        Dim ok As Boolean
-        Dim msg As String
+        Dim blnOK As Boolean
+        Dim strMessage As String
         Try
             Select Case mode
                 Case FormActionMode.Add
-                    ok = mDAL.AddData(mDS)
+                    blnOK = mDAL.AddData(mDS)
                 Case FormActionMode.Modify
-                    ok = mDAL.ModifyData(mDS)
+                    blnOK = mDAL.ModifyData(mDS)
                 Case Else
-                    ok = mDAL.DeleteData(mDS)
+                    blnOK = mDAL.DeleteData(mDS)
             End Select
-            msg = mDAL.ErrorMessage
+            strMessage = mDAL.ErrorMessage
         Catch ex As Exception
-            msg = ex.Message
+            strMessage = ex.Message
         End Try
-        If ok Then
+        If blnOK Then
             mDS.AcceptChanges()
         Else
-            ShowErrorMessage(msg)
+            ShowErrorMessage(strMessage)
         End If
-        Return ok
+        Return blnOK
     End Function
 
 #End Region
@@ -380,12 +419,12 @@ Public Class SingleFormBase
         ' Load) and focuses the first control in tab order; Mono takes it, and the box so focused
         ' runs its checks when Add moves on (frmQBF240's bill number box then numbers the new bill
         ' from today). So the focus goes, unchecked, where .NET puts it.
-        Dim early As Control = Me.ActiveControl
-        If Not Me.DesignMode AndAlso Not early Is Nothing Then
-            Dim checks As Boolean = early.CausesValidation
-            early.CausesValidation = False
+        Dim ctlEarly As Control = Me.ActiveControl
+        If Not Me.DesignMode AndAlso Not ctlEarly Is Nothing Then
+            Dim blnChecks As Boolean = ctlEarly.CausesValidation
+            ctlEarly.CausesValidation = False
             Me.SelectNextControl(Nothing, True, True, True, False)
-            early.CausesValidation = checks
+            ctlEarly.CausesValidation = blnChecks
         End If
     End Sub
 
@@ -418,13 +457,13 @@ Public Class SingleFormBase
         CurrActionMode = FormActionMode.Delete
         Try
             If MessageBox.Show("確定要刪除此筆資料嗎？", "訊息", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
-                Dim row As DataRow = CType(mBM.Current, DataRowView).Row
-                For Each rel As DataRelation In row.Table.ChildRelations
-                    For Each child As DataRow In row.GetChildRows(rel)
-                        child.Delete()
+                Dim dr As DataRow = CType(mBM.Current, DataRowView).Row
+                For Each rel As DataRelation In dr.Table.ChildRelations
+                    For Each drChild As DataRow In dr.GetChildRows(rel)
+                        drChild.Delete()
                     Next
                 Next
-                row.Delete()
+                dr.Delete()
                 If Not UpdateDataBase(FormActionMode.Delete) Then mDS.RejectChanges()
             End If
         Finally
@@ -442,21 +481,21 @@ Public Class SingleFormBase
         Try
             ' Mono's EndCurrentEdit takes no values from the controls, so labels the form has set
             ' (frmQBF240's stage dates) are written here, as .NET's EndCurrentEdit would.
-            For Each b As Binding In mBM.Bindings
-                If TypeOf b.Control Is Label AndAlso b.Control.Text <> Convert.ToString(CType(mBM.Current, DataRowView)(b.BindingMemberInfo.BindingField)) Then b.WriteValue()
+            For Each objBinding As Binding In mBM.Bindings
+                If TypeOf objBinding.Control Is Label AndAlso objBinding.Control.Text <> Convert.ToString(CType(mBM.Current, DataRowView)(objBinding.BindingMemberInfo.BindingField)) Then objBinding.WriteValue()
             Next
             mBM.EndCurrentEdit()
             ' A required column left blank counts as empty: a box writes "" where nothing was typed.
-            Dim cur As DataRowView = CType(mBM.Current, DataRowView)
-            For Each col As DataColumn In cur.Row.Table.Columns
-                If Not col.AllowDBNull AndAlso Not col.AutoIncrement AndAlso Convert.ToString(cur(col.ColumnName)).Trim = "" Then Throw New NoNullAllowedException("Column '" & col.ColumnName & "' does not allow nulls.")
+            Dim drv As DataRowView = CType(mBM.Current, DataRowView)
+            For Each dc As DataColumn In drv.Row.Table.Columns
+                If Not dc.AllowDBNull AndAlso Not dc.AutoIncrement AndAlso Convert.ToString(drv(dc.ColumnName)).Trim = "" Then Throw New NoNullAllowedException("Column '" & dc.ColumnName & "' does not allow nulls.")
             Next
-            Dim detail As BindingManagerBase = DetailManager()
-            If Not detail Is Nothing Then detail.EndCurrentEdit()
+            Dim bmDetail As BindingManagerBase = DetailManager()
+            If Not bmDetail Is Nothing Then bmDetail.EndCurrentEdit()
         Catch ex As NoNullAllowedException
             ' The message names the column: Column 'RankName' does not allow nulls.
-            Dim parts() As String = ex.Message.Split("'"c)
-            ShowMessageNoNullAllowed(IIf(parts.Length >= 3, parts(1), ex.Message))
+            Dim strParts() As String = ex.Message.Split("'"c)
+            ShowMessageNoNullAllowed(IIf(strParts.Length >= 3, strParts(1), ex.Message))
             Exit Sub
         Catch ex As Exception
             ShowErrorMessage(ex.Message)
@@ -468,8 +507,8 @@ Public Class SingleFormBase
 
     Private Sub DoCancel(ByVal sender As Object, ByVal e As EventArgs)
         If mBM Is Nothing Then Exit Sub
-        Dim detail As BindingManagerBase = DetailManager()
-        If Not detail Is Nothing Then detail.CancelCurrentEdit()
+        Dim bmDetail As BindingManagerBase = DetailManager()
+        If Not bmDetail Is Nothing Then bmDetail.CancelCurrentEdit()
         mBM.CancelCurrentEdit()
         mDS.RejectChanges()
         If TypeOf mBM Is CurrencyManager Then CType(mBM, CurrencyManager).Refresh()
@@ -493,34 +532,6 @@ Public Class SingleFormBase
         End If
     End Sub
 
-    ''' <summary>Writes the master table to a CSV file, which Excel opens.</summary>
-    Private Sub DoExcel(ByVal sender As Object, ByVal e As EventArgs)
-        Dim dlg As New SaveFileDialog
-        dlg.Filter = "CSV (*.csv)|*.csv"
-        dlg.FileName = mMaster & ".csv"
-        If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-        Dim table As DataTable = mDS.Tables(mMaster)
-        Dim text As New System.Text.StringBuilder
-        Dim cells As New List(Of String)
-        For Each col As DataColumn In table.Columns
-            cells.Add(col.ColumnName)
-        Next
-        For i As Integer = -1 To table.Rows.Count - 1
-            If i >= 0 Then
-                If table.Rows(i).RowState = DataRowState.Deleted Then Continue For
-                cells.Clear()
-                For Each col As DataColumn In table.Columns
-                    cells.Add(Convert.ToString(table.Rows(i)(col)))
-                Next
-            End If
-            For j As Integer = 0 To cells.Count - 1
-                cells(j) = """" & cells(j).Replace("""", """""") & """"
-            Next
-            text.AppendLine(String.Join(",", cells.ToArray()))
-        Next
-        System.IO.File.WriteAllText(dlg.FileName, text.ToString(), New System.Text.UTF8Encoding(True))
-    End Sub
-
     Private Sub DoExit(ByVal sender As Object, ByVal e As EventArgs)
         Me.Close()
     End Sub
@@ -533,9 +544,9 @@ Public Class SingleFormBase
     ''' DataSet in place through the IDAL, whose query criteria the form has set.</summary>
     Protected Overridable Sub RunLoadData()
         If mDAL Is Nothing OrElse mDS Is Nothing Then Exit Sub
-        Dim fresh As DataSet = mDAL.CreateDataSet()
+        Dim dsFresh As DataSet = mDAL.CreateDataSet()
         mDS.Clear()
-        mDS.Merge(fresh)
+        mDS.Merge(dsFresh)
     End Sub
 
     ''' <summary>The query button: ask for criteria and reload.</summary>
@@ -582,40 +593,40 @@ Public Class SingleFormBase
     ''' master records is off while adding. A grid of detail lines is edited in Modify; a grid of
     ''' the master rows is read-only and off while editing.</summary>
     Protected Sub SetControlEnabled(ByVal ctl As Control)
-        Dim editing As Boolean = IsEditing()
+        Dim blnEditing As Boolean = IsEditing()
         If TypeOf ctl Is DataGrid Then
-            Dim grid As DataGrid = CType(ctl, DataGrid)
-            If grid.DataMember.IndexOf("."c) >= 0 Then
-                SetGridReadOnly(grid, mMode <> FormActionMode.Modify)
+            Dim grd As DataGrid = CType(ctl, DataGrid)
+            If grd.DataMember.IndexOf("."c) >= 0 Then
+                SetGridReadOnly(grd, mMode <> FormActionMode.Modify)
             Else
-                SetGridReadOnly(grid, True)
-                grid.Enabled = Not editing
+                SetGridReadOnly(grd, True)
+                grd.Enabled = Not blnEditing
             End If
             Exit Sub
         End If
-        For Each c As Control In ctl.Controls
-            If TypeOf c Is TextBoxBase Then
+        For Each ctlChild As Control In ctl.Controls
+            If TypeOf ctlChild Is TextBoxBase Then
                 ' A box the designer made read-only (a total) stays so.
-                If Not mTextBoxes.ContainsKey(c) Then mTextBoxes(c) = CType(c, TextBoxBase).ReadOnly
-                CType(c, TextBoxBase).ReadOnly = mTextBoxes(c) OrElse Not editing
-            ElseIf TypeOf c Is ComboBox AndAlso IsRecordChooser(CType(c, ComboBox)) Then
-                c.Enabled = (mMode <> FormActionMode.Add)
-            ElseIf TypeOf c Is ComboBox OrElse TypeOf c Is CheckBox OrElse TypeOf c Is RadioButton OrElse TypeOf c Is DateTimePicker OrElse TypeOf c Is ucDropButton Then
-                c.Enabled = editing
-            ElseIf TypeOf c Is DataGrid OrElse TypeOf c Is GroupBox OrElse TypeOf c Is Panel OrElse TypeOf c Is TabControl Then
-                SetControlEnabled(c)
+                If Not mTextBoxes.ContainsKey(ctlChild) Then mTextBoxes(ctlChild) = CType(ctlChild, TextBoxBase).ReadOnly
+                CType(ctlChild, TextBoxBase).ReadOnly = CBool(mTextBoxes(ctlChild)) OrElse Not blnEditing
+            ElseIf TypeOf ctlChild Is ComboBox AndAlso IsRecordChooser(CType(ctlChild, ComboBox)) Then
+                ctlChild.Enabled = (mMode <> FormActionMode.Add)
+            ElseIf TypeOf ctlChild Is ComboBox OrElse TypeOf ctlChild Is CheckBox OrElse TypeOf ctlChild Is RadioButton OrElse TypeOf ctlChild Is DateTimePicker OrElse TypeOf ctlChild Is ucDropButton Then
+                ctlChild.Enabled = blnEditing
+            ElseIf TypeOf ctlChild Is DataGrid OrElse TypeOf ctlChild Is GroupBox OrElse TypeOf ctlChild Is Panel OrElse TypeOf ctlChild Is TabControl Then
+                SetControlEnabled(ctlChild)
             End If
         Next
     End Sub
 
     ' Read-only goes on the grid's table styles where it has them: Mono's DataGrid fails with
     ' DataGrid.ReadOnly when a detail grid's master row moves from one without lines to one with.
-    Private Sub SetGridReadOnly(ByVal grid As DataGrid, ByVal value As Boolean)
-        If grid.TableStyles.Count = 0 Then
-            grid.ReadOnly = value
+    Private Sub SetGridReadOnly(ByVal grd As DataGrid, ByVal value As Boolean)
+        If grd.TableStyles.Count = 0 Then
+            grd.ReadOnly = value
         Else
-            For Each style As DataGridTableStyle In grid.TableStyles
-                style.ReadOnly = value
+            For Each dgStyle As DataGridTableStyle In grd.TableStyles
+                dgStyle.ReadOnly = value
             Next
         End If
     End Sub
@@ -629,21 +640,21 @@ Public Class SingleFormBase
     ''' <summary>Gives each text box in the container the length of its bound column, and
     ''' selects its text when it is entered.</summary>
     Protected Sub SetTextBoxSelectionLength(ByVal container As Control)
-        For Each c As Control In container.Controls
-            If TypeOf c Is TextBox Then
-                Dim tb As TextBox = CType(c, TextBox)
-                Dim b As Binding = tb.DataBindings("Text")
-                If Not b Is Nothing AndAlso TypeOf b.DataSource Is DataSet Then
-                    Dim table As DataTable = CType(b.DataSource, DataSet).Tables(b.BindingMemberInfo.BindingPath)
-                    If Not table Is Nothing AndAlso table.Columns.Contains(b.BindingMemberInfo.BindingField) Then
-                        Dim length As Integer = table.Columns(b.BindingMemberInfo.BindingField).MaxLength
-                        If length > 0 Then tb.MaxLength = length
+        For Each ctl As Control In container.Controls
+            If TypeOf ctl Is TextBox Then
+                Dim txtBox As TextBox = CType(ctl, TextBox)
+                Dim objBinding As Binding = txtBox.DataBindings("Text")
+                If Not objBinding Is Nothing AndAlso TypeOf objBinding.DataSource Is DataSet Then
+                    Dim dt As DataTable = CType(objBinding.DataSource, DataSet).Tables(objBinding.BindingMemberInfo.BindingPath)
+                    If Not dt Is Nothing AndAlso dt.Columns.Contains(objBinding.BindingMemberInfo.BindingField) Then
+                        Dim intLength As Integer = dt.Columns(objBinding.BindingMemberInfo.BindingField).MaxLength
+                        If intLength > 0 Then txtBox.MaxLength = intLength
                     End If
                 End If
-                RemoveHandler tb.Enter, AddressOf SelectAllOnEnter
-                AddHandler tb.Enter, AddressOf SelectAllOnEnter
-            ElseIf TypeOf c Is GroupBox OrElse TypeOf c Is Panel OrElse TypeOf c Is TabControl Then
-                SetTextBoxSelectionLength(c)
+                RemoveHandler txtBox.Enter, AddressOf SelectAllOnEnter
+                AddHandler txtBox.Enter, AddressOf SelectAllOnEnter
+            ElseIf TypeOf ctl Is GroupBox OrElse TypeOf ctl Is Panel OrElse TypeOf ctl Is TabControl Then
+                SetTextBoxSelectionLength(ctl)
             End If
         Next
     End Sub
@@ -653,12 +664,12 @@ Public Class SingleFormBase
     End Sub
 
     ''' <summary>The look of a list grid: read-only, no relation links, banded rows.</summary>
-    Protected Sub SetGridUIFormat(ByVal grid As DataGrid)
-        SetGridReadOnly(grid, True)
-        grid.AllowNavigation = False
-        grid.AlternatingBackColor = Color.FromArgb(235, 242, 252)
-        For Each style As DataGridTableStyle In grid.TableStyles
-            style.AlternatingBackColor = grid.AlternatingBackColor
+    Protected Sub SetGridUIFormat(ByVal grd As DataGrid)
+        SetGridReadOnly(grd, True)
+        grd.AllowNavigation = False
+        grd.AlternatingBackColor = Color.FromArgb(235, 242, 252)
+        For Each dgStyle As DataGridTableStyle In grd.TableStyles
+            dgStyle.AlternatingBackColor = grd.AlternatingBackColor
         Next
     End Sub
 

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The main window: an MDI parent whose menu comes from sp_GetMenu (each row names the class of
 ''' a screen of WELVONO or TelveNor), with the vendor's open news listed below.
@@ -7,37 +5,64 @@ Imports System.Reflection
 Public Class frmMain
     Inherits Form
 
-    Friend WithEvents mnuMain As New MenuStrip
-    Friend WithEvents lvNews As New ListView
-    Friend WithEvents butCloseNews As New Button
-    Friend WithEvents butCloseAllNews As New Button
-    Private pnlNews As New Panel
+    Friend WithEvents mnuMain As MenuStrip
+    Friend WithEvents pnlNews As Panel
+    Friend WithEvents lvNews As ListView
+    Friend WithEvents colDate As ColumnHeader
+    Friend WithEvents colNews As ColumnHeader
+    Friend WithEvents butCloseNews As Button
+    Friend WithEvents butCloseAllNews As Button
     Private objNews As New QBIDDAL.DorneVexNews
 
     Public Sub New()
         MyBase.New()
-        Me.Text = "拍賣管理系統"
+        InitializeComponent()
+    End Sub
+
+    Private Sub InitializeComponent()
+        Me.mnuMain = New MenuStrip
+        Me.pnlNews = New Panel
+        Me.lvNews = New ListView
+        Me.colDate = New ColumnHeader
+        Me.colNews = New ColumnHeader
+        Me.butCloseNews = New Button
+        Me.butCloseAllNews = New Button
+        Me.pnlNews.SuspendLayout()
+        Me.SuspendLayout()
+        Me.mnuMain.Name = "mnuMain"
+        Me.pnlNews.Controls.Add(Me.lvNews)
+        Me.pnlNews.Controls.Add(Me.butCloseNews)
+        Me.pnlNews.Controls.Add(Me.butCloseAllNews)
+        Me.pnlNews.Dock = DockStyle.Bottom
+        Me.pnlNews.Height = 120
+        Me.pnlNews.Name = "pnlNews"
+        Me.lvNews.Columns.AddRange(New ColumnHeader() {Me.colDate, Me.colNews})
+        Me.lvNews.Dock = DockStyle.Fill
+        Me.lvNews.FullRowSelect = True
+        Me.lvNews.Name = "lvNews"
+        Me.lvNews.View = View.Details
+        Me.colDate.Text = "日期"
+        Me.colDate.Width = 100
+        Me.colNews.Text = "最新消息"
+        Me.colNews.Width = 600
+        Me.butCloseNews.Dock = DockStyle.Right
+        Me.butCloseNews.Name = "butCloseNews"
+        Me.butCloseNews.Text = "關閉此則"
+        Me.butCloseNews.Width = 90
+        Me.butCloseAllNews.Dock = DockStyle.Right
+        Me.butCloseAllNews.Name = "butCloseAllNews"
+        Me.butCloseAllNews.Text = "全部關閉"
+        Me.butCloseAllNews.Width = 90
+        Me.ClientSize = New Size(1000, 700)
+        Me.Controls.Add(Me.pnlNews)
+        Me.Controls.Add(Me.mnuMain)
         Me.IsMdiContainer = True
-        Me.ClientSize = New System.Drawing.Size(1000, 700)
-        butCloseNews.Text = "關閉此則"
-        butCloseNews.Dock = DockStyle.Right
-        butCloseNews.Width = 90
-        butCloseAllNews.Text = "全部關閉"
-        butCloseAllNews.Dock = DockStyle.Right
-        butCloseAllNews.Width = 90
-        lvNews.Dock = DockStyle.Fill
-        lvNews.View = View.Details
-        lvNews.FullRowSelect = True
-        lvNews.Columns.Add("日期", 100)
-        lvNews.Columns.Add("最新消息", 600)
-        pnlNews.Height = 120
-        pnlNews.Dock = DockStyle.Bottom
-        pnlNews.Controls.Add(lvNews)
-        pnlNews.Controls.Add(butCloseNews)
-        pnlNews.Controls.Add(butCloseAllNews)
-        Me.Controls.Add(pnlNews)
-        Me.Controls.Add(mnuMain)
-        Me.MainMenuStrip = mnuMain
+        Me.MainMenuStrip = Me.mnuMain
+        Me.Name = "frmMain"
+        Me.Text = "拍賣管理系統"
+        Me.pnlNews.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
     End Sub
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -68,19 +93,18 @@ Public Class frmMain
     End Sub
 
     Public Shared Function OpenScreen(ByVal className As String) As Form
-        For Each asm As [Assembly] In New [Assembly]() {GetType(frmMain).Assembly, GetType(TelveNor.ReportForm).Assembly}
-            Dim t As Type = asm.GetType(className)
-            If Not t Is Nothing Then Return CType(Activator.CreateInstance(t), Form)
-        Next
-        Throw New ArgumentException(className)
+        Dim typScreen As Type = GetType(frmMain).Assembly.GetType(className)
+        If typScreen Is Nothing Then typScreen = GetType(TelveNor.ReportForm).Assembly.GetType(className)
+        If typScreen Is Nothing Then Throw New ArgumentException(className)
+        Return CType(Activator.CreateInstance(typScreen), Form)
     End Function
 
     Private Sub LoadNews()
         lvNews.Items.Clear()
         For Each dr As DataRow In objNews.CreateDataset().Tables("DorneVexNews").Rows
-            Dim item As ListViewItem = lvNews.Items.Add(Format(dr("News_Date"), "yyyy/MM/dd"))
-            item.SubItems.Add(CStr(dr("News_Description")))
-            item.Tag = dr("News_ID")
+            Dim lviNews As ListViewItem = lvNews.Items.Add(Format(dr("News_Date"), "yyyy/MM/dd"))
+            lviNews.SubItems.Add(CStr(dr("News_Description")))
+            lviNews.Tag = dr("News_ID")
         Next
     End Sub
 
