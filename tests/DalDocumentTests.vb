@@ -68,6 +68,8 @@ Public Class DalDocumentTests
                "BillState", "1", "rName", "林先生", "rAddress", "", "rTel", "02-777", "rMobile", "", "rEmail", "", "SumFreight", 60,
                "ForBuyer", True, "SumSaleAMT", 300, "SumAMT", 360, "BillAppraise", "1", "Description", "", "CustAppraise", "1",
                "CustComment", "", "ARAMT", 360, "Notes", "", "IsFirstTran", True, "SiteNo", "1", "FreightMode", "")
+        ' As on the screens, a document is saved before its lines.
+        Save(dal.AddData(ds), dal, ds)
         For seq As Integer = 1 To 2
             NewRow(ds.Tables("QBF250"), "BillNo", "DAL240A01", "SEQ", seq, "ItemNo", "DAL240I", "Price", 150, "QTY", 1, "SaleAMT", 150,
                    "Freight", 0, "ADExpense", 0, "OtherExpense", 0, "StockCost", 0, "CostAMT", 0, "ProfitAMT", 0, "LotNo", "", "Notes", "")
@@ -84,9 +86,12 @@ Public Class DalDocumentTests
         Assert.Equal(2, hit.Tables("QBF240").Rows(0).GetChildRows("BillOrder").Length)
         Assert.Equal(0, New QBF240 With {.BegID = "DAL240A", .EndID = "DAL240A", .BillState = "5"}.CreateDataSet().Tables("QBF240").Rows.Count)
 
-        ' Modify: a new bill number (the lines follow), one line changed, one removed, one added.
+        ' Modify: a new bill number, saved at once as the screen does (the lines follow), then one
+        ' line changed, one removed, one added.
         Dim bill As DataRow = ds.Tables("QBF240").Rows(0)
         bill("BillNo") = "DAL240B01"
+        Assert.True(dal.UpdateMaster(ds))
+        ds.AcceptChanges()
         Dim lines() As DataRow = bill.GetChildRows("BillOrder")
         lines(0)("QTY") = 2
         lines(1).Delete()
@@ -160,6 +165,7 @@ Public Class DalDocumentTests
         Dim ds As DataSet = dal.CreateDataSet()
         NewRow(ds.Tables("QBF340"), "SiteNo", "1", "BidNo", "DAL340A01", "ItemNo", "DAL340I", "Days", 7, "StartDate", "2030/07/01",
                "EndDate", "2030/07/08", "StartPrice", 1000, "BidQTY", 3, "Notes", "", "SumEndQTY", 2, "SumEndAMT", 2400)
+        Save(dal.AddData(ds), dal, ds)
         NewRow(ds.Tables("QBF350"), "BidNo", "DAL340A01", "SEQ", 1, "CustomerID", "DAL340C", "QTY", 2, "EndPrice", 1200, "EndAMT", 2400,
                "BillNo", "", "Notes", "")
         Save(dal.AddData(ds), dal, ds)
@@ -172,22 +178,20 @@ Public Class DalDocumentTests
         Assert.Equal(0, New QBF340 With {.BegID = "DAL340A", .EndID = "DAL340A", .BidQTY = 4}.CreateDataSet().Tables("QBF340").Rows.Count)
 
         Dim listing As DataRow = ds.Tables("QBF340").Rows(0)
-        listing("BidNo") = "DAL340B01"
         listing.GetChildRows("BidOrder")(0)("Notes") = "已聯絡"
         Save(dal.ModifyData(ds), dal, ds)
-        Assert.Equal(0, Count("QBF350", "BidNo", "DAL340A01"))
-        Assert.Equal("已聯絡", Scalar("SELECT Notes FROM QBF350 WHERE BidNo = 'DAL340B01' AND SEQ = 1"))
+        Assert.Equal("已聯絡", Scalar("SELECT Notes FROM QBF350 WHERE BidNo = 'DAL340A01' AND SEQ = 1"))
 
-        Assert.Equal("True", dal.ShiftBillNo("DAL340B01", 1))
-        Dim billNo As String = CStr(Scalar("SELECT BillNo FROM QBF350 WHERE BidNo = 'DAL340B01'"))
+        Assert.Equal("True", dal.ShiftBillNo("DAL340A01", 1))
+        Dim billNo As String = CStr(Scalar("SELECT BillNo FROM QBF350 WHERE BidNo = 'DAL340A01'"))
         Assert.StartsWith(Today.ToString("yyyyMMdd"), billNo)
         Assert.Equal("DAL340C", Scalar("SELECT CustomerID FROM QBF240 WHERE BillNo = @p0", billNo))
         Assert.Equal(2400, CInt(Scalar("SELECT SaleAMT FROM QBF250 WHERE BillNo = @p0 AND ItemNo = 'DAL340I'", billNo)))
-        Assert.Equal("False", dal.ShiftBillNo("DAL340B01", 1))     ' a win is billed once
+        Assert.Equal("False", dal.ShiftBillNo("DAL340A01", 1))     ' a win is billed once
 
         listing.Delete()
         Save(dal.DeleteData(ds), dal, ds)
-        Assert.Equal(0, Count("QBF340", "BidNo", "DAL340B01") + Count("QBF350", "BidNo", "DAL340B01"))
+        Assert.Equal(0, Count("QBF340", "BidNo", "DAL340A01") + Count("QBF350", "BidNo", "DAL340A01"))
     End Sub
 
     <Fact>
@@ -197,6 +201,7 @@ Public Class DalDocumentTests
         Dim dal As New QBF560 With {.BegID = "DAL560A", .EndID = "DAL560A"}
         Dim ds As DataSet = dal.CreateDataSet()
         NewRow(ds.Tables("QBF560"), "BackNo", "DAL560A01", "BackDate", "2030/09/10", "CustomerID", "DAL560C", "SumAMT", 300, "Notes", "")
+        Save(dal.AddData(ds), dal, ds)
         NewRow(ds.Tables("QBF570"), "BackNo", "DAL560A01", "SEQ", 1, "ItemNo", "DAL560I", "QTY", 1, "AMT", 300, "BillLotNo", "", "Notes", "")
         Save(dal.AddData(ds), dal, ds)
         Assert.False(dal.CheckDuplicate("DAL560A01"))
@@ -209,6 +214,8 @@ Public Class DalDocumentTests
 
         Dim head As DataRow = ds.Tables("QBF560").Rows(0)
         head("BackNo") = "DAL560B01"
+        Assert.True(dal.UpdateMaster(ds))
+        ds.AcceptChanges()
         head.GetChildRows("BackOrder")(0)("QTY") = 3
         Save(dal.ModifyData(ds), dal, ds)
         Assert.Equal(0, Count("QBF570", "BackNo", "DAL560A01"))

@@ -38,7 +38,8 @@ Public Class DalLookupTests
     End Sub
 
     ''' <summary>The bill list shows each state's label; the lots list keeps lots with stock left,
-    ''' of one item when DataID names it.</summary>
+    ''' of one item when DataID names it: a lot sold out by bill lines goes, and comes back when
+    ''' its bill line is deleted.</summary>
     <Fact>
     Public Sub SelectData_BillStatesAndOpenLots()
         AddItem("DALSELI", "雨傘")
@@ -49,11 +50,21 @@ Public Class DalLookupTests
         Assert.Equal("已收款-已寄貨", bills.Select("BillNo = 'DALSELB'")(0)("BillState"))
 
         Exec("INSERT INTO QBF260 (PurchaseNo, PurchaseDate) VALUES ('DALSELP', '2030-01-01')")
-        Exec("INSERT INTO QBF270 (PurchaseNo, SEQ, ItemNo, QTY, SaleQTY, LotNo) VALUES ('DALSELP', 1, 'DALSELI', 5, 2, 'DALSELL1')")
-        Exec("INSERT INTO QBF270 (PurchaseNo, SEQ, ItemNo, QTY, SaleQTY, LotNo) VALUES ('DALSELP', 2, 'DALSELI', 5, 5, 'DALSELL2')")
+        Exec("INSERT INTO QBF270 (PurchaseNo, SEQ, ItemNo, QTY, SaleQTY, LotNo) VALUES ('DALSELP', 1, 'DALSELI', 5, 0, 'DALSELL1')")
+        Exec("INSERT INTO QBF270 (PurchaseNo, SEQ, ItemNo, QTY, SaleQTY, LotNo) VALUES ('DALSELP', 2, 'DALSELI', 5, 0, 'DALSELL2')")
+        Dim dal As New QBF240 With {.BegID = "DALSELB", .EndID = "DALSELB"}
+        Dim ds As DataSet = dal.CreateDataSet()
+        Dim line As DataRow = ds.Tables("QBF250").Rows(0)
+        line("LotNo") = "DALSELL2"
+        line("QTY") = 5
+        Save(dal.ModifyData(ds), dal, ds)
         Dim lots As DataTable = New SelectData With {.DataID = "DALSELI"}.CreateDataSet("OpenPurchase").Tables("QBF270")
         Assert.Equal("DALSELL1", Assert.Single(lots.Rows.Cast(Of DataRow)())("LotNo"))
-        Assert.Equal("DALSELL1", New QBF240().GetLotPurchaseData("DALSELL1").Tables(0).Rows(0)("LotNo"))
+        Assert.Equal("5", New QBF240().GetLotPurchaseData("DALSELL2").Tables(0).Rows(0)("SaleQTY").ToString())
+        line.Delete()
+        Save(dal.ModifyData(ds), dal, ds)
+        lots = New SelectData With {.DataID = "DALSELI"}.CreateDataSet("OpenPurchase").Tables("QBF270")
+        Assert.Equal(2, lots.Rows.Count)
     End Sub
 
     <Fact>

@@ -11,13 +11,14 @@ Imports Tests.FormTransTests
 Public Class FormLinesTests
     Implements IClassFixture(Of DbFixture)
 
-    ' A line typed into the grid's new-row line cell by cell, as a user does; the last cell is not
-    ' left.
+    ' A line typed into the grid's new-row line cell by cell, as a user does (entering that line
+    ' adds a row in its edit); the last cell is not left.
     Private Shared Sub TypeLine(ByVal f As Form, ByVal ParamArray pairs() As Object)
         Dim g As DataGrid = Ctl(Of DataGrid)(f, "DataGrid1")
         Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         Dim intRow As Integer = Lines(f).Count
         g.Focus()
+        Lines(f).AddNew()
         For intLoop As Integer = 0 To pairs.Length - 1 Step 2
             Dim intCol As Integer = 0
             Do Until g.TableStyles(0).GridColumnStyles(intCol).MappingName = CStr(pairs(intLoop))
@@ -81,5 +82,24 @@ Public Class FormLinesTests
         Assert.Equal("2", Db("SELECT COUNT(*) FROM QBF270 WHERE PurchaseNo = '20310408001'"))
         Assert.Equal("300", Db("SELECT SUM(SaleAMT) FROM QBF250 WHERE BillNo = 'FLB2Y'"))
         Assert.Equal("0", Db("SELECT COUNT(*) FROM QBF250 WHERE BillNo <> 'FLB2Y'"))
+    End Sub
+
+    ' A purchase whose line is changed right after it was added keeps the line's lot number.
+    <Fact>
+    Public Sub PurchaseModifiedAfterAddKeepsLots()
+        AddItem("FLI3", "綠色杯子")
+        FormDriver.Run(Sub()
+                           Dim f As frmQBF260 = Open(Of frmQBF260)()
+                           Press(f, "tbAdd")
+                           Key(f, "txPurchaseDate", "2031/4/10")
+                           AddLine(f, "ItemNo", "FLI3", "QTY", 2, "Price", 40)
+                           Press(f, "tbSave")
+                           Press(f, "tbModify")
+                           CType(Lines(f).List(0), DataRowView)("QTY") = 3
+                           Lines(f).EndCurrentEdit()
+                           Press(f, "tbSave")
+                           f.Close()
+                       End Sub)
+        Assert.Equal("20310410001001 3", Db("SELECT LotNo + ' ' + CONVERT(varchar, QTY) FROM QBF270 WHERE PurchaseNo = '20310410001'"))
     End Sub
 End Class

@@ -245,6 +245,7 @@ Public Class FormMasterTests
             "PayData", "", "BillState", "1", "rName", "", "rAddress", "", "rTel", "", "rMobile", "", "rEmail", "", "SumFreight", 0,
             "ForBuyer", True, "SumSaleAMT", 300, "SumAMT", 300, "BillAppraise", "1", "Description", "", "CustAppraise", "1",
             "CustComment", "", "ARAMT", 300, "Notes", "", "IsFirstTran", True, "SiteNo", "1", "FreightMode", "")
+        Assert.True(bills.AddData(ds), bills.ErrorMessage)
         For seq As Integer = 1 To 2
             DalDb.NewRow(ds.Tables("QBF250"), "BillNo", "FM140B01", "SEQ", seq, "ItemNo", "FM140I", "Price", 100 * seq, "QTY", 1,
                 "SaleAMT", 100 * seq, "Freight", 0, "ADExpense", 0, "OtherExpense", 0, "StockCost", 0, "CostAMT", 0, "ProfitAMT", 0,
