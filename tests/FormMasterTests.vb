@@ -107,10 +107,11 @@ Public Class FormMasterTests
         MasterJob(Of frmQBF210)("QBF210", "BrandNo", "BrandName", "FM210A", "網站編號輸入重覆")
     End Sub
 
-    ''' <summary>Customers: rank combo and sex buttons write their columns; the query dialog's
-    ''' rank combo filters.</summary>
+    ''' <summary>Customers: rank combo and sex buttons write their columns and show them again; the
+    ''' query dialog's rank combo filters.</summary>
     <Fact>
     Public Sub Customers_Job()
+        DalDb.AddCustomer("FM110B", "林美麗")
         FormDriver.Run(Sub()
                            Dim f As frmQBF110 = Open(Of frmQBF110)()
                            Press(f, "tbAdd")
@@ -135,6 +136,10 @@ Public Class FormMasterTests
                            Press(f, "tbQuery")
                            Assert.Equal("FM110A", Ctl(Of TextBox)(f, "txCustomerID").Text)
                            Assert.True(Ctl(Of RadioButton)(f, "rFemale").Checked)
+                           Press(f, "tbNext")
+                           Assert.Equal("新客戶", Ctl(Of ComboBox)(f, "cboRankNo").Text)
+                           Press(f, "tbPrevious")
+                           Assert.Equal("優良客戶", Ctl(Of ComboBox)(f, "cboRankNo").Text)
                            Press(f, "tbRemove")
                            Assert.Equal(0, Count("QBF110", "CustomerID", "FM110A"))
                            f.Close()
@@ -198,14 +203,15 @@ Public Class FormMasterTests
                                Click(f, "butSaveImage")
                                ' 是: through the merge editor, which opens the same file.
                                FormDriver.MessageAnswer = DialogResult.Yes
-                               FormDriver.Answer = Function(d As Form)
-                                                       If Not TypeOf d Is ImageMerge.Form1 Then Return PickFile(d, red)
-                                                       d.BeginInvoke(New Action(Sub()
-                                                                                    Ctl(Of Button)(d, "butOpen").PerformClick()
-                                                                                    Ctl(Of Button)(d, "butOK").PerformClick()
-                                                                                End Sub))
-                                                       Return True
-                                                   End Function
+                               Dim merge As Func(Of Form, Boolean) = Function(d As Form)
+                                                                         If Not TypeOf d Is ImageMerge.Form1 Then Return PickFile(d, red)
+                                                                         d.BeginInvoke(New Action(Sub()
+                                                                                                      Ctl(Of Button)(d, "butOpen").PerformClick()
+                                                                                                      Ctl(Of Button)(d, "butOK").PerformClick()
+                                                                                                  End Sub))
+                                                                         Return True
+                                                                     End Function
+                               FormDriver.Answer = merge
                                Click(f, "butAddImage")
                                Assert.Equal("2/2", Ctl(Of Label)(f, "lblPosition").Text)
                                Assert.Equal("png", DalDb.Scalar("SELECT FileName FROM QBFImage WHERE ItemNo = 'FM221A' ORDER BY SEQ DESC"))
@@ -221,10 +227,21 @@ Public Class FormMasterTests
                                Messages.Clear()
                                Click(f, "butDeleteImage")
                                Assert.Equal({"確定要刪除此張圖片? ", "圖片刪除成功!!"}, Messages.ToArray())
-                               Press(f, "tbCancel")
+                               ' The first picture left shows, after a delete as after a cancel.
+                               Assert.Equal("1/1", Ctl(Of Label)(f, "lblPosition").Text)
+                               FormDriver.MessageAnswer = DialogResult.Yes
+                               FormDriver.Answer = merge
+                               Click(f, "butAddImage")
+                               Click(f, "butCancel")
+                               Assert.Equal("1/1", Ctl(Of Label)(f, "lblPosition").Text)
+                               Assert.NotNull(Ctl(Of PictureBox)(f, "PictureBox1").Image)
+                               ' The item still saves.
+                               Type(f, "txItemName", "紅襯衫")
+                               Press(f, "tbSave")
                                f.Close()
                            End Sub)
             Assert.Equal(1, Count("QBFImage", "ItemNo", "FM221A"))
+            Assert.Equal("紅襯衫", DalDb.Scalar("SELECT ItemName FROM QBF220 WHERE ItemNo = 'FM221A'"))
         Finally
             IO.Directory.Delete(dir, True)
         End Try

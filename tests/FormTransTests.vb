@@ -269,6 +269,45 @@ Public Class FormTransTests
         Assert.Equal("60", Db("SELECT SUM(AMT) FROM QBF270 WHERE PurchaseNo = 'FTP7'"))
     End Sub
 
+    ' In item mode a double-click on a line opens the item picker once: the item picked gives the
+    ' line its code and price.
+    <Fact>
+    Public Sub Bill_LineFromItemPicker()
+        AddItem("FTI10", "棕色杯子")
+        Exec("INSERT INTO QBF240 (BillNo, BillDate, CustomerID, BillState, SumFreight, ForBuyer, ARAMT, SiteNo) VALUES ('FTB10', @p0, NULL, '0', 0, 1, 0, '1')", #4/9/2031#)
+        Dim intPicked As Integer = 0
+        FormDriver.Run(Sub()
+                           Dim f As frmQBF240 = Open(Of frmQBF240)()
+                           Ctl(Of RadioButton)(f, "rOpenItem").Checked = True
+                           Ctl(Of ComboBox)(f, "cboID").SelectedValue = "FTB10"
+                           Pump()
+                           Press(f, "tbModify")
+                           FormDriver.Answer = Function(d As Form)
+                                                   If Not TypeOf d Is QBIDPub.frmSelectData Then Return False
+                                                   d.DialogResult = DialogResult.Cancel
+                                                   Return True
+                                               End Function
+                           AddLine(f, "ItemNo", "FTI10", "QTY", 1)
+                           CType(Lines(f).Current, DataRowView)("Price") = 0
+                           FormDriver.Answer = Function(d As Form)
+                                                   If Not TypeOf d Is QBIDPub.frmSelectData Then Return False
+                                                   intPicked += 1
+                                                   If intPicked = 1 Then
+                                                       Ctl(Of Button)(d, "bnOK").PerformClick()
+                                                   Else
+                                                       d.DialogResult = DialogResult.Cancel
+                                                   End If
+                                                   Return True
+                                               End Function
+                           GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctl(Of DataGrid)(f, "DataGrid1"), {EventArgs.Empty})
+                           Pump()
+                           Press(f, "tbSave")
+                           f.Close()
+                       End Sub)
+        Assert.Equal(1, intPicked)
+        Assert.Equal("FTI10 100", Db("SELECT ItemNo + ' ' + CONVERT(varchar, Price) FROM QBF250 WHERE BillNo = 'FTB10'"))
+    End Sub
+
     ' In lot mode an item on a bill line opens the item's lots; the lot picked gives the line its
     ' lot number and cost.
     <Fact>

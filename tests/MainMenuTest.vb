@@ -10,11 +10,41 @@ Imports WELVONO
 Public Class MainMenuTest
     Implements IClassFixture(Of DbFixture)
 
+    ''' <summary>The daily reminders show once over the main window at start while any is on, and
+    ''' not when all are off.</summary>
+    <Fact>
+    Public Sub DailyRemindersAtStart()
+        Dim shown As New List(Of String)
+        Try
+            FormDriver.Run(
+                Sub()
+                    Answer = Function(d As Form)
+                                 shown.Add(d.GetType().Name & " " & (d.Owner Is Application.OpenForms("frmMain")))
+                                 d.Close()
+                                 Return True
+                             End Function
+                    Open(Of frmMain)().Close()
+                    For intLoop As Integer = 1 To 10
+                        Call New QBIDDAL.QBFPar().UpdatePar("chkR" & intLoop, "0")
+                    Next
+                    Open(Of frmMain)().Close()
+                End Sub)
+        Finally
+            Call New QBIDDAL.QBFPar().UpdatePar("chkR1", "1")
+        End Try
+        Assert.Equal({"frmShowRemind True"}, shown.ToArray())
+    End Sub
+
     <Fact>
     Public Sub EveryScreenOpensFromTheMenu()
         Dim failures As New List(Of String)
         FormDriver.Run(
             Sub()
+                ' The daily reminders at start are closed as they come.
+                Answer = Function(d As Form)
+                             d.Close()
+                             Return True
+                         End Function
                 Dim main As frmMain = Open(Of frmMain)()
                 Dim rows As List(Of ToolStripMenuItem) = main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(g) g.DropDownItems.OfType(Of ToolStripMenuItem)()).ToList()
                 Dim listed As List(Of String) = rows.Select(Function(r) CStr(r.Tag)).ToList()

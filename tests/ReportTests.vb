@@ -230,8 +230,8 @@ Public Class ReportTests
     Public Sub QBR111_MailStatementAndLabels()
         Dim company As String = New QBIDDAL.QBFPar().GetParValue("comCompanyName")
         Dim r = Reports(FromMenu("frmQBR111Dlg"), Blank,
-                        Fill("cboPageType", 1, "txBegID", "RPU2", "txEndID", "RPU2", "chk", True),
-                        Fill("cboPageType", 2, "chk", False, "txBegID", "RPU1", "txEndID", "RPU1", "txRName", "王"),
+                        Fill("cboPageType", 1, "txBegID", "RPU2", "txEndID", "RPU2"),
+                        Fill("cboPageType", 2, "txBegID", "RPU1", "txEndID", "RPU1"),
                         Fill("txRName", "查無此人"))
         Assert.StartsWith("報表：QBR111.rpt" & vbCrLf & "CompanyName = '" & company & "'" & vbCrLf & "Tel = 'TEL：", r(0).Header)
         Assert.Contains("Address = '", r(0).Header)

@@ -79,6 +79,8 @@ Public Class SettingsNewsTests
         WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & port & "/")
         Try
             DalDb.Exec("DELETE FROM DorneVexNews")
+            ' No daily reminders over the main window.
+            DalDb.Exec("UPDATE QBFPar SET ParValue = '0' WHERE ParName LIKE 'chkR%'")
             FormDriver.Run(body)
         Finally
             WebRequest.DefaultWebProxy = keep

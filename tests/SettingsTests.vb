@@ -183,6 +183,11 @@ Public Class SettingsTests
                 Sub()
                     Dim f As frmShowRemind = Nothing
                     Assert.Equal(10, ShownReminders(f).Length)
+                    ' Each line can be read: none lies under another control.
+                    Dim pnlRemind As Panel = Ctl(Of Panel)(f, "Panel1")
+                    For Each lbl As Label In pnlRemind.Controls.OfType(Of Label)()
+                        Assert.Empty(pnlRemind.Controls.Cast(Of Control)().Where(Function(c) c IsNot lbl AndAlso c.Bounds.IntersectsWith(lbl.Bounds)))
+                    Next
                     Dim opened As Form = Nothing
                     Answer = Function(d As Form)
                                  opened = d

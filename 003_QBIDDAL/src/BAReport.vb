@@ -590,9 +590,9 @@ Public Class BAReport
                             If Me.mStrRankNo <> "" Then
                                 .Append("And QBF110.RankNo =@RankNo ")
                             End If
-                        ElseIf strReportName = "QBR111" Then
-                            ' Only for QBR111. It uses BegCustomerID/EndCustomerID, because
-                            ' BegID/EndID bound the bill number here.
+                        ElseIf strReportName = "QBR111" Or strReportName = "QBR112" Or strReportName = "QBR113" Then
+                            ' Only for the mail statement's three page types. They use
+                            ' BegCustomerID/EndCustomerID, because BegID/EndID bound the bill number here.
                             .Append("And QBF240.CustomerID >=@BegCustomerID And QBF240.CustomerID<=@EndCustomerID ")
                         End If
                         sdaBA = New SqlDataAdapter(.ToString, ConnectionString)
@@ -648,7 +648,7 @@ Public Class BAReport
                             If Me.mStrItemName <> "" Then
                                 .Append("And QBF220.ItemName LIKE @ItemName ")
                             End If
-                        ElseIf strReportName = "QBR111" Then
+                        ElseIf strReportName = "QBR111" Or strReportName = "QBR112" Or strReportName = "QBR113" Then
                             .Append("And QBF240.CustomerID >=@BegCustomerID And QBF240.CustomerID<=@EndCustomerID ")
                         End If
                         SDA04 = New SqlDataAdapter(.ToString, ConnectionString)

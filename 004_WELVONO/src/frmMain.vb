@@ -81,6 +81,19 @@ Public Class frmMain
         LoadNews()
     End Sub
 
+    ''' <summary>The daily reminders show once at start, over the main window, while any of them
+    ''' is switched on.</summary>
+    Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        Dim objPar As New QBIDDAL.QBFPar
+        For intLoop As Integer = 1 To 10
+            If objPar.GetParValue("chkR" & CStr(intLoop)) = "1" Then
+                Dim frm As New frmShowRemind
+                frm.ShowDialog(Me)
+                Exit Sub
+            End If
+        Next
+    End Sub
+
     ''' <summary>Opens the screen whose class the menu row names.</summary>
     Private Sub mnuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim frm As Form = OpenScreen(CStr(CType(sender, ToolStripMenuItem).Tag))

@@ -42,7 +42,7 @@ Partial Public Class frmQBF110
                 rMale.Checked = (txFM.Text = "0")
                 rFemale.Checked = Not (txFM.Text = "0")
             Case "txRankNo"
-                cboRankNo.SelectedValue = CInt(txRankNo.Text)
+                cboRankNo.SelectedValue = txRankNo.Text
         End Select
     End Sub
     Private Sub rMale_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rMale.CheckedChanged, rFemale.CheckedChanged

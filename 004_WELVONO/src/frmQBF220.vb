@@ -637,6 +637,8 @@ Public Class frmQBF220
     Private Sub cm_PositionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cm.PositionChanged
         Dim mstr As System.IO.MemoryStream
         Dim bmp As System.Drawing.Bitmap
+        ' QBFImage empties the list before it refills it, and there is no picture then.
+        If cm.Position < 0 Then Exit Sub
         ByteBuffer = CType(Me.dsQBFImage.QBFImage.Rows(cm.Position).Item("Image"), Byte())
         mstr = New System.IO.MemoryStream(ByteBuffer)
         bmp = New Bitmap(mstr)

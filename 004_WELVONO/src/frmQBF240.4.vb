@@ -233,7 +233,7 @@ Partial Public Class frmQBF240
                         If e.Row("Price") = 0 Then e.Row("Price") = CDec(IIf(IsNumeric(aryItemNo(3)), aryItemNo(3), 0))
                         ' An empty LotNo opens the picker for the current grid row. The
                         ' double-click handler ignores sender and e, so passing Nothing works.
-                        If e.Row("LotNo") = "" Then DataGrid1_DoubleClick(Nothing, Nothing)
+                        If e.Row("LotNo") = "" And Not blnItemPicked Then DataGrid1_DoubleClick(Nothing, Nothing)
                 End Select
             End If
         Catch ex As Exception
@@ -283,7 +283,9 @@ Partial Public Class frmQBF240
                 End If
                 If ShareData.ShowDialog = DialogResult.OK Then
                     If ShareData.DataID <> "" Then
+                        blnItemPicked = True
                         DataGrid1(DataGrid1.CurrentCell.RowNumber, 0) = ShareData.DataID
+                        blnItemPicked = False
                         DataGrid1(DataGrid1.CurrentCell.RowNumber, 1) = ShareData.DataName
                     End If
                 End If

@@ -127,6 +127,8 @@ Partial Public Class frmQBF240
     ''' Starts as False on every new instance until code sets it.
     ''' </summary>
     Private QBF250HasChange As Boolean
+    ' True while the item picker writes the item it gave, which opens no picker again.
+    Private blnItemPicked As Boolean
     Private bmDetail As BindingManagerBase
     ''' <summary>
     ''' Captured once when the form is created and never refreshed, so a form left open past

@@ -16,6 +16,7 @@ Public Class frmShowRemind
         Dim iRow As Integer = 0
         Dim lb As Label, sMsg As String
         Dim iCnt As Integer
+        Dim iStep As Integer
         Dim sCaption As String
         Dim dv As DataView
         Dim strChk As String
@@ -33,9 +34,12 @@ Public Class frmShowRemind
                 sCaption = CStr(dv(0).Item("Caption"))
                 sMsg = CStr(iRow + 1) + "." + sCaption + "件數共 " + (iCnt.ToString) + " 件"
                 lb.Text = sMsg
-                ' iRow counts only shown reminders, so numbering has no gaps; the third one sits
-                ' at 70 + 2*24 = 118.
-                lb.Location = New Point(80, iRow * 24 + 70)
+                ' iRow counts only shown reminders, so numbering has no gaps. The ten lines share
+                ' the room between the picture and the buttons however the form is scaled: unscaled,
+                ' the third one sits at 70 + 2*24 = 118.
+                iStep = (bnOK.Top - pbIcon.Bottom - 10) \ 10
+                lb.Location = New Point(80, iRow * iStep + pbIcon.Bottom + 10)
+                lb.Height = iStep
                 lb.Width = 300
                 Me.Panel1.Controls.Add(lb)
                 iRow += 1
