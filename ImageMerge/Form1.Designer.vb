@@ -16,19 +16,15 @@ Partial Class Form1
     Friend WithEvents pnlTop As System.Windows.Forms.Panel
     Friend WithEvents butOpen As System.Windows.Forms.Button
     Friend WithEvents butStamp As System.Windows.Forms.Button
-    Friend WithEvents chkWhite As System.Windows.Forms.CheckBox
     Friend WithEvents lblX As System.Windows.Forms.Label
     Friend WithEvents numX As System.Windows.Forms.NumericUpDown
     Friend WithEvents lblY As System.Windows.Forms.Label
     Friend WithEvents numY As System.Windows.Forms.NumericUpDown
     Friend WithEvents lblSize As System.Windows.Forms.Label
     Friend WithEvents numSize As System.Windows.Forms.NumericUpDown
-    Friend WithEvents lblAlpha As System.Windows.Forms.Label
-    Friend WithEvents numAlpha As System.Windows.Forms.NumericUpDown
     Friend WithEvents pnlView As System.Windows.Forms.Panel
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents pnlBottom As System.Windows.Forms.Panel
-    Friend WithEvents lblHint As System.Windows.Forms.Label
     Friend WithEvents butOK As System.Windows.Forms.Button
     Friend WithEvents butCancel As System.Windows.Forms.Button
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
@@ -41,26 +37,21 @@ Partial Class Form1
         Me.pnlTop = New System.Windows.Forms.Panel
         Me.butOpen = New System.Windows.Forms.Button
         Me.butStamp = New System.Windows.Forms.Button
-        Me.chkWhite = New System.Windows.Forms.CheckBox
         Me.lblX = New System.Windows.Forms.Label
         Me.numX = New System.Windows.Forms.NumericUpDown
         Me.lblY = New System.Windows.Forms.Label
         Me.numY = New System.Windows.Forms.NumericUpDown
         Me.lblSize = New System.Windows.Forms.Label
         Me.numSize = New System.Windows.Forms.NumericUpDown
-        Me.lblAlpha = New System.Windows.Forms.Label
-        Me.numAlpha = New System.Windows.Forms.NumericUpDown
         Me.pnlView = New System.Windows.Forms.Panel
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
         Me.pnlBottom = New System.Windows.Forms.Panel
-        Me.lblHint = New System.Windows.Forms.Label
         Me.butOK = New System.Windows.Forms.Button
         Me.butCancel = New System.Windows.Forms.Button
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
         CType(Me.numX, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.numY, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.numSize, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.numAlpha, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.pnlTop.SuspendLayout()
         Me.pnlView.SuspendLayout()
         Me.pnlBottom.SuspendLayout()
@@ -70,15 +61,12 @@ Partial Class Form1
         '
         Me.pnlTop.Controls.Add(Me.butOpen)
         Me.pnlTop.Controls.Add(Me.butStamp)
-        Me.pnlTop.Controls.Add(Me.chkWhite)
         Me.pnlTop.Controls.Add(Me.lblX)
         Me.pnlTop.Controls.Add(Me.numX)
         Me.pnlTop.Controls.Add(Me.lblY)
         Me.pnlTop.Controls.Add(Me.numY)
         Me.pnlTop.Controls.Add(Me.lblSize)
         Me.pnlTop.Controls.Add(Me.numSize)
-        Me.pnlTop.Controls.Add(Me.lblAlpha)
-        Me.pnlTop.Controls.Add(Me.numAlpha)
         Me.pnlTop.Dock = System.Windows.Forms.DockStyle.Top
         Me.pnlTop.Name = "pnlTop"
         Me.pnlTop.Size = New System.Drawing.Size(600, 72)
@@ -99,14 +87,6 @@ Partial Class Form1
         Me.butStamp.Size = New System.Drawing.Size(104, 26)
         Me.butStamp.TabIndex = 1
         Me.butStamp.Text = "開啟印章..."
-        '
-        'chkWhite
-        '
-        Me.chkWhite.Location = New System.Drawing.Point(240, 8)
-        Me.chkWhite.Name = "chkWhite"
-        Me.chkWhite.Size = New System.Drawing.Size(200, 24)
-        Me.chkWhite.TabIndex = 2
-        Me.chkWhite.Text = "印章的白色部分透明"
         '
         'lblX
         '
@@ -156,22 +136,6 @@ Partial Class Form1
         Me.numSize.TabIndex = 5
         Me.numSize.Value = New Decimal(New Integer() {100, 0, 0, 0})
         '
-        'lblAlpha
-        '
-        Me.lblAlpha.Location = New System.Drawing.Point(368, 42)
-        Me.lblAlpha.Name = "lblAlpha"
-        Me.lblAlpha.Size = New System.Drawing.Size(96, 20)
-        Me.lblAlpha.Text = "不透明度(%)"
-        Me.lblAlpha.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        '
-        'numAlpha
-        '
-        Me.numAlpha.Location = New System.Drawing.Point(468, 42)
-        Me.numAlpha.Name = "numAlpha"
-        Me.numAlpha.Size = New System.Drawing.Size(64, 20)
-        Me.numAlpha.TabIndex = 6
-        Me.numAlpha.Value = New Decimal(New Integer() {100, 0, 0, 0})
-        '
         'pnlView
         '
         Me.pnlView.AutoScroll = True
@@ -183,7 +147,6 @@ Partial Class Form1
         '
         'PictureBox1
         '
-        Me.PictureBox1.Cursor = System.Windows.Forms.Cursors.SizeAll
         Me.PictureBox1.Location = New System.Drawing.Point(0, 0)
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
@@ -191,20 +154,12 @@ Partial Class Form1
         '
         'pnlBottom
         '
-        Me.pnlBottom.Controls.Add(Me.lblHint)
         Me.pnlBottom.Controls.Add(Me.butOK)
         Me.pnlBottom.Controls.Add(Me.butCancel)
         Me.pnlBottom.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.pnlBottom.Name = "pnlBottom"
         Me.pnlBottom.Size = New System.Drawing.Size(600, 40)
         Me.pnlBottom.TabIndex = 2
-        '
-        'lblHint
-        '
-        Me.lblHint.Location = New System.Drawing.Point(8, 10)
-        Me.lblHint.Name = "lblHint"
-        Me.lblHint.Size = New System.Drawing.Size(400, 20)
-        Me.lblHint.Text = "在圖上按住滑鼠拖曳印章，或輸入 X、Y 定位。"
         '
         'butOK
         '
@@ -245,7 +200,6 @@ Partial Class Form1
         CType(Me.numX, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.numY, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.numSize, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.numAlpha, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pnlTop.ResumeLayout(False)
         Me.pnlView.ResumeLayout(False)
         Me.pnlBottom.ResumeLayout(False)

@@ -295,10 +295,9 @@ Public Class SingleFormBase
     End Sub
 
     ' .NET keeps the current row in its edit while its boxes are typed into, and its EndCurrentEdit
-    ' takes what was typed and not yet taken before it ends that edit; Mono's only ends an edit. So
-    ' typing begins the row's edit (BoundTextChanged), and what was typed goes in when the edit
-    ' ends. frmQBF240's check of a typed bill number saves the row at once: without this the save
-    ' would put the old number back into the box.
+    ' takes what was typed before it ends that edit; Mono's only ends an edit. So typing begins the
+    ' row's edit, and what was typed goes in when the edit ends (frmQBF240's check of a typed bill
+    ' number saves the row at once, and would else save the old number).
     Private Sub MasterRowChanged(ByVal sender As Object, ByVal e As DataRowChangeEventArgs)
         If e.Action <> DataRowAction.Change OrElse mTyped.Count = 0 OrElse mBM.Position < 0 OrElse mBM.Position >= mBM.Count Then Exit Sub
         If Not CType(mBM.Current, DataRowView).Row Is e.Row Then Exit Sub

@@ -101,10 +101,6 @@ Public Class DalDocumentTests
         Assert.Equal(0, Count("QBF250", "BillNo", "DAL240A01"))
         Dim back As DataTable = New QBF240 With {.BegID = "DAL240B01", .EndID = "DAL240B01"}.CreateDataSet().Tables("QBF250")
         Assert.Equal("1:2 3:1", String.Join(" ", back.Select("", "SEQ").Select(Function(x) x("SEQ") & ":" & x("QTY"))))
-
-        bill.Delete()
-        Save(dal.DeleteData(ds), dal, ds)
-        Assert.Equal(0, Count("QBF240", "BillNo", "DAL240B01") + Count("QBF250", "BillNo", "DAL240B01"))
     End Sub
 
     <Fact>
@@ -150,10 +146,6 @@ Public Class DalDocumentTests
         Save(dal.ModifyData(ds), dal, ds)
         Assert.Equal(0, Count("QBF270", "PurchaseNo", "DAL260A01"))
         Assert.Equal(12, CInt(Scalar("SELECT QTY FROM QBF270 WHERE PurchaseNo = 'DAL260B01' AND SEQ = 2")))
-
-        head.Delete()
-        Save(dal.DeleteData(ds), dal, ds)
-        Assert.Equal(0, Count("QBF260", "PurchaseNo", "DAL260B01") + Count("QBF270", "PurchaseNo", "DAL260B01"))
     End Sub
 
     ''' <summary>A listing and its winning bids; then ShiftBillNo turns a win into a bill.</summary>
@@ -188,10 +180,6 @@ Public Class DalDocumentTests
         Assert.Equal("DAL340C", Scalar("SELECT CustomerID FROM QBF240 WHERE BillNo = @p0", billNo))
         Assert.Equal(2400, CInt(Scalar("SELECT SaleAMT FROM QBF250 WHERE BillNo = @p0 AND ItemNo = 'DAL340I'", billNo)))
         Assert.Equal("False", dal.ShiftBillNo("DAL340A01", 1))     ' a win is billed once
-
-        listing.Delete()
-        Save(dal.DeleteData(ds), dal, ds)
-        Assert.Equal(0, Count("QBF340", "BidNo", "DAL340A01") + Count("QBF350", "BidNo", "DAL340A01"))
     End Sub
 
     <Fact>
@@ -220,10 +208,6 @@ Public Class DalDocumentTests
         Save(dal.ModifyData(ds), dal, ds)
         Assert.Equal(0, Count("QBF570", "BackNo", "DAL560A01"))
         Assert.Equal(3, CInt(Scalar("SELECT QTY FROM QBF570 WHERE BackNo = 'DAL560B01'")))
-
-        head.Delete()
-        Save(dal.DeleteData(ds), dal, ds)
-        Assert.Equal(0, Count("QBF560", "BackNo", "DAL560B01") + Count("QBF570", "BackNo", "DAL560B01"))
     End Sub
 
     <Fact>

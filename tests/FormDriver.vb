@@ -86,6 +86,12 @@ Public Module FormDriver
         Pump()
     End Sub
 
+    ''' <summary>Clicks a button of the form (or of an open dialog) by its name.</summary>
+    Public Sub Click(ByVal frm As Form, ByVal name As String)
+        Ctl(Of Button)(frm, name).PerformClick()
+        Pump()
+    End Sub
+
     ''' <summary>A control of the form (or of an open dialog) by its name.</summary>
     Public Function Ctl(Of T As Control)(ByVal frm As Form, ByVal name As String) As T
         Return CType(frm.Controls.Find(name, True)(0), T)

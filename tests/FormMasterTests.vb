@@ -19,11 +19,6 @@ Public Class FormMasterTests
         Return CInt(DalDb.Scalar("SELECT COUNT(*) FROM " & table & " WHERE " & column & " = @p0", value))
     End Function
 
-    Private Shared Sub Click(ByVal frm As Form, ByVal name As String)
-        Ctl(Of Button)(frm, name).PerformClick()
-        Pump()
-    End Sub
-
     ''' <summary>Answers the query dialog: fills the named boxes, then OK.</summary>
     Private Shared Function Query(ByVal ParamArray boxes() As String) As Func(Of Form, Boolean)
         Return Function(d As Form)

@@ -12,12 +12,12 @@ Public Class FormTransTests
     Implements IClassFixture(Of DbFixture)
 
     ' The detail lines of a form's grid, as the grid's new row and cell edits reach them.
-    Friend Shared Function Lines(ByVal f As Form) As CurrencyManager
+    Private Shared Function Lines(ByVal f As Form) As CurrencyManager
         Dim g As DataGrid = Ctl(Of DataGrid)(f, "DataGrid1")
         Return CType(f.BindingContext(g.DataSource, g.DataMember), CurrencyManager)
     End Function
 
-    Friend Shared Sub AddLine(ByVal f As Form, ByVal ParamArray pairs() As Object)
+    Private Shared Sub AddLine(ByVal f As Form, ByVal ParamArray pairs() As Object)
         Dim cm As CurrencyManager = Lines(f)
         cm.AddNew()
         Dim r As DataRowView = CType(cm.Current, DataRowView)
@@ -28,8 +28,31 @@ Public Class FormTransTests
         Pump()
     End Sub
 
+    ' A line typed into the grid's new-row line cell by cell, as a user does (entering that line
+    ' adds a row in its edit); the last cell is not left.
+    Private Shared Sub TypeLine(ByVal f As Form, ByVal ParamArray pairs() As Object)
+        Dim g As DataGrid = Ctl(Of DataGrid)(f, "DataGrid1")
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim intRow As Integer = Lines(f).Count
+        g.Focus()
+        Lines(f).AddNew()
+        For intLoop As Integer = 0 To pairs.Length - 1 Step 2
+            Dim intCol As Integer = 0
+            Do Until g.TableStyles(0).GridColumnStyles(intCol).MappingName = CStr(pairs(intLoop))
+                intCol += 1
+            Loop
+            g.CurrentCell = New DataGridCell(intRow, intCol)
+            Pump()
+            Dim txCell As TextBox = CType(g.TableStyles(0).GridColumnStyles(intCol), DataGridTextBoxColumn).TextBox
+            txCell.Focus()
+            GetType(Control).GetMethod("OnKeyPress", flags).Invoke(txCell, {New KeyPressEventArgs("1"c)})
+            txCell.Text = CStr(pairs(intLoop + 1))
+            Pump()
+        Next
+    End Sub
+
     ' Clicks one of the form's own buttons (MyXPButton).
-    Friend Shared Sub Click(ByVal f As Form, ByVal name As String)
+    Private Shared Sub Click(ByVal f As Form, ByVal name As String)
         Dim b As Control = Ctl(Of Control)(f, name)
         b.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
         Pump()
@@ -37,7 +60,7 @@ Public Class FormTransTests
 
     ' Types into a box as a user does: the text comes with a key held down, and goes into the row
     ' when the box is left.
-    Friend Shared Sub Key(ByVal f As Form, ByVal name As String, ByVal text As String)
+    Private Shared Sub Key(ByVal f As Form, ByVal name As String, ByVal text As String)
         Dim c As TextBox = Ctl(Of TextBox)(f, name)
         Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         c.Focus()
@@ -49,7 +72,7 @@ Public Class FormTransTests
         Pump()
     End Sub
 
-    Friend Shared Function Db(ByVal sql As String) As String
+    Private Shared Function Db(ByVal sql As String) As String
         Return Convert.ToString(Scalar(sql))
     End Function
 
@@ -246,7 +269,8 @@ Public Class FormTransTests
         Assert.Equal("FTS6 150 2031/04/05", Db("SELECT SupplierID + ' ' + CONVERT(varchar, APAMT) + ' ' + CONVERT(varchar, PurchaseDate, 111) FROM QBF260 WHERE PurchaseNo = '20310405001'"))
     End Sub
 
-    ' Saving a purchase without a supplier asks first: No keeps it in hand, unsaved; Yes saves it.
+    ' Saving a purchase without a supplier asks first: No keeps it in hand, unsaved; Yes saves it,
+    ' with the line typed last, which 存檔 ends first.
     <Fact>
     Public Sub Purchase_SaveWithoutSupplierAsks()
         AddItem("FTI7", "橘色杯子")
@@ -256,7 +280,7 @@ Public Class FormTransTests
                            Ctl(Of ComboBox)(f, "cboID").SelectedValue = "FTP7"
                            Pump()
                            Press(f, "tbModify")
-                           AddLine(f, "ItemNo", "FTI7", "QTY", 2, "Price", 30)
+                           TypeLine(f, "ItemNo", "FTI7", "QTY", "2", "Price", "30")
                            FormDriver.MessageAnswer = DialogResult.No
                            Press(f, "tbSave")
                            Assert.Contains("您的廠商代號尚未輸入，是否仍要儲存？", Messages)
@@ -266,7 +290,7 @@ Public Class FormTransTests
                            Press(f, "tbSave")
                            f.Close()
                        End Sub)
-        Assert.Equal("60", Db("SELECT SUM(AMT) FROM QBF270 WHERE PurchaseNo = 'FTP7'"))
+        Assert.Equal("60 60", Db("SELECT CONVERT(varchar, SUM(l.AMT)) + ' ' + CONVERT(varchar, MAX(p.PurchaseAMT)) FROM QBF270 l INNER JOIN QBF260 p ON l.PurchaseNo = p.PurchaseNo WHERE p.PurchaseNo = 'FTP7'"))
     End Sub
 
     ' In item mode a double-click on a line opens the item picker once: the item picked gives the
@@ -308,6 +332,56 @@ Public Class FormTransTests
         Assert.Equal("FTI10 100", Db("SELECT ItemNo + ' ' + CONVERT(varchar, Price) FROM QBF250 WHERE BillNo = 'FTB10'"))
     End Sub
 
+    ' A purchase whose number is cleared in 修改 takes a new one from its date, and a bill
+    ' renamed twice in one 修改 takes the last: both keep their lines.
+    <Fact>
+    Public Sub RenameKeepsLines()
+        AddItem("FLI2", "藍色杯子")
+        Exec("INSERT INTO QBF260 (PurchaseNo, PurchaseDate, PurchaseAMT, Fees, PaymentAMT, APAMT) VALUES ('FLP2', @p0, 80, 0, 0, 80)", #4/8/2031#)
+        Exec("INSERT INTO QBF270 (PurchaseNo, SEQ, ItemNo, Price, QTY, AMT, CostAMT, LotNo, SaleQTY, Notes) VALUES ('FLP2', 1, 'FLI2', 40, 1, 40, 0, '', 0, '')")
+        Exec("INSERT INTO QBF270 (PurchaseNo, SEQ, ItemNo, Price, QTY, AMT, CostAMT, LotNo, SaleQTY, Notes) VALUES ('FLP2', 2, 'FLI2', 40, 1, 40, 0, '', 0, '')")
+        AddBill("FLB2", #4/9/2031#, Nothing, "FLI2", 100, 200)
+        FormDriver.Run(Sub()
+                           Dim f As Form = Open(Of frmQBF260)()
+                           Ctl(Of ComboBox)(f, "cboID").SelectedValue = "FLP2"
+                           Pump()
+                           Press(f, "tbModify")
+                           Key(f, "txPurchaseNo", "")
+                           Assert.Equal("20310408001", Ctl(Of TextBox)(f, "txPurchaseNo").Text)
+                           Press(f, "tbSave")
+                           f.Close()
+                           f = Open(Of frmQBF240)()
+                           Ctl(Of ComboBox)(f, "cboID").SelectedValue = "FLB2"
+                           Pump()
+                           Press(f, "tbModify")
+                           Key(f, "txBillNo", "FLB2X")
+                           Key(f, "txBillNo", "FLB2Y")
+                           Press(f, "tbSave")
+                           f.Close()
+                       End Sub)
+        Assert.Equal("2", Db("SELECT COUNT(*) FROM QBF270 WHERE PurchaseNo = '20310408001'"))
+        Assert.Equal("300", Db("SELECT SUM(SaleAMT) FROM QBF250 WHERE BillNo = 'FLB2Y'"))
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM QBF250 WHERE BillNo IN ('FLB2', 'FLB2X')"))
+    End Sub
+
+    ' A purchase whose line is changed right after it was added keeps the line's lot number.
+    <Fact>
+    Public Sub PurchaseModifiedAfterAddKeepsLots()
+        AddItem("FLI3", "綠色杯子")
+        FormDriver.Run(Sub()
+                           Dim f As frmQBF260 = Open(Of frmQBF260)()
+                           Press(f, "tbAdd")
+                           Key(f, "txPurchaseDate", "2031/4/10")
+                           AddLine(f, "ItemNo", "FLI3", "QTY", 2, "Price", 40)
+                           Press(f, "tbSave")
+                           Press(f, "tbModify")
+                           CType(Lines(f).List(0), DataRowView)("QTY") = 3
+                           Lines(f).EndCurrentEdit()
+                           Press(f, "tbSave")
+                           f.Close()
+                       End Sub)
+        Assert.Equal("20310410001001 3", Db("SELECT LotNo + ' ' + CONVERT(varchar, QTY) FROM QBF270 WHERE PurchaseNo = '20310410001'"))
+    End Sub
     ' In lot mode an item on a bill line opens the item's lots; the lot picked gives the line its
     ' lot number and cost.
     <Fact>

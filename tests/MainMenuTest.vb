@@ -15,23 +15,19 @@ Public Class MainMenuTest
     <Fact>
     Public Sub DailyRemindersAtStart()
         Dim shown As New List(Of String)
-        Try
-            FormDriver.Run(
-                Sub()
-                    Answer = Function(d As Form)
-                                 shown.Add(d.GetType().Name & " " & (d.Owner Is Application.OpenForms("frmMain")))
-                                 d.Close()
-                                 Return True
-                             End Function
-                    Open(Of frmMain)().Close()
-                    For intLoop As Integer = 1 To 10
-                        Call New QBIDDAL.QBFPar().UpdatePar("chkR" & intLoop, "0")
-                    Next
-                    Open(Of frmMain)().Close()
-                End Sub)
-        Finally
-            Call New QBIDDAL.QBFPar().UpdatePar("chkR1", "1")
-        End Try
+        FormDriver.Run(
+            Sub()
+                Answer = Function(d As Form)
+                             shown.Add(d.GetType().Name & " " & (d.Owner Is Application.OpenForms("frmMain")))
+                             d.Close()
+                             Return True
+                         End Function
+                Open(Of frmMain)().Close()
+                For intLoop As Integer = 1 To 10
+                    Call New QBIDDAL.QBFPar().UpdatePar("chkR" & intLoop, "0")
+                Next
+                Open(Of frmMain)().Close()
+            End Sub)
         Assert.Equal({"frmShowRemind True"}, shown.ToArray())
     End Sub
 

@@ -40,28 +40,28 @@ Friend Module ReportData
         ' before its lines.
         Dim buy As New QBF260 With {.BegID = "RPP", .EndID = "RPP"}
         Dim ds As DataSet = buy.CreateDataSet()
-        Row(ds.Tables("QBF260"), "PurchaseNo", "RPP01", "PurchaseDate", "2001/01/10", "SupplierID", "RPS1", "PurchaseAMT", 1000, "Fees", 0,
+        NewRow(ds.Tables("QBF260"), "PurchaseNo", "RPP01", "PurchaseDate", "2001/01/10", "SupplierID", "RPS1", "PurchaseAMT", 1000, "Fees", 0,
             "PaymentAMT", 0, "APAMT", 1000, "Notes", "")
-        Row(ds.Tables("QBF260"), "PurchaseNo", "RPP02", "PurchaseDate", "2001/02/10", "SupplierID", "RPS2", "PurchaseAMT", 5000, "Fees", 0,
+        NewRow(ds.Tables("QBF260"), "PurchaseNo", "RPP02", "PurchaseDate", "2001/02/10", "SupplierID", "RPS2", "PurchaseAMT", 5000, "Fees", 0,
             "PaymentAMT", 5000, "APAMT", 0, "Notes", "")
         Save(buy.AddData(ds), buy)
-        Row(ds.Tables("QBF270"), "PurchaseNo", "RPP01", "SEQ", 1, "ItemNo", "RPI1", "Price", 10, "QTY", 100, "AMT", 1000, "CostAMT", 10,
+        NewRow(ds.Tables("QBF270"), "PurchaseNo", "RPP01", "SEQ", 1, "ItemNo", "RPI1", "Price", 10, "QTY", 100, "AMT", 1000, "CostAMT", 10,
             "LotNo", "RPL1", "SaleQTY", 0, "Notes", "")
-        Row(ds.Tables("QBF270"), "PurchaseNo", "RPP02", "SEQ", 1, "ItemNo", "RPI2", "Price", 1000, "QTY", 5, "AMT", 5000, "CostAMT", 1000,
+        NewRow(ds.Tables("QBF270"), "PurchaseNo", "RPP02", "SEQ", 1, "ItemNo", "RPI2", "Price", 1000, "QTY", 5, "AMT", 5000, "CostAMT", 1000,
             "LotNo", "RPL2", "SaleQTY", 0, "Notes", "")
         Save(buy.ModifyData(ds), buy)
 
         ' Listings: RPL01 (3 bids, won by RPU1) and RPL02 ended in 2001; RPL03 is still open.
         Dim bid As New QBF340 With {.BegID = "RPL", .EndID = "RPL"}
         ds = bid.CreateDataSet()
-        Row(ds.Tables("QBF340"), "SiteNo", "1", "BidNo", "RPL01", "ItemNo", "RPI1", "Days", 7, "StartDate", "2001/03/01", "EndDate", "2001/03/08",
+        NewRow(ds.Tables("QBF340"), "SiteNo", "1", "BidNo", "RPL01", "ItemNo", "RPI1", "Days", 7, "StartDate", "2001/03/01", "EndDate", "2001/03/08",
             "StartPrice", 30, "BidQTY", 3, "Notes", "", "SumEndQTY", 2, "SumEndAMT", 60)
-        Row(ds.Tables("QBF340"), "SiteNo", "1", "BidNo", "RPL02", "ItemNo", "RPI2", "Days", 7, "StartDate", "2001/04/01", "EndDate", "2001/04/08",
+        NewRow(ds.Tables("QBF340"), "SiteNo", "1", "BidNo", "RPL02", "ItemNo", "RPI2", "Days", 7, "StartDate", "2001/04/01", "EndDate", "2001/04/08",
             "StartPrice", 1500, "BidQTY", 1, "Notes", "", "SumEndQTY", 0, "SumEndAMT", 0)
-        Row(ds.Tables("QBF340"), "SiteNo", "1", "BidNo", "RPL03", "ItemNo", "RPI2", "Days", 7, "StartDate", "2001/05/01", "EndDate", "2070/01/01",
+        NewRow(ds.Tables("QBF340"), "SiteNo", "1", "BidNo", "RPL03", "ItemNo", "RPI2", "Days", 7, "StartDate", "2001/05/01", "EndDate", "2070/01/01",
             "StartPrice", 1400, "BidQTY", 1, "Notes", "", "SumEndQTY", 0, "SumEndAMT", 0)
         Save(bid.AddData(ds), bid)
-        Row(ds.Tables("QBF350"), "BidNo", "RPL01", "SEQ", 1, "CustomerID", "RPU1", "QTY", 2, "EndPrice", 30, "EndAMT", 60, "BillNo", "RPA01", "Notes", "")
+        NewRow(ds.Tables("QBF350"), "BidNo", "RPL01", "SEQ", 1, "CustomerID", "RPU1", "QTY", 2, "EndPrice", 30, "EndAMT", 60, "BillNo", "RPA01", "Notes", "")
         Save(bid.ModifyData(ds), bid)
 
         ' Bills: RPA01 (first deal, contacted, paid up) and RPA02 (repeat deal, 500 still due), each
@@ -78,15 +78,15 @@ Friend Module ReportData
         ' A return of the rice cooker.
         Dim back As New QBF560 With {.BegID = "RPR", .EndID = "RPR"}
         ds = back.CreateDataSet()
-        Row(ds.Tables("QBF560"), "BackNo", "RPR01", "BackDate", "2001/05/01", "CustomerID", "RPU2", "SumAMT", 1500, "Notes", "RPA02")
+        NewRow(ds.Tables("QBF560"), "BackNo", "RPR01", "BackDate", "2001/05/01", "CustomerID", "RPU2", "SumAMT", 1500, "Notes", "RPA02")
         Save(back.AddData(ds), back)
-        Row(ds.Tables("QBF570"), "BackNo", "RPR01", "SEQ", 1, "ItemNo", "RPI2", "QTY", 1, "AMT", 1500, "BillLotNo", "RPL2", "Notes", "")
+        NewRow(ds.Tables("QBF570"), "BackNo", "RPR01", "SEQ", 1, "ItemNo", "RPI2", "QTY", 1, "AMT", 1500, "BillLotNo", "RPL2", "Notes", "")
         Save(back.ModifyData(ds), back)
     End Sub
 
     Private Sub BillRow(ByVal ds As DataSet, ByVal billNo As String, ByVal billDate As String, ByVal customerID As String, ByVal state As String,
                         ByVal rName As String, ByVal rTel As String, ByVal amt As Integer, ByVal ar As Integer, ByVal first As Boolean)
-        Row(ds.Tables("QBF240"), "BillNo", billNo, "BillDate", billDate, "CustomerID", customerID, "PayMode", "0", "PayData", "",
+        NewRow(ds.Tables("QBF240"), "BillNo", billNo, "BillDate", billDate, "CustomerID", customerID, "PayMode", "0", "PayData", "",
             "BillState", state, "rName", rName, "rAddress", "", "rTel", rTel, "rMobile", "", "rEmail", "", "SumFreight", 0,
             "ForBuyer", True, "SumSaleAMT", amt, "SumAMT", amt, "BillAppraise", "1", "Description", "", "CustAppraise", "1",
             "CustComment", "", "ARAMT", ar, "Notes", "", "IsFirstTran", first, "SiteNo", "1", "FreightMode", "")
@@ -94,7 +94,7 @@ Friend Module ReportData
 
     Private Sub LineRow(ByVal ds As DataSet, ByVal billNo As String, ByVal amt As Integer, ByVal itemNo As String, ByVal price As Integer,
                         ByVal qty As Integer, ByVal cost As Integer, ByVal lotNo As String)
-        Row(ds.Tables("QBF250"), "BillNo", billNo, "SEQ", 1, "ItemNo", itemNo, "Price", price, "QTY", qty, "SaleAMT", amt,
+        NewRow(ds.Tables("QBF250"), "BillNo", billNo, "SEQ", 1, "ItemNo", itemNo, "Price", price, "QTY", qty, "SaleAMT", amt,
             "Freight", 0, "ADExpense", 0, "OtherExpense", 0, "StockCost", cost, "CostAMT", cost * qty, "ProfitAMT", amt - cost * qty,
             "LotNo", lotNo, "Notes", "")
     End Sub
@@ -109,17 +109,9 @@ Friend Module ReportData
         End If
         Dim ds As DataSet = dal.CreateDataSet()
         For Each pairs() As Object In rows
-            Row(ds.Tables(table), pairs)
+            NewRow(ds.Tables(table), pairs)
         Next
         Save(dal.AddData(ds), dal)
-    End Sub
-
-    Private Sub Row(ByVal table As DataTable, ByVal ParamArray pairs() As Object)
-        Dim r As DataRow = table.NewRow()
-        For i As Integer = 0 To pairs.Length - 1 Step 2
-            r(CStr(pairs(i))) = pairs(i + 1)
-        Next
-        table.Rows.Add(r)
     End Sub
 
     Private Sub Save(ByVal ok As Boolean, ByVal dal As DALBase)

@@ -114,11 +114,6 @@ Public Class SettingsMailTests
         Return f
     End Function
 
-    Private Shared Sub Click(ByVal f As Form, ByVal name As String)
-        Ctl(Of Button)(f, name).PerformClick()
-        Pump()
-    End Sub
-
     ''' <summary>A header's value, its =?utf-8?Q?…?= and =?utf-8?B?…?= words decoded.</summary>
     Private Shared Function Header(ByVal mail As String, ByVal name As String) As String
         Dim value As String = Text.RegularExpressions.Regex.Match(mail, "^" & name & ": (.*(\r?\n[ \t].*)*)", Text.RegularExpressions.RegexOptions.Multiline).Groups(1).Value

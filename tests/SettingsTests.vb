@@ -15,11 +15,6 @@ Public Class SettingsTests
         Return New QBFPar().GetParValue(name)
     End Function
 
-    Private Shared Sub Click(ByVal f As Form, ByVal name As String)
-        Ctl(Of Button)(f, name).PerformClick()
-        Pump()
-    End Sub
-
     ' ---- 系統參數檔 -------------------------------------------------------------------------
 
     ''' <summary>Name, address and phone are saved trimmed and shown again on the next opening;
