@@ -20,8 +20,6 @@ Partial Class Form1
     Friend WithEvents numX As System.Windows.Forms.NumericUpDown
     Friend WithEvents lblY As System.Windows.Forms.Label
     Friend WithEvents numY As System.Windows.Forms.NumericUpDown
-    Friend WithEvents lblSize As System.Windows.Forms.Label
-    Friend WithEvents numSize As System.Windows.Forms.NumericUpDown
     Friend WithEvents pnlView As System.Windows.Forms.Panel
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents pnlBottom As System.Windows.Forms.Panel
@@ -41,8 +39,6 @@ Partial Class Form1
         Me.numX = New System.Windows.Forms.NumericUpDown
         Me.lblY = New System.Windows.Forms.Label
         Me.numY = New System.Windows.Forms.NumericUpDown
-        Me.lblSize = New System.Windows.Forms.Label
-        Me.numSize = New System.Windows.Forms.NumericUpDown
         Me.pnlView = New System.Windows.Forms.Panel
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
         Me.pnlBottom = New System.Windows.Forms.Panel
@@ -51,127 +47,70 @@ Partial Class Form1
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
         CType(Me.numX, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.numY, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.numSize, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.pnlTop.SuspendLayout()
         Me.pnlView.SuspendLayout()
         Me.pnlBottom.SuspendLayout()
         Me.SuspendLayout()
-        '
-        'pnlTop
-        '
         Me.pnlTop.Controls.Add(Me.butOpen)
         Me.pnlTop.Controls.Add(Me.butStamp)
         Me.pnlTop.Controls.Add(Me.lblX)
         Me.pnlTop.Controls.Add(Me.numX)
         Me.pnlTop.Controls.Add(Me.lblY)
         Me.pnlTop.Controls.Add(Me.numY)
-        Me.pnlTop.Controls.Add(Me.lblSize)
-        Me.pnlTop.Controls.Add(Me.numSize)
         Me.pnlTop.Dock = System.Windows.Forms.DockStyle.Top
         Me.pnlTop.Name = "pnlTop"
         Me.pnlTop.Size = New System.Drawing.Size(600, 72)
         Me.pnlTop.TabIndex = 0
-        '
-        'butOpen
-        '
         Me.butOpen.Location = New System.Drawing.Point(8, 6)
         Me.butOpen.Name = "butOpen"
         Me.butOpen.Size = New System.Drawing.Size(104, 26)
         Me.butOpen.TabIndex = 0
         Me.butOpen.Text = "開啟圖片..."
-        '
-        'butStamp
-        '
         Me.butStamp.Location = New System.Drawing.Point(120, 6)
         Me.butStamp.Name = "butStamp"
         Me.butStamp.Size = New System.Drawing.Size(104, 26)
         Me.butStamp.TabIndex = 1
         Me.butStamp.Text = "開啟印章..."
-        '
-        'lblX
-        '
         Me.lblX.Location = New System.Drawing.Point(8, 42)
         Me.lblX.Name = "lblX"
         Me.lblX.Size = New System.Drawing.Size(24, 20)
         Me.lblX.Text = "X"
         Me.lblX.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        '
-        'numX
-        '
         Me.numX.Location = New System.Drawing.Point(36, 42)
         Me.numX.Name = "numX"
         Me.numX.Size = New System.Drawing.Size(72, 20)
         Me.numX.TabIndex = 3
-        '
-        'lblY
-        '
         Me.lblY.Location = New System.Drawing.Point(112, 42)
         Me.lblY.Name = "lblY"
         Me.lblY.Size = New System.Drawing.Size(24, 20)
         Me.lblY.Text = "Y"
         Me.lblY.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        '
-        'numY
-        '
         Me.numY.Location = New System.Drawing.Point(140, 42)
         Me.numY.Name = "numY"
         Me.numY.Size = New System.Drawing.Size(72, 20)
         Me.numY.TabIndex = 4
-        '
-        'lblSize
-        '
-        Me.lblSize.Location = New System.Drawing.Point(220, 42)
-        Me.lblSize.Name = "lblSize"
-        Me.lblSize.Size = New System.Drawing.Size(72, 20)
-        Me.lblSize.Text = "大小(%)"
-        Me.lblSize.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        '
-        'numSize
-        '
-        Me.numSize.Location = New System.Drawing.Point(296, 42)
-        Me.numSize.Maximum = New Decimal(New Integer() {400, 0, 0, 0})
-        Me.numSize.Minimum = New Decimal(New Integer() {5, 0, 0, 0})
-        Me.numSize.Name = "numSize"
-        Me.numSize.Size = New System.Drawing.Size(64, 20)
-        Me.numSize.TabIndex = 5
-        Me.numSize.Value = New Decimal(New Integer() {100, 0, 0, 0})
-        '
-        'pnlView
-        '
         Me.pnlView.AutoScroll = True
         Me.pnlView.BackColor = System.Drawing.SystemColors.AppWorkspace
         Me.pnlView.Controls.Add(Me.PictureBox1)
         Me.pnlView.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlView.Name = "pnlView"
         Me.pnlView.TabIndex = 1
-        '
-        'PictureBox1
-        '
         Me.PictureBox1.Location = New System.Drawing.Point(0, 0)
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.PictureBox1.TabStop = False
-        '
-        'pnlBottom
-        '
         Me.pnlBottom.Controls.Add(Me.butOK)
         Me.pnlBottom.Controls.Add(Me.butCancel)
         Me.pnlBottom.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.pnlBottom.Name = "pnlBottom"
         Me.pnlBottom.Size = New System.Drawing.Size(600, 40)
         Me.pnlBottom.TabIndex = 2
-        '
-        'butOK
-        '
         Me.butOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.butOK.Location = New System.Drawing.Point(424, 7)
         Me.butOK.Name = "butOK"
         Me.butOK.Size = New System.Drawing.Size(80, 26)
         Me.butOK.TabIndex = 0
         Me.butOK.Text = "確定"
-        '
-        'butCancel
-        '
         Me.butCancel.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.butCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.butCancel.Location = New System.Drawing.Point(512, 7)
@@ -179,13 +118,7 @@ Partial Class Form1
         Me.butCancel.Size = New System.Drawing.Size(80, 26)
         Me.butCancel.TabIndex = 1
         Me.butCancel.Text = "取消"
-        '
-        'OpenFileDialog1
-        '
         Me.OpenFileDialog1.Filter = "圖片|*.bmp;*.jpg;*.jpeg;*.gif;*.png;*.tif;*.tiff|所有檔案|*.*"
-        '
-        'Form1
-        '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.CancelButton = Me.butCancel
         Me.ClientSize = New System.Drawing.Size(600, 440)
@@ -199,7 +132,6 @@ Partial Class Form1
         Me.Text = "圖片合成"
         CType(Me.numX, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.numY, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.numSize, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pnlTop.ResumeLayout(False)
         Me.pnlView.ResumeLayout(False)
         Me.pnlBottom.ResumeLayout(False)

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Lays a stamp or second picture over a picture and hands back the result. The stamp is placed
-''' with X/Y (pixels of the picture, from its top-left corner) and scaled by 大小.
+''' with X/Y (pixels of the picture, from its top-left corner).
 ''' </summary>
 Public Class Form1
     Private baseImage As Bitmap
@@ -46,18 +46,12 @@ Public Class Form1
         ShowPreview()
     End Sub
 
-    Private Function StampRect() As Rectangle
-        Return New Rectangle(numX.Value, numY.Value, _
-            Math.Max(1, stampImage.Width * numSize.Value \ 100), Math.Max(1, stampImage.Height * numSize.Value \ 100))
-    End Function
-
     Private Function Compose() As Bitmap
         Dim bmp As New Bitmap(baseImage.Width, baseImage.Height)
         Using grp As Graphics = Graphics.FromImage(bmp)
             grp.DrawImage(baseImage, 0, 0, baseImage.Width, baseImage.Height)
             If Not stampImage Is Nothing Then
-                grp.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-                grp.DrawImage(stampImage, StampRect)
+                grp.DrawImage(stampImage, numX.Value, numY.Value, stampImage.Width, stampImage.Height)
             End If
         End Using
         Return bmp
@@ -70,26 +64,21 @@ Public Class Form1
         If Not imgOld Is Nothing Then imgOld.Dispose()
     End Sub
 
-    Private Sub butOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOpen.Click
+    Private Sub butOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOpen.Click, butStamp.Click
         If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Try
-            OpenBase(OpenFileDialog1.FileName)
-        Catch ex As Exception
-            MessageBox.Show("無法載入圖檔！！" & vbCrLf & ex.Message, "訊息", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-        End Try
-    End Sub
-
-    Private Sub butStamp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butStamp.Click
-        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
-        Try
-            OpenStamp(OpenFileDialog1.FileName)
+            If sender Is butOpen Then
+                OpenBase(OpenFileDialog1.FileName)
+            Else
+                OpenStamp(OpenFileDialog1.FileName)
+            End If
         Catch ex As Exception
             MessageBox.Show("無法載入圖檔！！" & vbCrLf & ex.Message, "訊息", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
     Private Sub Settings_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) _
-            Handles numX.ValueChanged, numY.ValueChanged, numSize.ValueChanged
+            Handles numX.ValueChanged, numY.ValueChanged
         ShowPreview()
     End Sub
 

@@ -236,6 +236,9 @@ Public Class SingleFormBase
                         Dim arrColumns(dgStyle.GridColumnStyles.Count - 1) As DataGridColumnStyle
                         dgStyle.GridColumnStyles.CopyTo(arrColumns, 0)
                         mGridColumns(dgStyle) = arrColumns
+                        For Each dgColumn As DataGridColumnStyle In arrColumns
+                            If TypeOf dgColumn Is DataGridTextBoxColumn Then AddHandler CType(dgColumn, DataGridTextBoxColumn).TextBox.KeyPress, AddressOf GridKeyPress
+                        Next
                     ElseIf dgStyle.GridColumnStyles.Count = 0 AndAlso CType(mGridColumns(dgStyle), DataGridColumnStyle()).Length > 0 Then
                         dgStyle.GridColumnStyles.AddRange(CType(mGridColumns(dgStyle), DataGridColumnStyle()))
                         grd.SetDataBinding(grd.DataSource, grd.DataMember)
@@ -245,6 +248,14 @@ Public Class SingleFormBase
                 KeepGridColumns(ctl)
             End If
         Next
+    End Sub
+
+    ' Mono's DataGrid adds the new line when its current cell moves onto it; in an empty grid the
+    ' current cell is there already, and the first thing typed would go into no line.
+    Private Sub GridKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+        Dim grd As DataGrid = CType(CType(sender, Control).Parent, DataGrid)
+        Dim cm As CurrencyManager = CType(Me.BindingContext(grd.DataSource, grd.DataMember), CurrencyManager)
+        If cm.Count = 0 Then cm.AddNew()
     End Sub
 
     ' .NET's EndCurrentEdit takes the bound controls' values into the row; Mono's does not, and the
@@ -496,8 +507,12 @@ Public Class SingleFormBase
     Private Sub DoSave(ByVal sender As Object, ByVal e As EventArgs)
         If mBM Is Nothing OrElse Not IsEditing() Then Exit Sub
         Try
-            ' The line being typed goes into its table first: validating the fields writes the
-            ' master row, which drops a new line still in its edit.
+            ' The cell being typed goes into its line, as leaving it would, and the line into its
+            ' table: validating the fields writes the master row, which drops a line in its edit.
+            If TypeOf Me.ActiveControl Is DataGridTextBox Then
+                Dim grd As DataGrid = CType(Me.ActiveControl.Parent, DataGrid)
+                grd.EndEdit(grd.TableStyles(0).GridColumnStyles(grd.CurrentCell.ColumnNumber), grd.CurrentCell.RowNumber, False)
+            End If
             Dim bmDetail As BindingManagerBase = DetailManager()
             If Not bmDetail Is Nothing Then bmDetail.EndCurrentEdit()
             ' Validating every field also runs the checks of the one in hand, which a toolbar click

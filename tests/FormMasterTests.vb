@@ -118,6 +118,7 @@ Public Class FormMasterTests
                            rank.SelectedIndex = rank.FindStringExact("優良客戶")
                            f.GetType().GetMethod("cboRankNo_SelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {rank, EventArgs.Empty})
                            Press(f, "tbSave")
+                           Assert.Equal("優良客戶", rank.Text)
                            Assert.Equal("1", DalDb.Scalar("SELECT FM FROM QBF110 WHERE CustomerID = 'FM110A'"))
                            Dim rankNo As String = CStr(DalDb.Scalar("SELECT RankNo FROM QBF110 WHERE CustomerID = 'FM110A'"))
                            Assert.Equal(rankNo, CStr(DalDb.Scalar("SELECT RankNo FROM QBF100 WHERE RankName = '優良客戶'")))

@@ -28,26 +28,25 @@ Public Class FormTransTests
         Pump()
     End Sub
 
-    ' A line typed into the grid's new-row line cell by cell, as a user does (entering that line
-    ' adds a row in its edit); the last cell is not left.
-    Private Shared Sub TypeLine(ByVal f As Form, ByVal ParamArray pairs() As Object)
+    ' X's own mouse and key events (xdotool), as a user's reach the form.
+    Private Shared Sub Xdo(ByVal args As String)
+        Diagnostics.Process.Start("xdotool", args).WaitForExit()
+        For intLoop As Integer = 1 To 10
+            Pump()
+            Threading.Thread.Sleep(30)
+        Next
+    End Sub
+
+    ' A line typed into the grid as a user does: a click on its new-row line, then the values with
+    ' Tab between ("" passes a cell); the last cell is not left.
+    Private Shared Sub TypeLine(ByVal f As Form, ByVal ParamArray values() As String)
         Dim g As DataGrid = Ctl(Of DataGrid)(f, "DataGrid1")
-        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        Dim intRow As Integer = Lines(f).Count
-        g.Focus()
-        Lines(f).AddNew()
-        For intLoop As Integer = 0 To pairs.Length - 1 Step 2
-            Dim intCol As Integer = 0
-            Do Until g.TableStyles(0).GridColumnStyles(intCol).MappingName = CStr(pairs(intLoop))
-                intCol += 1
-            Loop
-            g.CurrentCell = New DataGridCell(intRow, intCol)
-            Pump()
-            Dim txCell As TextBox = CType(g.TableStyles(0).GridColumnStyles(intCol), DataGridTextBoxColumn).TextBox
-            txCell.Focus()
-            GetType(Control).GetMethod("OnKeyPress", flags).Invoke(txCell, {New KeyPressEventArgs("1"c)})
-            txCell.Text = CStr(pairs(intLoop + 1))
-            Pump()
+        Dim rct As Drawing.Rectangle = g.GetCellBounds(Lines(f).Count, 0)
+        Dim pt As Drawing.Point = g.PointToScreen(New Drawing.Point(rct.X + 5, rct.Y + 5))
+        Xdo("mousemove " & pt.X & " " & pt.Y & " click 1")
+        For intLoop As Integer = 0 To values.Length - 1
+            If intLoop > 0 Then Xdo("key Tab")
+            If values(intLoop) <> "" Then Xdo("type " & values(intLoop))
         Next
     End Sub
 
@@ -269,8 +268,7 @@ Public Class FormTransTests
         Assert.Equal("FTS6 150 2031/04/05", Db("SELECT SupplierID + ' ' + CONVERT(varchar, APAMT) + ' ' + CONVERT(varchar, PurchaseDate, 111) FROM QBF260 WHERE PurchaseNo = '20310405001'"))
     End Sub
 
-    ' Saving a purchase without a supplier asks first: No keeps it in hand, unsaved; Yes saves it,
-    ' with the line typed last, which 存檔 ends first.
+    ' Saving a purchase without a supplier asks first: No keeps it in hand, unsaved; Yes saves it.
     <Fact>
     Public Sub Purchase_SaveWithoutSupplierAsks()
         AddItem("FTI7", "橘色杯子")
@@ -280,7 +278,7 @@ Public Class FormTransTests
                            Ctl(Of ComboBox)(f, "cboID").SelectedValue = "FTP7"
                            Pump()
                            Press(f, "tbModify")
-                           TypeLine(f, "ItemNo", "FTI7", "QTY", "2", "Price", "30")
+                           AddLine(f, "ItemNo", "FTI7", "QTY", 2, "Price", 30)
                            FormDriver.MessageAnswer = DialogResult.No
                            Press(f, "tbSave")
                            Assert.Contains("您的廠商代號尚未輸入，是否仍要儲存？", Messages)
@@ -290,7 +288,28 @@ Public Class FormTransTests
                            Press(f, "tbSave")
                            f.Close()
                        End Sub)
-        Assert.Equal("60 60", Db("SELECT CONVERT(varchar, SUM(l.AMT)) + ' ' + CONVERT(varchar, MAX(p.PurchaseAMT)) FROM QBF270 l INNER JOIN QBF260 p ON l.PurchaseNo = p.PurchaseNo WHERE p.PurchaseNo = 'FTP7'"))
+        Assert.Equal("60", Db("SELECT SUM(AMT) FROM QBF270 WHERE PurchaseNo = 'FTP7'"))
+    End Sub
+
+    ' Lines typed into a new purchase and saved at once (the last cell not left) are saved whole.
+    <Fact>
+    Public Sub Purchase_LinesTypedThenSaved()
+        AddItem("FTI11", "米色杯子")
+        Exec("INSERT INTO QBF120 (SupplierID, SupplierName) VALUES ('FTS11', '米行')")
+        FormDriver.Run(Sub()
+                           Dim f As frmQBF260 = Open(Of frmQBF260)()
+                           Press(f, "tbAdd")
+                           Key(f, "txPurchaseDate", "2031/4/12")
+                           Key(f, "txSupplierID", "FTS11")
+                           TypeLine(f, "FTI11", "", "30", "3")
+                           Press(f, "tbSave")
+                           Press(f, "tbModify")
+                           TypeLine(f, "FTI11", "", "40", "2")
+                           Press(f, "tbSave")
+                           f.Close()
+                       End Sub)
+        Assert.Equal("FTI11 2 80,FTI11 3 90", Db("SELECT MIN(ItemNo + ' ' + CONVERT(varchar, QTY) + ' ' + CONVERT(varchar, AMT)) + ',' + MAX(ItemNo + ' ' + CONVERT(varchar, QTY) + ' ' + CONVERT(varchar, AMT)) FROM QBF270 WHERE PurchaseNo = '20310412001'"))
+        Assert.Equal("170", Db("SELECT PurchaseAMT FROM QBF260 WHERE PurchaseNo = '20310412001'"))
     End Sub
 
     ' In item mode a double-click on a line opens the item picker once: the item picked gives the

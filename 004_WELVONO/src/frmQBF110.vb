@@ -186,6 +186,8 @@ Partial Public Class frmQBF110
         rMale.Enabled = (Me.CurrActionMode = FormActionMode.AddNew Or Me.CurrActionMode = FormActionMode.Modify)
         rFemale.Enabled = (Me.CurrActionMode = FormActionMode.AddNew Or Me.CurrActionMode = FormActionMode.Modify)
         butFindNo.Visible = (Me.CurrActionMode = FormActionMode.AddNew)
+        ' A save reloads the ranks, and the combo shows the rank again.
+        cboRankNo.SelectedValue = txRankNo.Text
     End Sub
 
     Protected Overrides Sub RunLookupData()

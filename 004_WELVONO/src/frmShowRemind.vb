@@ -35,8 +35,7 @@ Public Class frmShowRemind
                 sMsg = CStr(iRow + 1) + "." + sCaption + "件數共 " + (iCnt.ToString) + " 件"
                 lb.Text = sMsg
                 ' iRow counts only shown reminders, so numbering has no gaps. The ten lines share
-                ' the room between the picture and the buttons however the form is scaled: unscaled,
-                ' the third one sits at 70 + 2*24 = 118.
+                ' the room between the picture and the buttons (unscaled, 24 apart from 70 down).
                 iStep = (bnOK.Top - pbIcon.Bottom - 10) \ 10
                 lb.Location = New Point(80, iRow * iStep + pbIcon.Bottom + 10)
                 lb.Height = iStep

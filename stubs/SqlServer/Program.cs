@@ -58,7 +58,6 @@ sealed class Session(TcpClient client, string file)
                         engine.Batch(Encoding.Unicode.GetString(msg, r.Pos, msg.Length - r.Pos), w);
                         break;
                     case 0x03: Rpc(msg, engine, w); break;
-                    case 0x06: w.DoneToken(TdsWriter.Done, 0x20, 0, 0); break;   // attention
                     default:
                         w.Error(40000, $"The SQL stand-in does not take TDS messages of type 0x{type:X2}.");
                         w.DoneToken(TdsWriter.Done, 0x02, 0, 0);
