@@ -21,6 +21,9 @@ Public Class frmShowRemind
         Dim dv As DataView
         Dim strChk As String
         Const ikMax As Integer = 9
+        ' The ten lines share the room between the picture and the buttons (unscaled, 24 apart
+        ' from 70 down).
+        iStep = (bnOK.Top - pbIcon.Bottom - 10) \ 10
         ' Reminder slots 0 to 9 pair with settings chkR1 to chkR10, e.g. slot 0 is switched by
         ' chkR1.
         For iPos As Integer = 0 To ikMax
@@ -34,9 +37,7 @@ Public Class frmShowRemind
                 sCaption = CStr(dv(0).Item("Caption"))
                 sMsg = CStr(iRow + 1) + "." + sCaption + "件數共 " + (iCnt.ToString) + " 件"
                 lb.Text = sMsg
-                ' iRow counts only shown reminders, so numbering has no gaps. The ten lines share
-                ' the room between the picture and the buttons (unscaled, 24 apart from 70 down).
-                iStep = (bnOK.Top - pbIcon.Bottom - 10) \ 10
+                ' iRow counts only shown reminders, so numbering has no gaps.
                 lb.Location = New Point(80, iRow * iStep + pbIcon.Bottom + 10)
                 lb.Height = iStep
                 lb.Width = 300
