@@ -368,7 +368,7 @@ Public Class SingleFormBase
             If Not fiMaster Is Nothing AndAlso Not fiKey Is Nothing AndAlso Not miMoved Is Nothing AndAlso Not miSetSource Is Nothing Then
                 Dim bmMaster As BindingManagerBase = CType(fiMaster.GetValue(bmDetail), BindingManagerBase)
                 RemoveHandler bmMaster.PositionChanged, CType([Delegate].CreateDelegate(GetType(EventHandler), bmDetail, miMoved), EventHandler)
-                Dim objFollower As New DetailFollower(bmMaster, bmDetail, CType(fiKey.GetValue(bmDetail), ComponentModel.PropertyDescriptor), miSetSource, rel)
+                Dim objFollower As New DetailFollower(Me, bmMaster, bmDetail, CType(fiKey.GetValue(bmDetail), ComponentModel.PropertyDescriptor), miSetSource, rel)
                 AddHandler bmMaster.PositionChanged, AddressOf objFollower.Master_PositionChanged
                 AddHandler rel.ParentTable.ColumnChanged, AddressOf objFollower.Parent_ColumnChanged
             End If
@@ -377,15 +377,21 @@ Public Class SingleFormBase
     End Sub
 
     ' Moves a detail manager onto the lines of its master's current row, in place of Mono's own
-    ' handler, and never onto no row.
+    ' handler, and never onto no row. Mono's grid, given other lines, writes the text last typed
+    ' into each of its cells into the line then current, though it went into its own line when the
+    ' cell was left; and it begins an edit that takes the focus, so the box that had it is validated
+    ' and writes its text into the master row now current. So the cell being typed goes into its
+    ' line first and no cell keeps typed text, and the box that had the focus keeps it, unchecked.
     Private Class DetailFollower
+        Private mForm As SingleFormBase
         Private mMaster As BindingManagerBase
         Private mDetail As BindingManagerBase
         Private mKey As ComponentModel.PropertyDescriptor
         Private mSetSource As Reflection.MethodInfo
         Private mRelation As DataRelation
 
-        Public Sub New(ByVal bmMaster As BindingManagerBase, ByVal bmDetail As BindingManagerBase, ByVal pdKey As ComponentModel.PropertyDescriptor, ByVal miSetSource As Reflection.MethodInfo, ByVal rel As DataRelation)
+        Public Sub New(ByVal frm As SingleFormBase, ByVal bmMaster As BindingManagerBase, ByVal bmDetail As BindingManagerBase, ByVal pdKey As ComponentModel.PropertyDescriptor, ByVal miSetSource As Reflection.MethodInfo, ByVal rel As DataRelation)
+            mForm = frm
             mMaster = bmMaster
             mDetail = bmDetail
             mKey = pdKey
@@ -398,7 +404,40 @@ Public Class SingleFormBase
         End Function
 
         Public Sub Master_PositionChanged(ByVal sender As Object, ByVal e As EventArgs)
-            If HasCurrent() Then mSetSource.Invoke(mDetail, New Object() {mKey.GetValue(mMaster.Current)})
+            If Not HasCurrent() Then Exit Sub
+            EndGridEdits(mForm)
+            Dim ctlFocused As Control = mForm.ActiveControl
+            If ctlFocused Is Nothing Then
+                mSetSource.Invoke(mDetail, New Object() {mKey.GetValue(mMaster.Current)})
+                Exit Sub
+            End If
+            Dim blnChecks As Boolean = ctlFocused.CausesValidation
+            ctlFocused.CausesValidation = False
+            Try
+                mSetSource.Invoke(mDetail, New Object() {mKey.GetValue(mMaster.Current)})
+                If Not ctlFocused.Focused Then ctlFocused.Focus()
+            Finally
+                ctlFocused.CausesValidation = blnChecks
+            End Try
+        End Sub
+
+        Private Sub EndGridEdits(ByVal parent As Control)
+            For Each ctl As Control In parent.Controls
+                If TypeOf ctl Is DataGrid Then
+                    Dim grd As DataGrid = CType(ctl, DataGrid)
+                    For Each dgStyle As DataGridTableStyle In grd.TableStyles
+                        For Each dgColumn As DataGridColumnStyle In dgStyle.GridColumnStyles
+                            If TypeOf dgColumn Is DataGridTextBoxColumn Then
+                                Dim txtCell As DataGridTextBox = CType(CType(dgColumn, DataGridTextBoxColumn).TextBox, DataGridTextBox)
+                                If txtCell.Visible AndAlso Not txtCell.IsInEditOrNavigateMode Then grd.EndEdit(dgColumn, grd.CurrentCell.RowNumber, False)
+                                txtCell.IsInEditOrNavigateMode = True
+                            End If
+                        Next
+                    Next
+                Else
+                    EndGridEdits(ctl)
+                End If
+            Next
         End Sub
 
         ' The lines are also those of the key the current master row takes (a new bill or

@@ -351,21 +351,30 @@ Public Class FormTransTests
         Assert.Equal("FTI10 100", Db("SELECT ItemNo + ' ' + CONVERT(varchar, Price) FROM QBF250 WHERE BillNo = 'FTB10'"))
     End Sub
 
-    ' A purchase whose number is cleared in 修改 takes a new one from its date, and a bill
-    ' renamed twice in one 修改 takes the last: both keep their lines.
+    ' A purchase whose lines were typed into the grid, then its number cleared in 修改, takes a new
+    ' number from its date, and a bill renamed twice in one 修改 takes the last: both keep their
+    ' lines, and the purchase's total is that of its lines.
     <Fact>
     Public Sub RenameKeepsLines()
         AddItem("FLI2", "藍色杯子")
-        Exec("INSERT INTO QBF260 (PurchaseNo, PurchaseDate, PurchaseAMT, Fees, PaymentAMT, APAMT) VALUES ('FLP2', @p0, 80, 0, 0, 80)", #4/8/2031#)
-        Exec("INSERT INTO QBF270 (PurchaseNo, SEQ, ItemNo, Price, QTY, AMT, CostAMT, LotNo, SaleQTY, Notes) VALUES ('FLP2', 1, 'FLI2', 40, 1, 40, 0, '', 0, '')")
-        Exec("INSERT INTO QBF270 (PurchaseNo, SEQ, ItemNo, Price, QTY, AMT, CostAMT, LotNo, SaleQTY, Notes) VALUES ('FLP2', 2, 'FLI2', 40, 1, 40, 0, '', 0, '')")
+        AddItem("FLI4", "紫色杯子")
+        Exec("INSERT INTO QBF260 (PurchaseNo, PurchaseDate, PurchaseAMT, Fees, PaymentAMT, APAMT) VALUES ('FLP2', @p0, 0, 0, 0, 0)", #4/8/2031#)
         AddBill("FLB2", #4/9/2031#, Nothing, "FLI2", 100, 200)
         FormDriver.Run(Sub()
                            Dim f As Form = Open(Of frmQBF260)()
                            Ctl(Of ComboBox)(f, "cboID").SelectedValue = "FLP2"
                            Pump()
                            Press(f, "tbModify")
-                           Key(f, "txPurchaseNo", "")
+                           TypeLine(f, "FLI2", "", "250", "3")
+                           TypeLine(f, "FLI4", "", "480", "2")
+                           Press(f, "tbSave")
+                           Press(f, "tbModify")
+                           Dim txNo As TextBox = Ctl(Of TextBox)(f, "txPurchaseNo")
+                           Dim pt As Drawing.Point = txNo.PointToScreen(New Drawing.Point(5, 5))
+                           Xdo("mousemove " & pt.X & " " & pt.Y & " click 1")
+                           Xdo("key End BackSpace BackSpace BackSpace BackSpace")
+                           pt = Ctl(Of TextBox)(f, "txNotes").PointToScreen(New Drawing.Point(5, 5))
+                           Xdo("mousemove " & pt.X & " " & pt.Y & " click 1")
                            Assert.Equal("20310408001", Ctl(Of TextBox)(f, "txPurchaseNo").Text)
                            Press(f, "tbSave")
                            f.Close()
@@ -378,7 +387,8 @@ Public Class FormTransTests
                            Press(f, "tbSave")
                            f.Close()
                        End Sub)
-        Assert.Equal("2", Db("SELECT COUNT(*) FROM QBF270 WHERE PurchaseNo = '20310408001'"))
+        Assert.Equal("FLI2 250 3,FLI4 480 2", Db("SELECT MIN(ItemNo + ' ' + CONVERT(varchar, Price) + ' ' + CONVERT(varchar, QTY)) + ',' + MAX(ItemNo + ' ' + CONVERT(varchar, Price) + ' ' + CONVERT(varchar, QTY)) FROM QBF270 WHERE PurchaseNo = '20310408001'"))
+        Assert.Equal("1710", Db("SELECT PurchaseAMT FROM QBF260 WHERE PurchaseNo = '20310408001'"))
         Assert.Equal("300", Db("SELECT SUM(SaleAMT) FROM QBF250 WHERE BillNo = 'FLB2Y'"))
         Assert.Equal("0", Db("SELECT COUNT(*) FROM QBF250 WHERE BillNo IN ('FLB2', 'FLB2X')"))
     End Sub
@@ -511,5 +521,28 @@ Public Class FormTransTests
                        End Sub)
         Assert.Equal("0 0", Db("SELECT COUNT(*) FROM " & head & " WHERE " & key & " = '" & no & "'") & " " &
                             Db("SELECT COUNT(*) FROM " & detail & " WHERE " & key & " = '" & no & "'"))
+    End Sub
+
+    ' Moving with the toolbar writes nothing: three purchases passed with > and the last saved
+    ' unchanged keep their dates.
+    <Fact>
+    Public Sub Purchase_MovesWriteNothing()
+        For intDay As Integer = 1 To 3
+            AddItem("FTM" & intDay, "移動用杯子")
+            Exec("INSERT INTO QBF260 (PurchaseNo, PurchaseDate, PurchaseAMT, Fees, PaymentAMT, APAMT) VALUES (@p0, @p1, 10, 0, 0, 10)", "FTM" & intDay, New Date(2031, 8, intDay))
+            Exec("INSERT INTO QBF270 (PurchaseNo, SEQ, ItemNo, Price, QTY, AMT, CostAMT, LotNo, SaleQTY, Notes) VALUES (@p0, 1, @p0, 10, 1, 10, 0, '', 0, '')", "FTM" & intDay)
+        Next
+        FormDriver.Run(Sub()
+                           Dim f As Form = Open(Of frmQBF260)()
+                           Ctl(Of ComboBox)(f, "cboID").SelectedValue = "FTM1"
+                           Pump()
+                           Press(f, "tbNext")
+                           Press(f, "tbNext")
+                           Assert.Equal("FTM3 2031/08/03", Ctl(Of TextBox)(f, "txPurchaseNo").Text & " " & Ctl(Of TextBox)(f, "txPurchaseDate").Text)
+                           Press(f, "tbModify")
+                           Press(f, "tbSave")
+                           f.Close()
+                       End Sub)
+        Assert.Equal("FTM1 2031/08/01,FTM2 2031/08/02,FTM3 2031/08/03", Db("SELECT MIN(PurchaseNo + ' ' + CONVERT(varchar, PurchaseDate, 111)) + ',' + MAX(CASE WHEN PurchaseNo = 'FTM2' THEN PurchaseNo + ' ' + CONVERT(varchar, PurchaseDate, 111) END) + ',' + MAX(PurchaseNo + ' ' + CONVERT(varchar, PurchaseDate, 111)) FROM QBF260 WHERE PurchaseNo LIKE 'FTM%'"))
     End Sub
 End Class
