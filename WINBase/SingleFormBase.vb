@@ -258,6 +258,21 @@ Public Class SingleFormBase
         If cm.Count = 0 Then cm.AddNew()
     End Sub
 
+    ' The cell being typed goes into its line, and no cell of the grids met keeps typed text (see
+    ' DetailFollower).
+    Private Sub EndGridEdits()
+        For Each entry As DictionaryEntry In mGridColumns
+            Dim grd As DataGrid = CType(entry.Key, DataGridTableStyle).DataGrid
+            For Each dgColumn As DataGridColumnStyle In CType(entry.Value, DataGridColumnStyle())
+                If TypeOf dgColumn Is DataGridTextBoxColumn Then
+                    Dim txtCell As DataGridTextBox = CType(CType(dgColumn, DataGridTextBoxColumn).TextBox, DataGridTextBox)
+                    If txtCell.Visible AndAlso Not txtCell.IsInEditOrNavigateMode Then grd.EndEdit(dgColumn, grd.CurrentCell.RowNumber, False)
+                    txtCell.IsInEditOrNavigateMode = True
+                End If
+            Next
+        Next
+    End Sub
+
     ' .NET's EndCurrentEdit takes the bound controls' values into the row; Mono's does not, and the
     ' forms put a new number or date into a box in code, then call EndCurrentEdit themselves to
     ' save it. So while adding or modifying, a value put into a box bound to the master other than
@@ -405,39 +420,16 @@ Public Class SingleFormBase
 
         Public Sub Master_PositionChanged(ByVal sender As Object, ByVal e As EventArgs)
             If Not HasCurrent() Then Exit Sub
-            EndGridEdits(mForm)
+            mForm.EndGridEdits()
             Dim ctlFocused As Control = mForm.ActiveControl
-            If ctlFocused Is Nothing Then
-                mSetSource.Invoke(mDetail, New Object() {mKey.GetValue(mMaster.Current)})
-                Exit Sub
-            End If
-            Dim blnChecks As Boolean = ctlFocused.CausesValidation
-            ctlFocused.CausesValidation = False
+            Dim blnChecks As Boolean = Not ctlFocused Is Nothing AndAlso ctlFocused.CausesValidation
+            If blnChecks Then ctlFocused.CausesValidation = False
             Try
                 mSetSource.Invoke(mDetail, New Object() {mKey.GetValue(mMaster.Current)})
-                If Not ctlFocused.Focused Then ctlFocused.Focus()
             Finally
-                ctlFocused.CausesValidation = blnChecks
+                If blnChecks Then ctlFocused.CausesValidation = True
             End Try
-        End Sub
-
-        Private Sub EndGridEdits(ByVal parent As Control)
-            For Each ctl As Control In parent.Controls
-                If TypeOf ctl Is DataGrid Then
-                    Dim grd As DataGrid = CType(ctl, DataGrid)
-                    For Each dgStyle As DataGridTableStyle In grd.TableStyles
-                        For Each dgColumn As DataGridColumnStyle In dgStyle.GridColumnStyles
-                            If TypeOf dgColumn Is DataGridTextBoxColumn Then
-                                Dim txtCell As DataGridTextBox = CType(CType(dgColumn, DataGridTextBoxColumn).TextBox, DataGridTextBox)
-                                If txtCell.Visible AndAlso Not txtCell.IsInEditOrNavigateMode Then grd.EndEdit(dgColumn, grd.CurrentCell.RowNumber, False)
-                                txtCell.IsInEditOrNavigateMode = True
-                            End If
-                        Next
-                    Next
-                Else
-                    EndGridEdits(ctl)
-                End If
-            Next
+            If Not ctlFocused Is Nothing AndAlso Not ctlFocused.Focused Then ctlFocused.Focus()
         End Sub
 
         ' The lines are also those of the key the current master row takes (a new bill or
