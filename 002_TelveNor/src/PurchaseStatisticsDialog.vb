@@ -127,6 +127,7 @@ Public Class PurchaseStatisticsDialog
                     End If
                 End If
         End Select
+        frmSelectData.Dispose()
     End Sub
 
     Private Sub dtBegDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtBegDate.ValueChanged, dtEndDate.ValueChanged
