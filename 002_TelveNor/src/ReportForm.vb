@@ -113,11 +113,11 @@ Public Class ReportForm
                             Dim strParID As QBIDDAL.QBFPar = New QBIDDAL.QBFPar
 
                             ' Each value is wrapped in single quotes to form a Crystal string
-                            ' literal, so a stored value that contains a single quote ends the
-                            ' literal early.
-                            MyReport.DataDefinition.FormulaFields("CompanyName").Text = "'" & strParID.GetParValue("comCompanyName") & "'"
-                            MyReport.DataDefinition.FormulaFields("Tel").Text = "'" & "TEL：" & strParID.GetParValue("comTEL") & "'  "
-                            MyReport.DataDefinition.FormulaFields("Address").Text = "'" & strParID.GetParValue("comAddress") & "'"
+                            ' literal, and any single quote in a stored value is doubled inside
+                            ' the literal.
+                            MyReport.DataDefinition.FormulaFields("CompanyName").Text = "'" & Replace(strParID.GetParValue("comCompanyName"), "'", "''") & "'"
+                            MyReport.DataDefinition.FormulaFields("Tel").Text = "'" & "TEL：" & Replace(strParID.GetParValue("comTEL"), "'", "''") & "'  "
+                            MyReport.DataDefinition.FormulaFields("Address").Text = "'" & Replace(strParID.GetParValue("comAddress"), "'", "''") & "'"
 
                         Case 1
                             strReportName = "QBR112"
@@ -215,8 +215,8 @@ Public Class ReportForm
 
             End Select
 
-            ' This runs for every branch, including those that already loaded the layout above.
-            MyReport.Load(GetReportPath + strReportName + ".rpt")
+            ' Loads the layout only for branches that did not already load it above.
+            If Not MyReport.IsLoaded Then MyReport.Load(GetReportPath + strReportName + ".rpt")
             MyReport.SetDataSource(data)
 
             Me.Text = "報表預覽 - " + dialogForm.Text

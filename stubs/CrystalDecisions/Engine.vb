@@ -12,11 +12,18 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Private mDataDefinition As New DataDefinition
         Private mReportDefinition As New ReportDefinition
 
-        ''' <summary>Keeps the layout's path; the file itself is not read. Formula values set
-        ''' before a second Load are kept.</summary>
+        ''' <summary>Keeps the layout's path; the file itself is not read. As a fresh layout,
+        ''' it drops formula values set before.</summary>
         Public Sub Load(ByVal filename As String)
             mFileName = filename
+            mDataDefinition = New DataDefinition
         End Sub
+
+        Public ReadOnly Property IsLoaded() As Boolean
+            Get
+                Return mFileName <> ""
+            End Get
+        End Property
 
         Public Sub SetDataSource(ByVal dataSet As DataSet)
             mData = dataSet
