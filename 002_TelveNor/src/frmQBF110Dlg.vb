@@ -68,8 +68,9 @@ Partial Public Class frmQBF110Dlg
 
         ' The popup lines up with the name textbox and opens just below the clicked button; Mid
         ' drops the "cbo" prefix, e.g. "cboBegCustomerID" becomes "BegCustomerID".
-        With New QBIDPub.frmSelectData(X + GroupBox1.Location.X + txCustomerName.Location.X, _
+        Using frm As New QBIDPub.frmSelectData(X + GroupBox1.Location.X + txCustomerName.Location.X, _
                        Y + GroupBox1.Location.Y + sender.Location.Y + sender.Height, Mid(sender.name, 4))
+        With frm
             .SetParentForm = Me
 
             Select Case CStr(sender.name)
@@ -99,6 +100,7 @@ Partial Public Class frmQBF110Dlg
             End Select
 
         End With
+        End Using
 
     End Sub
     Private Sub bnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnOK.Click
