@@ -111,6 +111,7 @@ Partial Public Class frmQBF120Dlg
                 End If
             End If
         End If
+        pFrmPop.Dispose()
     End Sub
 
     Private Sub bnOK_Click(ByVal sender As System.Object,
