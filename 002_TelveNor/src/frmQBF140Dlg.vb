@@ -32,10 +32,10 @@ Public Class frmQBF140Dlg
             End If
         End Get
     End Property
-    Friend ReadOnly Property ExpenseAMT() As Integer
+    Friend ReadOnly Property ExpenseAMT() As Long
         Get
-            ' Load and Validating keep this text numeric; CInt rounds, so "12.7" gives 13.
-            Return CInt(txAMT.Text)
+            ' Load and Validating keep this text numeric; CLng rounds, so "12.7" gives 13.
+            Return CLng(txAMT.Text)
         End Get
     End Property
 
@@ -65,6 +65,7 @@ Public Class frmQBF140Dlg
                     Me.txExpenseName.Focus()
                 End If
         End Select
+        FrmSelectData.Dispose()
     End Sub
 
     Private Sub frmQBF140Dlg_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

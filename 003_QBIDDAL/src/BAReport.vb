@@ -35,7 +35,7 @@ Public Class BAReport
     Private bNonEnd As Boolean = False
     Private bChkValue As Boolean = False
     Private mStrExpenseType As String = ""
-    Private iExpenseAMT As Integer = 0
+    Private iExpenseAMT As Long = 0
     Private mStrSiteNo As String = ""
     Private mStrBillState As String = ""
     Private mStrRName As String = ""
@@ -154,8 +154,8 @@ Public Class BAReport
             mStrExpenseType = Value
         End Set
     End Property
-    Public WriteOnly Property ExpenseAMT() As Integer
-        Set(ByVal Value As Integer)
+    Public WriteOnly Property ExpenseAMT() As Long
+        Set(ByVal Value As Long)
             iExpenseAMT = Value
         End Set
     End Property
@@ -313,7 +313,7 @@ Public Class BAReport
                         ' when the command runs, or Fill ends in the catch below.
                         .Add("@BegDate", SqlDbType.DateTime, 4).Value = IIf(mstrBegDate = "", DBNull.Value, mstrBegDate)
                         .Add("@EndDate", SqlDbType.DateTime, 4).Value = IIf(mstrEndDate = "", DBNull.Value, mstrEndDate)
-                        .Add("@ExpenseAMT", SqlDbType.Int, 4).Value = iExpenseAMT
+                        .Add("@ExpenseAMT", SqlDbType.BigInt, 8).Value = iExpenseAMT
                         .Add("@ExpenseType", SqlDbType.VarChar, 1).Value = mStrExpenseType
                     End With
                 Case "QBF200"
