@@ -74,6 +74,7 @@ Public Class frmQBF200Dlg
           End If
         End If
     End Select
+    frmData.Dispose()
   End Sub
 
 #End Region
