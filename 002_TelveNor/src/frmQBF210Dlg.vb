@@ -45,6 +45,7 @@ Public Class frmQBF210Dlg
                     End If
                 End If
         End Select
+        frm.Dispose()
     End Sub
 #End Region
 
