@@ -99,6 +99,7 @@ Public Class frmQBF220Dlg
                     End If
                 End If
         End Select
+        sf.Dispose()
     End Sub
 
     Private Sub bnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnOK.Click
