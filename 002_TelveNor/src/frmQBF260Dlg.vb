@@ -87,6 +87,7 @@ Public Class frmQBF260Dlg
                     End If
                 End If
         End Select
+        fSelect.Dispose()
     End Sub
 
     ''' <summary>
