@@ -109,7 +109,7 @@ Public Class frmQBF340Dlg
                 End If
 
             Case "cboBegItemNo"
-                frm.OriDataID = (txBegID.Text.Trim)
+                frm.OriDataID = (txBegItemNo.Text.Trim)
                 If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     If frm.DataID <> "" Then
                         txBegItemNo.Text = frm.DataID
@@ -118,7 +118,7 @@ Public Class frmQBF340Dlg
                 End If
 
             Case "cboEndItemNo"
-                frm.OriDataID = (txEndID.Text.Trim)
+                frm.OriDataID = (txEndItemNo.Text.Trim)
                 If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     If frm.DataID <> "" Then
                         txEndItemNo.Text = frm.DataID
