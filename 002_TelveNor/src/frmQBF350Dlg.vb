@@ -97,7 +97,7 @@ Public Class frmQBF350Dlg
                     End If
                 End If
             Case "cboBegItemNo"
-                frm.OriDataID = txBegID.Text.Trim
+                frm.OriDataID = txBegItemNo.Text.Trim
                 If frm.ShowDialog = DialogResult.OK Then
                     If frm.DataID <> "" Then
                         txBegItemNo.Text = frm.DataID
@@ -105,7 +105,7 @@ Public Class frmQBF350Dlg
                     End If
                 End If
             Case "cboEndItemNo"
-                frm.OriDataID = txEndID.Text.Trim
+                frm.OriDataID = txEndItemNo.Text.Trim
                 If frm.ShowDialog = DialogResult.OK Then
                     If frm.DataID <> "" Then
                         txEndItemNo.Text = frm.DataID
