@@ -92,6 +92,7 @@ Public Class frmQBF560Dlg
                     End If
                 End If
         End Select
+        selectForm.Dispose()
     End Sub
 
     Private Sub dtBegDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtBegDate.ValueChanged, dtEndDate.ValueChanged
