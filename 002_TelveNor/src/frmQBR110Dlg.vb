@@ -103,6 +103,7 @@ Public Class frmQBR110Dlg
                 End If
 
         End Select
+        frmSelectform.Dispose()
 
     End Sub
 
