@@ -91,6 +91,7 @@ Public Class frmQBR201Dlg
                     End If
                 End If
         End Select
+        dlg.Dispose()
     End Sub
 
     ''' <summary>
