@@ -99,6 +99,7 @@ Public Class frmQBR400Dlg
                 End If
             End If
         End If
+        frm.Dispose()
 
     End Sub
 
