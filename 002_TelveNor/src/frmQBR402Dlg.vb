@@ -97,6 +97,7 @@ Public Class frmQBR402Dlg
                     End If
                 End If
         End Select
+        frm.Dispose()
     End Sub
 
 
