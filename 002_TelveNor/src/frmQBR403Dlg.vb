@@ -121,6 +121,7 @@ Public Class frmQBR403Dlg
                 End If
 
         End Select
+        dlg.Dispose()
     End Sub
 
     ''' <summary>
