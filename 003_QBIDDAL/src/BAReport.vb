@@ -642,6 +642,7 @@ Public Class BAReport
                                 .Append("And QBF110.RankNo =@RankNo ")
                             End If
                         ElseIf strReportName = "QBR201" AndAlso Me.mStrItemName <> "" Then
+                            .Append("And QBF250.ItemNo>=@BegItemNo And QBF250.ItemNo<=@EndItemNo ")
                             .Append("And QBF220.ItemName LIKE @ItemName ")
                         ElseIf strReportName = "QBR400" Or strReportName = "QBR201" Then
                             .Append("And QBF250.ItemNo>=@BegItemNo And QBF250.ItemNo<=@EndItemNo ")
