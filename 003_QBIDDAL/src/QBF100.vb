@@ -132,7 +132,7 @@ Public Class QBF100
     ''' </summary>
     Function AddRankNo(ByVal strCriterial As String) As String
         Dim cmd As SqlCommand
-        Dim sdrRankNo As SqlDataReader
+        Dim sdrRankNo As SqlDataReader = Nothing
         Dim objUtility As New Utility()
         Dim SQLcon As New SqlConnection(ConnectionString)
         Dim strSQL As New System.Text.StringBuilder
@@ -176,6 +176,9 @@ Public Class QBF100
             SetErrorMsg(Err.Message, Err.Number)
         Catch Err As Exception
             SetErrorMsg(Err.Message)
+        Finally
+            If sdrRankNo IsNot Nothing Then sdrRankNo.Close()
+            SQLcon.Close()
         End Try
         ' This also runs after a query error, which is only recorded through SetErrorMsg. With
         ' no prefix the default is "1", one character long.
