@@ -213,7 +213,7 @@ Public Class QBF110
     ''' </summary>
     Function AddCustomerID(ByVal strCriterial As String) As String
         Dim cmd As SqlCommand
-        Dim sdrCustomerID As SqlDataReader
+        Dim sdrCustomerID As SqlDataReader = Nothing
         Dim objUtility As New Utility()
         Dim SQLcon As New SqlConnection(ConnectionString)
         Dim strSQL As New System.Text.StringBuilder
@@ -260,6 +260,9 @@ Public Class QBF110
             SetErrorMsg(Err.Message, Err.Number)
         Catch Err As Exception
             SetErrorMsg(Err.Message)
+        Finally
+            If Not sdrCustomerID Is Nothing Then sdrCustomerID.Close()
+            SQLcon.Close()
         End Try
         ' This fallback also runs after a query error. The error is only kept through
         ' SetErrorMsg, so a default ID is still returned.
