@@ -175,7 +175,7 @@ Public Class QBF120
         Dim mUtility As New Utility
         Dim cnt As New SqlConnection(ConnectionString)
         Dim strSQL As New System.Text.StringBuilder
-        Dim sdr As SqlClient.SqlDataReader
+        Dim sdr As SqlClient.SqlDataReader = Nothing
         Dim cmd As SqlClient.SqlCommand
         Dim strID As String = ""
         strSQL.Remove(0, strSQL.Length)
@@ -211,6 +211,11 @@ Public Class QBF120
             SetErrorMsg(myerror.Message, myerror.Number)
         Catch e As Exception
             SetErrorMsg(e.Message)
+        Finally
+            If Not sdr Is Nothing Then
+                sdr.Close()
+            End If
+            cnt.Close()
         End Try
         If strID = "" Then
             If strCriterial = "" Then
