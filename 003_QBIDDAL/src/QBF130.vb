@@ -60,7 +60,7 @@ Public Class QBF130
             prmCollection.Add("@EndID", SqlDbType.NVarChar, 1).Value = mStrEndID
             ' The name is wrapped in % wildcards, so an empty SiteName matches every row whose
             ' SiteName is not NULL.
-            prmCollection.Add("@SiteName", SqlDbType.NVarChar, 20).Value = "%" & mStrSiteName & "%"
+            prmCollection.Add("@SiteName", SqlDbType.NVarChar, 22).Value = "%" & mStrSiteName & "%"
             sdaQBF130.Fill(inDs, MasterTableName)
         End With
         ' Don't modify the syntax
@@ -125,7 +125,7 @@ Public Class QBF130
         Dim mUtility As New Utility
         Dim cnt As New SqlConnection(ConnectionString)
         Dim strSQL As New System.Text.StringBuilder
-        Dim sdr As SqlClient.SqlDataReader
+        Dim sdr As SqlClient.SqlDataReader = Nothing
         Dim cmd As SqlClient.SqlCommand
         Dim strID As String = ""
         strSQL.Remove(0, strSQL.Length)
@@ -160,6 +160,9 @@ Public Class QBF130
             SetErrorMsg(myerror.Message, myerror.Number)
         Catch e As Exception
             SetErrorMsg(e.Message)
+        Finally
+            If Not sdr Is Nothing Then sdr.Close()
+            cnt.Close()
         End Try
         If strID = "" Then
             If strCriterial = "" Then
