@@ -126,9 +126,8 @@ Public Class QBF140
             sdaQBF140 = New SqlDataAdapter(.ToString, ConnectionString)
 
             With sdaQBF140.SelectCommand.Parameters
-                ' Size 20 includes the two % signs, so names longer than 18 characters lose the
-                ' trailing %.
-                .Add("@ExpenseName", SqlDbType.VarChar, 20).Value = "%" & mStrExpenseName & "%"
+                ' Size 22 leaves room for the two % signs around a name of up to 20 characters.
+                .Add("@ExpenseName", SqlDbType.VarChar, 22).Value = "%" & mStrExpenseName & "%"
                 .Add("@BegDate", SqlDbType.DateTime, 4).Value = mStrBegDate
                 .Add("@EndDate", SqlDbType.DateTime, 4).Value = mStrEndDate
                 .Add("@ExpenseAMT", SqlDbType.Int, 4).Value = iExpenseAMT
@@ -307,9 +306,8 @@ Public Class QBF140
                         BillNo = .Item(i)("BillNo")
                         SEQ = .Item(i)("SEQ")
                         SaleAMT = .Item(i)("SaleAMT")
-                        ' RestAMT * SaleAMT is Integer arithmetic and throws OverflowException
-                        ' past the Integer range. That exception is not caught here.
-                        ShareAMT = objUtility.RoundValue((RestAMT * SaleAMT) / SumSaleAMT, 0)
+                        ' RestAMT * SaleAMT is taken as Long so the product stays within range.
+                        ShareAMT = objUtility.RoundValue((CLng(RestAMT) * SaleAMT) / SumSaleAMT, 0)
                         ' A failed update still reduces RestAMT, so its share is not passed on to
                         ' later bills.
                         If UpdateExpense(BillNo, SEQ, ShareAMT) Then
@@ -350,8 +348,11 @@ Public Class QBF140
             .Add("@ItemName", SqlDbType.VarChar, 100).Value = "%" & mStrItemName & "%"
         End With
 
-        rtnNum = cmd.ExecuteScalar
-        cn.Close()
+        Try
+            rtnNum = cmd.ExecuteScalar
+        Finally
+            cn.Close()
+        End Try
 
         Return rtnNum
 
@@ -380,9 +381,11 @@ Public Class QBF140
         End With
 
         Dim da As New SqlDataAdapter(cmd)
-        da.Fill(ds)
-
-        cn.Close()
+        Try
+            da.Fill(ds)
+        Finally
+            cn.Close()
+        End Try
 
         Return ds.Tables(0).DefaultView
     End Function
@@ -406,8 +409,11 @@ Public Class QBF140
         End With
 
         cn.Open()
-        rtnNum = cmd.ExecuteNonQuery
-        cn.Close()
+        Try
+            rtnNum = cmd.ExecuteNonQuery
+        Finally
+            cn.Close()
+        End Try
 
         Return rtnNum >= 1
     End Function
@@ -429,8 +435,11 @@ Public Class QBF140
         End With
 
         cn.Open()
-        rtnNum = cmd.ExecuteNonQuery
-        cn.Close()
+        Try
+            rtnNum = cmd.ExecuteNonQuery
+        Finally
+            cn.Close()
+        End Try
 
         Return rtnNum >= 1
     End Function
@@ -501,7 +510,7 @@ Public Class QBF140
 
         blnDone = False
         Try
-            If sdaQBF140 Is Nothing Then
+            If sdaQBF140.SelectCommand Is Nothing Then
                 CreateDataSet()
             End If
             sdaQBF140.Update(inDS, strTableName)
