@@ -202,6 +202,8 @@ Public Class QBF200
 
         Catch ex As Exception
             SetErrorMsg(ex.Message)
+        Finally
+            cn.Close()
         End Try
 
         ' Accn is also empty after a caught error, so a number is returned even when the query
@@ -289,7 +291,7 @@ Public Class QBF200
 
         blnDone = False
         Try
-            If sdaQBF200 Is Nothing Then
+            If sdaQBF200 Is Nothing OrElse sdaQBF200.InsertCommand Is Nothing Then
                 CreateDataSet()
             End If
             ' Rows are written with the commands from the last CreateDataSet call on this
