@@ -119,7 +119,7 @@ End Sub
         Dim sqlCnn As New SqlConnection(ConnectionString)
         Dim Util As New QBIDDAL.Utility
         Dim sbSql As New StringBuilder
-        Dim rd As SqlDataReader
+        Dim rd As SqlDataReader = Nothing
         Dim strNewID As String = ""
         With sbSql
             .Remove(0, sbSql.Length)
@@ -147,6 +147,9 @@ End Sub
             SetErrorMsg(oExcept.Message, oExcept.Number)
         Catch ex As Exception
             SetErrorMsg(ex.Message)
+        Finally
+            If Not rd Is Nothing Then rd.Close()
+            sqlCnn.Close()
         End Try
         ' Also reached after an error, which SetErrorMsg has recorded. No match gives "0001",
         ' or Util.FullString(prefix, 10) when a prefix was given.
