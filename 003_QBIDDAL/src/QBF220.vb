@@ -82,6 +82,7 @@ Public Class QBF220
                .Append("And ItemName LIKE @ItemName ")
                .Append("And (CategoryName LIKE @CategoryName OR @CategoryName='%%') ")
                .Append("And (BrandName LIKE @BrandName OR @BrandName='%%') ")
+               .Append("And (QBF220.SupplierID = @SupplierID OR @SupplierID='') ")
                .Append("ORDER BY ItemNo ")
 
                ' A new adapter replaces the old one and drops its commands; SetSqlCommand below
@@ -94,6 +95,7 @@ Public Class QBF220
                .Add("@ItemName", SqlDbType.VarChar, 100).Value = "%" & mStrItemName & "%"
                .Add("@CategoryName", SqlDbType.VarChar, 100).Value = "%" & mStrCategoryName & "%"
                .Add("@BrandName", SqlDbType.VarChar, 100).Value = "%" & mStrBrandName & "%"
+               .Add("@SupplierID", SqlDbType.VarChar, 10).Value = "" & mStrSupplierID
            End With
            sdaQBF220.Fill(ds, QBF220.MasterTableName)
            ' Must follow Fill, because the commands belong to the adapter just created.
@@ -201,6 +203,9 @@ Public Class QBF220
                SetErrorMsg(oExcept.Message, oExcept.Number)
            Catch ex As Exception
                SetErrorMsg(ex.Message)
+           Finally
+               If Not rd Is Nothing Then rd.Close()
+               sqlCnn.Close()
            End Try
            ' Reached when nothing matched (MAX is NULL) or after an error. With no prefix the
            ' code is "0001"; with prefix "A" it is Util.FullString("A", 10).
