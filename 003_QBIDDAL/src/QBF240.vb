@@ -325,13 +325,13 @@ Public Class QBF240
 			.Add("@EndID", SqlDbType.VarChar, 12).Value = mStrEndID
 			.Add("@BegDate", SqlDbType.DateTime, 4).Value = mStrBegDate
 			.Add("@EndDate", SqlDbType.DateTime, 4).Value = mstrEndDate
-			' The parameter size is 20 and the two % signs take two of those characters. Only the
-			' first 18 characters of the name reach the query.
-			.Add("@CustomerName", SqlDbType.VarChar, 20).Value = "%" & mStrCustomerName & "%"
+			' The parameter size follows the value, so the whole name and both % signs reach the
+			' query.
+			.Add("@CustomerName", SqlDbType.VarChar).Value = "%" & mStrCustomerName & "%"
 			.Add("@SiteNo", SqlDbType.VarChar, 1).Value = mStrSiteNo
 			.Add("@BillState", SqlDbType.VarChar, 1).Value = mStrBillState
-			.Add("@rName", SqlDbType.VarChar, 20).Value = "%" & mStrRName & "%"
-			.Add("@rTel", SqlDbType.VarChar, 20).Value = "%" & mStrRTel & "%"
+			.Add("@rName", SqlDbType.VarChar).Value = "%" & mStrRName & "%"
+			.Add("@rTel", SqlDbType.VarChar).Value = "%" & mStrRTel & "%"
 		End With
 	End Sub
 
@@ -385,6 +385,9 @@ Public Class QBF240
 			dtrBillNo.Close()
 			cn.Close()
 		Catch err As Exception
+		Finally
+			If dtrBillNo IsNot Nothing Then dtrBillNo.Close()
+			If cn IsNot Nothing Then cn.Close()
 		End Try
 
 		Return tmpNo
@@ -406,8 +409,11 @@ Public Class QBF240
 		End With
 		' True means sp_CheckBillNo returned 0. An empty result also gives True, because
 		' CInt(Nothing) is 0.
-		blnNoExist = CInt(cmd.ExecuteScalar()) = 0
-		cn.Close()
+		Try
+			blnNoExist = CInt(cmd.ExecuteScalar()) = 0
+		Finally
+			cn.Close()
+		End Try
 
 		Return blnNoExist
 	End Function
@@ -462,8 +468,11 @@ Public Class QBF240
 
 		' ExecuteNonQuery sums the rows affected by every statement in the procedure. Success
 		' needs a total of at least three.
-		Status = cmd.ExecuteNonQuery >= 3
-		cn.Close()
+		Try
+			Status = cmd.ExecuteNonQuery >= 3
+		Finally
+			cn.Close()
+		End Try
 
 
 		Return Status
