@@ -257,6 +257,9 @@ Public Class QBF340
             SetErrorMsg(exSLQ.Message, exSLQ.Number)
         Catch ex As Exception
             SetErrorMsg(ex.Message)
+        Finally
+            If Not dtr Is Nothing Then dtr.Close()
+            cnt.Close()
         End Try
         If strID = "" Then
             If strCriterial = "" Then
@@ -288,19 +291,22 @@ Public Class QBF340
         cnt = New SqlClient.SqlConnection(ConnectionString)
         cmd = New SqlClient.SqlCommand("sp_ShiftBillNo", cnt)
         cmd.CommandType = CommandType.StoredProcedure
-        cnt.Open()
+        Try
+            cnt.Open()
 
-        With cmd.Parameters
-            .Add("@BidNo", SqlDbType.VarChar, 12).Value = xBidNo
-            .Add("@SEQ", SqlDbType.Int, 4).Value = xSEQ
-            .Add("@BillNo", SqlDbType.VarChar, 12).Value = strBillNo
-            .Add("@BillDate", SqlDbType.DateTime, 12).Value = strBillNoDate
-        End With
-        ' The count is the total rows reported by the procedure's statements, and success needs at
-        ' least three.
-        bResult = (cmd.ExecuteNonQuery >= 3)
+            With cmd.Parameters
+                .Add("@BidNo", SqlDbType.VarChar, 12).Value = xBidNo
+                .Add("@SEQ", SqlDbType.Int, 4).Value = xSEQ
+                .Add("@BillNo", SqlDbType.VarChar, 12).Value = strBillNo
+                .Add("@BillDate", SqlDbType.DateTime, 12).Value = strBillNoDate
+            End With
+            ' The count is the total rows reported by the procedure's statements, and success needs at
+            ' least three.
+            bResult = (cmd.ExecuteNonQuery >= 3)
 
-        cnt.Close()
+        Finally
+            cnt.Close()
+        End Try
         Return CStr(bResult)
     End Function
     ''' <summary>
@@ -338,7 +344,7 @@ Public Class QBF340
         Try
             ' Update needs the commands set up by CreateDataSet, so a fresh adapter without them
             ' cannot save.
-            If sdaQBF340 Is Nothing Then CreateDataSet()
+            If sdaQBF340.UpdateCommand Is Nothing Then CreateDataSet()
             ' Lines are sent before lots. Each Update call sends that table's inserts, updates and
             ' deletes together in one pass.
             If Not inDS.Tables(DetailTableName).GetChanges Is Nothing Then
