@@ -287,7 +287,9 @@ Public Class QBF560
                 cn.Close()
             End With
         Catch exp As Exception
-
+            SetErrorMsg(exp.Message)
+        Finally
+            If Not cn Is Nothing Then cn.Close()
         End Try
         Return m_Return
 
