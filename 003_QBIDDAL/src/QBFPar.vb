@@ -13,18 +13,21 @@ Public Class QBFPar
         objCmd = New SqlClient.SqlCommand("sp_GetParValue", cn)
         Dim m_ParValue As String = ""
 
-        cn.Open()
-        With objCmd
-            .CommandType = CommandType.StoredProcedure
-            ' Names longer than 20 characters are cut to 20 before they are sent.
-            .Parameters.Add("@ParName", SqlDbType.VarChar, 20).Value = xParName
+        Try
+            cn.Open()
+            With objCmd
+                .CommandType = CommandType.StoredProcedure
+                ' Names longer than 20 characters are cut to 20 before they are sent.
+                .Parameters.Add("@ParName", SqlDbType.VarChar, 20).Value = xParName
 
-            objDR = .ExecuteReader
-        End With
-        If objDR.Read AndAlso Not IsDBNull(objDR("ParValue")) Then
-            m_ParValue = CStr(objDR("ParValue"))
-        End If
-        cn.Close()
+                objDR = .ExecuteReader
+            End With
+            If objDR.Read AndAlso Not IsDBNull(objDR("ParValue")) Then
+                m_ParValue = CStr(objDR("ParValue"))
+            End If
+        Finally
+            cn.Close()
+        End Try
         Return m_ParValue
     End Function
 
@@ -70,13 +73,16 @@ Public Class QBFPar
         cmd = New SqlClient.SqlCommand("sp_GetRemind", cn)
         cmd.CommandType = CommandType.StoredProcedure
 
-        cn.Open()
-        ' Only two characters of OriValue are sent.
-        cmd.Parameters.Add("@OriValue", SqlDbType.VarChar, 2).Value = OriValue
+        Try
+            cn.Open()
+            ' Only two characters of OriValue are sent.
+            cmd.Parameters.Add("@OriValue", SqlDbType.VarChar, 2).Value = OriValue
 
-        da = New SqlClient.SqlDataAdapter(cmd)
-        da.Fill(ds)
-        cn.Close()
+            da = New SqlClient.SqlDataAdapter(cmd)
+            da.Fill(ds)
+        Finally
+            cn.Close()
+        End Try
 
         ' Only the first result set is returned. Tables(0) exists only if the procedure returns a
         ' result set.
