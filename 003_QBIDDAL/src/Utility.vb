@@ -34,12 +34,13 @@ Public Class ResourceNews
             cnn1.Open()
             Dim objResult1 As Object = cmm1.ExecuteScalar
             If Not objResult1 Is Nothing Then
-                ' An ID above 32767 overflows Int16, and a DBNull result cannot be converted; both
-                ' throw and end in Nothing. No row at all leaves NewsID at 0.
-                NewsID = Convert.ToInt16(objResult1)
+                ' A DBNull result cannot be converted; it throws and ends in Nothing. No row at
+                ' all leaves NewsID at 0.
+                NewsID = Convert.ToInt32(objResult1)
             End If
             cnn1.Close()
         Catch ex As Exception
+            cnn1.Close()
             Return Nothing
         End Try
         Dim WSSources As New QBIDDAL.WSInfo.ResourceQBID
@@ -115,25 +116,28 @@ Public Class DorneVexNews
         End With
         sdaDorneVexNews.UpdateCommand = cmm1
 
-        Dim LocalDS As DataSet = objNews.GetNewsData
-        If Not LocalDS Is Nothing Then
-            ' The service DataSet must contain a table named DorneVexNews_QBID.
-            Dim LocalDT As DataTable = LocalDS.Tables("DorneVexNews_QBID")
-            Dim iRows As Integer
-            For iRows = 0 To LocalDT.Rows.Count - 1
-                Dim objCommand As SqlClient.SqlCommand = sdaDorneVexNews.InsertCommand
-                objCommand.Parameters("@News_ID").Value = LocalDT.Rows(iRows)("News_ID")
-                objCommand.Parameters("@News_Date").Value = LocalDT.Rows(iRows)("News_Date")
-                objCommand.Parameters("@News_Description").Value = LocalDT.Rows(iRows)("News_Description")
-                objCommand.Parameters("@News_LinkUrl").Value = LocalDT.Rows(iRows)("News_LinkUrl")
-                objCommand.Parameters("@News_LinkType").Value = LocalDT.Rows(iRows)("News_LinkType")
-                ' Every fetched row is stored as open, whatever the service sent.
-                objCommand.Parameters("@News_Closed").Value = 0
-                objCommand.ExecuteNonQuery()
-            Next
-        End If
+        Try
+            Dim LocalDS As DataSet = objNews.GetNewsData
+            If Not LocalDS Is Nothing Then
+                ' The service DataSet must contain a table named DorneVexNews_QBID.
+                Dim LocalDT As DataTable = LocalDS.Tables("DorneVexNews_QBID")
+                Dim iRows As Integer
+                For iRows = 0 To LocalDT.Rows.Count - 1
+                    Dim objCommand As SqlClient.SqlCommand = sdaDorneVexNews.InsertCommand
+                    objCommand.Parameters("@News_ID").Value = LocalDT.Rows(iRows)("News_ID")
+                    objCommand.Parameters("@News_Date").Value = LocalDT.Rows(iRows)("News_Date")
+                    objCommand.Parameters("@News_Description").Value = LocalDT.Rows(iRows)("News_Description")
+                    objCommand.Parameters("@News_LinkUrl").Value = LocalDT.Rows(iRows)("News_LinkUrl")
+                    objCommand.Parameters("@News_LinkType").Value = LocalDT.Rows(iRows)("News_LinkType")
+                    ' Every fetched row is stored as open, whatever the service sent.
+                    objCommand.Parameters("@News_Closed").Value = 0
+                    objCommand.ExecuteNonQuery()
+                Next
+            End If
 
-        cnn.Close()
+        Finally
+            cnn.Close()
+        End Try
 
         ' Fill runs after the inserts, so the new rows are included.
         sdaDorneVexNews.Fill(NewDS, "DorneVexNews")
@@ -150,8 +154,11 @@ Public Class DorneVexNews
         cnn.Open()
         sdaDorneVexNews.UpdateCommand.Parameters("@Original_News_ID").Value = _Original_News_ID
         sdaDorneVexNews.UpdateCommand.Parameters("@News_Closed").Value = 1
-        ret = (sdaDorneVexNews.UpdateCommand.ExecuteNonQuery >= 1)
-        cnn.Close()
+        Try
+            ret = (sdaDorneVexNews.UpdateCommand.ExecuteNonQuery >= 1)
+        Finally
+            cnn.Close()
+        End Try
         Return ret
     End Function
 
@@ -162,8 +169,11 @@ Public Class DorneVexNews
         Dim ret As Boolean = False
         Dim cmm1 As New SqlClient.SqlCommand("UPDATE DorneVexNews SET news_closed = 1", cnn)
         cnn.Open()
-        ret = (cmm1.ExecuteNonQuery >= 1)
-        cnn.Close()
+        Try
+            ret = (cmm1.ExecuteNonQuery >= 1)
+        Finally
+            cnn.Close()
+        End Try
         Return ret
 
     End Function
@@ -543,12 +553,13 @@ Public Class GetData
                     GetDataValue = CType(rData(strFieldName), String).Trim
                 End If
             End If
+            rData.Close()
         End With
     End Function
 
     ''' <summary>
-    ''' The returned reader holds cnn1 open, and the caller owns both. The same holds for the other
-    ''' Get...Data readers.
+    ''' The returned reader was opened with CloseConnection: closing it closes cnn1 too, and the
+    ''' caller must close it. The same holds for the other Get...Data readers.
     ''' </summary>
     Function GetCategoryData(ByVal strID As String) As SqlClient.SqlDataReader
         With Me
@@ -558,7 +569,7 @@ Public Class GetData
             cmm1.CommandType = CommandType.StoredProcedure
             cmm1.Parameters.Add("@CategoryNo", SqlDbType.VarChar, 10)
             cmm1.Parameters("@CategoryNo").Value = strID
-            Dim rData As SqlClient.SqlDataReader = cmm1.ExecuteReader()
+            Dim rData As SqlClient.SqlDataReader = cmm1.ExecuteReader(CommandBehavior.CloseConnection)
             Return rData
 
         End With
@@ -572,7 +583,7 @@ Public Class GetData
             cmm1.CommandType = CommandType.StoredProcedure
             cmm1.Parameters.Add("@BrandNo", SqlDbType.VarChar, 10)
             cmm1.Parameters("@BrandNo").Value = strID
-            Dim rData As SqlClient.SqlDataReader = cmm1.ExecuteReader()
+            Dim rData As SqlClient.SqlDataReader = cmm1.ExecuteReader(CommandBehavior.CloseConnection)
             Return rData
 
         End With
@@ -586,7 +597,7 @@ Public Class GetData
             cmm1.CommandType = CommandType.StoredProcedure
             cmm1.Parameters.Add("@CustomerID", SqlDbType.VarChar, 16)
             cmm1.Parameters("@CustomerID").Value = strID
-            Dim rData As SqlClient.SqlDataReader = cmm1.ExecuteReader()
+            Dim rData As SqlClient.SqlDataReader = cmm1.ExecuteReader(CommandBehavior.CloseConnection)
             Return rData
         End With
     End Function
@@ -599,7 +610,7 @@ Public Class GetData
             cmm1.CommandType = CommandType.StoredProcedure
             cmm1.Parameters.Add("@SupplierID", SqlDbType.VarChar, 10)
             cmm1.Parameters("@SupplierID").Value = strID
-            Dim rData As SqlClient.SqlDataReader = cmm1.ExecuteReader()
+            Dim rData As SqlClient.SqlDataReader = cmm1.ExecuteReader(CommandBehavior.CloseConnection)
             Return rData
         End With
     End Function
@@ -613,7 +624,7 @@ Public Class GetData
             ' Size 1 sends only the first character of strID.
             cmm1.Parameters.Add("@SiteNo", SqlDbType.VarChar, 1)
             cmm1.Parameters("@SiteNo").Value = strID
-            Dim rData As SqlClient.SqlDataReader = cmm1.ExecuteReader()
+            Dim rData As SqlClient.SqlDataReader = cmm1.ExecuteReader(CommandBehavior.CloseConnection)
             Return rData
         End With
     End Function
@@ -627,7 +638,7 @@ Public Class GetData
             cmm1.CommandType = CommandType.StoredProcedure
             cmm1.Parameters.Add("@ItemNo", SqlDbType.VarChar, 20)
             cmm1.Parameters("@ItemNo").Value = strID
-            Dim rData As SqlClient.SqlDataReader = cmm1.ExecuteReader()
+            Dim rData As SqlClient.SqlDataReader = cmm1.ExecuteReader(CommandBehavior.CloseConnection)
             Return rData
         End With
     End Function
@@ -644,6 +655,7 @@ Public Class GetData
                 ProductInfo(2) = CType(rData("Unit"), String)
                 ProductInfo(3) = CType(rData("SalePrice"), String)
             End If
+            rData.Close()
             Return ProductInfo
         End With
     End Function
