@@ -90,7 +90,7 @@ Public Class FormQBF100Test
 
     ''' <summary>A code already used: on a new row the box is emptied, on an existing row the
     ''' edit rolls back; either way the message shows and the form stays in its edit. A new row
-    ''' with no code is refused on save.</summary>
+    ''' with no code is refused on save, and a row of a sorted list keeps its own code.</summary>
     <Fact>
     Public Sub RepeatedCode()
         FormDriver.Run(
@@ -121,6 +121,14 @@ Public Class FormQBF100Test
                 Assert.Equal("2", Ctl(Of TextBox)(f, "txRankNo").Text)
                 Assert.Equal(WINBase.FormActionMode.Modify, f.CurrActionMode)
                 Press(f, "tbCancel")
+
+                ' A click on the list's header sorts it: a row still keeps its own code on save.
+                Messages.Clear()
+                CType(CType(Manager(f), CurrencyManager).List, DataView).Sort = "RankNo DESC"
+                Manager(f).Position = 0
+                Press(f, "tbModify")
+                Press(f, "tbSave")
+                Assert.Empty(Messages)
                 f.Close()
             End Sub)
         Assert.Equal("優良客戶", RankName("2"))

@@ -59,15 +59,13 @@ Public Class frmQBF100
             Case Else
                 '判斷編號不可重覆
                 Dim strTemp As String = UCase(txRankNo.Text).Trim
-                Dim CurrentIndex As Integer
                 If strTemp <> "" Then
                     If CurrActionMode <> FormActionMode.Add Then
                         '取得該筆資料(不可與現有資料相同)
-                        CurrentIndex = bmMaster.Position
                         Dim strId As String
                         ' A null stored code never matches, so the duplicate check still runs.
-                        If Not dsQBF100.Tables("QBF100").Rows(CurrentIndex).Item("RankNo") Is System.DBNull.Value Then
-                            strId = UCase(dsQBF100.Tables("QBF100").Rows(CurrentIndex).Item("RankNo")).Trim
+                        If Not CType(bmMaster.Current, System.Data.DataRowView).Item("RankNo") Is System.DBNull.Value Then
+                            strId = UCase(CType(bmMaster.Current, System.Data.DataRowView).Item("RankNo")).Trim
                         End If
                         ' An unchanged code on an existing row would match itself, so the
                         ' duplicate check is skipped.
@@ -158,6 +156,7 @@ Public Class frmQBF100
                 .RankName = fQuery.RankName
             End With
         End If
+        fQuery.Dispose()
         ' This reloads even when the dialog is cancelled, using the criteria from the last OK.
         RunLoadData()
     End Sub
