@@ -86,5 +86,6 @@ Public Class frmQBF100Query
                 End If
 
         End Select
+        Form.Dispose()
     End Sub
 End Class
