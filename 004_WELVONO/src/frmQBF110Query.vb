@@ -98,6 +98,7 @@ Public Class frmQBF110Query
                     End If
                 End If
         End Select
+        fm.Dispose()
     End Sub
 
     Private Sub cboRankNo_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboRankNo.GotFocus
