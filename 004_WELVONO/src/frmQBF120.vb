@@ -20,7 +20,7 @@ Public Class frmQBF120
             Case FormActionMode.Init, FormActionMode.Browse, FormActionMode.InquireInit
                 Return
             Case FormActionMode.Edit
-                If Not dsQBF120.HasChanges Then Return
+                If Not dsQBF120.HasChanges AndAlso Not txSupplierID.Modified Then Return
         End Select
 
         Dim strTypedID As String = UCase(txSupplierID.Text.Trim)
@@ -144,6 +144,7 @@ Public Class frmQBF120
                 .Address = dlg.Address
             End With
         End If
+        dlg.Dispose()
 
         ' The data is reloaded even when the query dialog is cancelled, using the earlier
         ' criteria.
@@ -154,6 +155,7 @@ Public Class frmQBF120
         Dim dlg As New frmQBF120Dlg
 
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
     Private Sub butFindNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butFindNo.Click
