@@ -52,13 +52,11 @@ Public Class frmQBF130
                 strSiteNo = UCase(txSiteNo.Text).Trim
                 If strSiteNo <> "" Then
                     If CurrActionMode <> FormActionMode.eAdd Then
-                        Dim CurrPos As Integer
                         Dim tmpSiteNo As String
-                        CurrPos = bmMaster.Position
                         ' Compare against the stored code of the current row so that saving an
                         ' edited row with its own unchanged code is not reported as a duplicate.
-                        If Not TypeOf dsQBF130.Tables("QBF130").Rows(CurrPos)("SiteNo") Is DBNull Then
-                            tmpSiteNo = UCase(dsQBF130.Tables("QBF130").Rows(CurrPos)("SiteNo")).ToString.Trim
+                        If Not TypeOf CType(bmMaster.Current, DataRowView).Row("SiteNo") Is DBNull Then
+                            tmpSiteNo = UCase(CType(bmMaster.Current, DataRowView).Row("SiteNo")).ToString.Trim
                         End If
                         If strSiteNo = tmpSiteNo Then
                             Exit Sub
@@ -134,7 +132,7 @@ Public Class frmQBF130
         End With
 
         ' This manager must use the same source and member as the bindings, because validation
-        ' reads its Position as the row index.
+        ' reads its Current row.
         bmMaster = Me.BindingContext.Item(dsQBF130, "QBF130")
         MyBase.InitDataAccessObject(dsQBF130, "QBF130", objQBF130)
         txSiteNo.Focus()
@@ -142,8 +140,7 @@ Public Class frmQBF130
 
     Protected Overrides Sub ShowMessageNoNullAllowed(ByVal ColumnID As String)
         Dim ErrorControl As New QBIDDAL.ErrorCatch
-        ErrorControl.GetCHFieldName(ColumnID)
-        MyBase.ShowMessageNoNullAllowed(ColumnID)
+        MyBase.ShowMessageNoNullAllowed(ErrorControl.GetCHFieldName(ColumnID))
     End Sub
 
     Protected Overrides Sub RunAfterAdd()
