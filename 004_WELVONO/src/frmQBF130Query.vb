@@ -60,6 +60,7 @@ Public Class frmQBF130Query
                     txSiteName.Focus()
                 End If
         End Select
+        sf.Dispose()
     End Sub
 #End Region
 
