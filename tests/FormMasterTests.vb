@@ -269,6 +269,8 @@ Public Class FormMasterTests
         FormDriver.Run(Sub()
                            Dim f As frmQBF140 = Open(Of frmQBF140)()
                            Press(f, "tbAdd")
+                           ' The name's picker serves the record being entered.
+                           Assert.True(Ctl(Of Control)(f, "cboExpenseName").Enabled)
                            Type(f, "txExpenseName", "FM廣告費")
                            Type(f, "txAMT", "90")
                            Press(f, "tbSave")
@@ -276,6 +278,7 @@ Public Class FormMasterTests
                            FormDriver.Answer = Query("txExpenseName", "FM廣告費")
                            Press(f, "tbQuery")
                            Assert.Equal("未執行費用分攤", Ctl(Of Label)(f, "lblIsShare").Text)
+                           Assert.False(Ctl(Of Control)(f, "cboExpenseName").Enabled)
 
                            FormDriver.Answer = Query("txBegDate", "2031/03/01", "txEndDate", "2031/03/31", "txBegID", "FM140I", "txEndID", "FM140I")
                            Click(f, "butShift")

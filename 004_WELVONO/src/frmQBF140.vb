@@ -77,7 +77,6 @@ Public Class frmQBF140
 
     Protected Overrides Sub RunControlEnabled()
         SetControlEnabled(Me.GroupBox1)
-        Me.cboExpenseName.Enabled = Me.CurrActionMode <> WINBase.FormActionMode.AddMode
     End Sub
 
     Protected Overrides Sub RunLookupData()
@@ -95,6 +94,7 @@ Public Class frmQBF140
                 .ExpenseAMT = frmDlg.ExpenseAMT
             End With
         End If
+        frmDlg.Dispose()
         RunLoadData()
     End Sub
 
@@ -102,6 +102,7 @@ Public Class frmQBF140
         Dim frmDlg As New TelveNor.frmQBF140Dlg
 
         frmDlg.ShowDialog()
+        frmDlg.Dispose()
     End Sub
 
 
@@ -140,6 +141,7 @@ Public Class frmQBF140
                     End If
                 End If
         End Select
+        frmDlg.Dispose()
     End Sub
 
     Private Sub dtExpenseDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtExpenseDate.ValueChanged
@@ -183,6 +185,7 @@ Public Class frmQBF140
 
                 End With
             End If
+            frmDlg.Dispose()
         End If
     End Sub
 End Class
