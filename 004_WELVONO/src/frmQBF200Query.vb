@@ -86,6 +86,7 @@ Public Class frmQBF200Query
                     End If
                 End If
         End Select
+        tempForm.Dispose()
     End Sub
 #End Region
 
