@@ -188,6 +188,7 @@ Public Class frmQBF210
                 .BrandName = objDlg.BrandName
             End With
         End If
+        objDlg.Dispose()
 
         ' Reloads even when the dialog is cancelled, using whatever criteria were set before.
         MyBase.RunLoadData()
@@ -218,6 +219,7 @@ Public Class frmQBF210
         Dim DResult As System.Windows.Forms.DialogResult
 
         DResult = PrintDig.ShowDialog
+        PrintDig.Dispose()
     End Sub
 
 #End Region
