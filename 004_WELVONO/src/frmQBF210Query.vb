@@ -66,6 +66,7 @@ Partial Public Class frmQBF210Query
                 txEndID.Focus()
             End If
         End If
+        sfSelectWin.Dispose()
     End Sub
 
 End Class
