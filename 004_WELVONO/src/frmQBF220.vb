@@ -121,7 +121,7 @@ Public Class frmQBF220
         ' The typed code is neither trimmed nor upper-cased, while the stored value is
         ' upper-cased. A lower-case entry of the stored code is therefore looked up again.
         CodeValue = DirectCast(sender, TextBox).Text
-        ' Any exception inside is caught and ignored, so focus is not held on the box.
+        ' Any exception inside is caught and shown, and focus is held on the box.
         Try
             CurrentFld = sender.name
             If CurrentFld = "txCategoryNo" Then
@@ -187,6 +187,8 @@ Public Class frmQBF220
                 End If
             End If
         Catch ex As Exception
+            ShowErrorMessage(ex.Message)
+            e.Cancel = True
         End Try
     End Sub
 
@@ -462,6 +464,7 @@ Public Class frmQBF220
                     ReDim ByteBuffer(CType(filelength, Integer) - 1)
                     'Read block of bytes from stream into the byte array
                     myStream.Read(ByteBuffer, 0, CType(filelength, Integer))
+                    myStream.Close()
                     Return ByteBuffer
                 Else
                 End If
@@ -477,7 +480,7 @@ Public Class frmQBF220
                 ' A picture from the merge editor is always stored as PNG.
                 Me.lblFileName.Text = "png"
 
-                ByteBuffer = ms.GetBuffer
+                ByteBuffer = ms.ToArray
                 Return ByteBuffer
             Else
             End If
@@ -620,7 +623,11 @@ Public Class frmQBF220
         DesImage = New Bitmap(ImageWidth, ImageHeight)
         Dim graph As Graphics = Graphics.FromImage(DesImage)
         graph.DrawImage(bmp, DefX, DefY, ImageWidth, ImageHeight)
+        graph.Dispose()
+        bmp.Dispose()
+        Dim OldImage As Image = Me.PictureBox1.Image
         Me.PictureBox1.Image = DesImage
+        If Not OldImage Is Nothing Then OldImage.Dispose()
     End Sub
     Public Sub GetImageFromDB()
         ByteBuffer = Nothing
@@ -639,9 +646,10 @@ Public Class frmQBF220
         Dim bmp As System.Drawing.Bitmap
         ' QBFImage empties the list before it refills it, and there is no picture then.
         If cm.Position < 0 Then Exit Sub
-        ByteBuffer = CType(Me.dsQBFImage.QBFImage.Rows(cm.Position).Item("Image"), Byte())
+        ByteBuffer = CType(CType(cm.Current, DataRowView).Item("Image"), Byte())
         mstr = New System.IO.MemoryStream(ByteBuffer)
         bmp = New Bitmap(mstr)
+        bmp.Dispose()
         ShowIndicator()
     End Sub
     '當Primary key 變動時重新讀取數影像
