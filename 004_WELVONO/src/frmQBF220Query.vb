@@ -91,5 +91,6 @@ Public Class frmQBF220Query
                     End If
                 End If
         End Select
+        fmSelData.Dispose()
     End Sub
 End Class
