@@ -78,6 +78,8 @@ Public Class FormTransTests
     <Fact>
     Public Sub Bill_AddWithCustomerAndLine()
         AddCustomer("FTC1", "陳大文")
+        ' Stored with no address, phone, mobile or mail.
+        Exec("UPDATE QBF110 SET Address1 = NULL, TEL1 = NULL, Mobile = NULL, Email = NULL WHERE CustomerID = 'FTC1'")
         AddItem("FTI1", "藍色杯子")
         FormDriver.Run(Sub()
                            Dim f As frmQBF240 = Open(Of frmQBF240)()
@@ -89,6 +91,7 @@ Public Class FormTransTests
                            Assert.Equal("1", Db("SELECT COUNT(*) FROM QBF240 WHERE BillNo = '20310304001'"))
                            Key(f, "txCustomerID", "FTC1")
                            Assert.Contains("是否要將客戶資料填入收件人資訊中?", Messages)
+                           Assert.Equal("陳大文", Ctl(Of Label)(f, "lblCustomerName").Text)
                            Ctl(Of TabControl)(f, "TabControl1").SelectedTab = Ctl(Of TabPage)(f, "TabPage3")
                            Pump()
                            Assert.Equal("陳大文", Ctl(Of TextBox)(f, "txRName").Text)

@@ -129,10 +129,10 @@ Partial Public Class frmQBF240
                                         ' columns of the current bill row.
                                         With Me.dsQBF240.Tables("QBF240")
                                             .Rows(CurrPos).Item("rName") = CType(OpenData.Item("CustomerName"), String)
-                                            .Rows(CurrPos).Item("rAddress") = CType(OpenData.Item("Address1"), String)
-                                            .Rows(CurrPos).Item("rTel") = CType(OpenData.Item("TEL1"), String)
-                                            .Rows(CurrPos).Item("rMobile") = CType(OpenData.Item("Mobile"), String)
-                                            .Rows(CurrPos).Item("rEmail") = CType(OpenData.Item("Email"), String)
+                                            .Rows(CurrPos).Item("rAddress") = OpenData.Item("Address1").ToString()
+                                            .Rows(CurrPos).Item("rTel") = OpenData.Item("TEL1").ToString()
+                                            .Rows(CurrPos).Item("rMobile") = OpenData.Item("Mobile").ToString()
+                                            .Rows(CurrPos).Item("rEmail") = OpenData.Item("Email").ToString()
                                         End With
                                     End If
                                     txCustomerID.Text = TextValue
@@ -145,6 +145,7 @@ Partial Public Class frmQBF240
                                     lblCustomerName.Text = ""
                                     e.Cancel = True
                                 End If
+                                OpenData.Close()
                             Else
                                 lblCustomerName.Text = ""
                             End If
@@ -161,6 +162,8 @@ Partial Public Class frmQBF240
                             End If
                     End Select
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, "訊息", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    e.Cancel = True
                 End Try
         End Select
 
@@ -290,6 +293,7 @@ Partial Public Class frmQBF240
                     End If
                 End If
             End If
+            ShareData.Dispose()
         End If
     End Sub
 
