@@ -256,6 +256,7 @@ Partial Public Class frmQBF240
                         End If
 
                 End Select
+                myfrmSelectData.Dispose()
 
 
         End Select
