@@ -139,6 +139,7 @@ Public Class frmQBF240Query
                 End If
 
         End Select
+        frmSelect.Dispose()
 
     End Sub
 
