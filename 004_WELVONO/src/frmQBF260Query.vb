@@ -93,6 +93,7 @@ Partial Public Class frmQBF260Query
                     End If
                 End If
         End Select
+        selectForm.Dispose()
     End Sub
 
     ''' <summary>
