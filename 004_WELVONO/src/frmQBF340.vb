@@ -19,10 +19,7 @@ Public Class frmQBF340
             Case Is = glbEnuActionModeSearch, glbEnuActionModeDelete, glbEnuActionModeBrowse
                 Exit Sub
             Case Is = glbEnuActionModeUpdate
-                ' In update mode the check runs only once the dataset holds pending changes.
-                If dsQBF340.HasChanges = False Then
-                    Exit Sub
-                End If
+                ' In update mode the number is compared with the stored one below.
         End Select
 
         Dim strID As String = UCase(txBidNo.Text.Trim) '取出輸入的前置詞
@@ -155,7 +152,8 @@ Public Class frmQBF340
                     SetEndDate()
             End Select
         Catch ex As Exception
-
+            ShowErrorMessage(ex.Message)
+            e.Cancel = True
         End Try
 
 
@@ -173,7 +171,7 @@ Public Class frmQBF340
             ' gives 2 days and "3.5" gives 4.
             Dim intDays As Integer = CType(strDays, Integer)
             ' CDate throws when the start time is not a date; from the Validating handler that
-            ' exception is caught there and the end time stays unchanged.
+            ' exception is caught there and shown, and the box keeps the focus.
             Dim sum As String = CDate(txStartDate.Text).AddDays(intDays).ToString
             txEndDate.Text = objUti.FormatDateString(sum)
         End If
@@ -217,6 +215,7 @@ Public Class frmQBF340
                 End If
             End If
         End If
+        frm.Dispose()
 
     End Sub
 
