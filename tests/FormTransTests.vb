@@ -210,6 +210,18 @@ Public Class FormTransTests
                            Assert.Equal("240", Ctl(Of TextBox)(f, "txSumEndAMT").Text)
                            Press(f, "tbSave")
                            Click(f, "butShift")
+                           ' After a query that finds no listing, 結轉訂單 has nothing to turn.
+                           Messages.Clear()
+                           FormDriver.Answer = Function(d As Form)
+                                                   If Not TypeOf d Is frmQBF340Query Then Return False
+                                                   Ctl(Of TextBox)(d, "txBegID").Text = "FTNONE"
+                                                   Ctl(Of TextBox)(d, "txEndID").Text = "FTNONE"
+                                                   d.DialogResult = DialogResult.OK
+                                                   Return True
+                                               End Function
+                           Press(f, "tbQuery")
+                           Click(f, "butShift")
+                           Assert.Empty(Messages)
                            f.Close()
                        End Sub)
         Dim billNo As String = Db("SELECT BillNo FROM QBF350 WHERE BidNo = 'FTL3'")

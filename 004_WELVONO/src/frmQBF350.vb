@@ -242,6 +242,7 @@ Public Class frmQBF350
         ' RunLoadData rebuilds the bindings, so the master position is saved and restored
         ' afterwards.
         Dim intPos As Integer = bmMaster.Position
+        If intPos < 0 Then Exit Sub
 
         CurrRow = Me.dsQBF340.Tables("QBF340").Rows(bmMaster.Position)
         For Each ChildRow In CurrRow.GetChildRows("BidOrder")
@@ -264,8 +265,8 @@ Public Class frmQBF350
         Dim frmlook As New QBIDPub.frmSelectData(x, y, "CustomerID")
         frmlook.SetParentForm = Me
         ' Grid columns 0 and 1 are CustomerID and CustomerName, in table style order.
-        If Not IsDBNull(Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 1)) Then
-            frmlook.OriDataID = Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 1)
+        If Not IsDBNull(Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 0)) Then
+            frmlook.OriDataID = Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 0)
         End If
         Dim dlgRes As DialogResult = frmlook.ShowDialog()
         If dlgRes = DialogResult.OK Then
