@@ -88,6 +88,8 @@ Public Class frmQBF560
                             End If
                     End Select
                 Catch exp As Exception
+                    MessageBox.Show(exp.Message)
+                    e.Cancel = True
                 End Try
         End Select
 
@@ -145,8 +147,8 @@ Public Class frmQBF560
             Dim PointY As Integer = 23 + Me.Location.Y + GroupBox1.Location.Y + txCustomerID.Location.Y + txCustomerID.Height
             Dim frm As New QBIDPub.frmSelectData(PointX, PointY, "ItemNo")
             frm.SetParentForm = Me
-            If Not IsDBNull(DataGrid1(DataGrid1.CurrentCell.RowNumber, 1)) Then
-                frm.OriDataID = DataGrid1(DataGrid1.CurrentCell.RowNumber, 1)
+            If Not IsDBNull(DataGrid1(DataGrid1.CurrentCell.RowNumber, 0)) Then
+                frm.OriDataID = DataGrid1(DataGrid1.CurrentCell.RowNumber, 0)
             End If
             If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 If frm.DataID <> "" Then
