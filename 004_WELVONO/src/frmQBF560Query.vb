@@ -75,6 +75,7 @@ Public Class frmQBF560Query
                     txCustomerName.Focus()
                 End If
         End Select
+        f.Dispose()
     End Sub
 
     Private Sub dtBegDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtBegDate.ValueChanged, dtEndDate.ValueChanged
