@@ -53,7 +53,7 @@ Public Class SettingsTests
     ' ---- 登入設定 ---------------------------------------------------------------------------
 
     ''' <summary>Signs in with the old login, then enters the new one twice; butOK sends it and
-    ''' the screen closes. Gives the messages shown.</summary>
+    ''' the screen closes once it is taken. Gives the messages shown.</summary>
     Private Shared Function ChangeLogin(ByVal oldID As String, ByVal oldPassword As String,
                                         ByVal newID As String, ByVal newPassword As String, ByVal confirm As String) As List(Of String)
         Dim shown As New List(Of String)
@@ -77,7 +77,9 @@ Public Class SettingsTests
                 Type(f, "txConfirmPassword", confirm)
                 If newID = "" Then Assert.Equal(oldID, Ctl(Of TextBox)(f, "txNewUserID").Text)
                 Click(f, "butOK")
-                Assert.True(f.IsDisposed)
+                ' Refused: the second step stays open to enter the password again.
+                Assert.Equal(newPassword <> "" AndAlso newPassword = confirm, f.IsDisposed)
+                If Not f.IsDisposed Then f.Close()
                 shown.AddRange(Messages)
             End Sub)
         Return shown

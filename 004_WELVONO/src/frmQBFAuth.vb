@@ -45,6 +45,7 @@ Partial Public Class frmQBFAuth
         ' catches it.
         If newPassword = "" And conPassword = "" Then
             MessageBox.Show("密碼不可設為空白！", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         Else
             If newPassword = conPassword Then
                 ' OriUserID is the account captured when the old credentials passed validation, so
@@ -56,6 +57,7 @@ Partial Public Class frmQBFAuth
                 End If
             Else
                 MessageBox.Show("請重新輸入確認密碼！", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
             End If
         End If
         Me.Close()
