@@ -213,8 +213,8 @@ Public Class SettingsMailTests
         End Try
     End Sub
 
-    ''' <summary>A bill that does not exist is told, and the mail then goes out with the text
-    ''' alone; a server that does not answer is told as a failed send.</summary>
+    ''' <summary>A bill that does not exist is told, and no mail goes out; a server that does not
+    ''' answer and a port that is no number are told as a failed send.</summary>
     <Fact>
     Public Sub Mail_Errors()
         Dim closed As New TcpListener(IPAddress.Loopback, 0)
@@ -226,12 +226,16 @@ Public Class SettingsMailTests
                 Dim f As frmSendMail = OpenMail("SETNONE")
                 Assert.Equal("", Ctl(Of TextBox)(f, "ToAddress").Text)
                 Click(f, "Button4")
-                Assert.Equal({"查不到這張訂單，請重新輸入。", "寄送完成"}, Messages)
-                Assert.DoesNotContain("<html>", Body(Assert.Single(mSink.Mails)))
+                Assert.Equal({"查不到這張訂單，請重新輸入。"}, Messages)
+                Assert.Empty(mSink.Mails)
                 f.Close()
                 Messages.Clear()
 
                 f = OpenMail("SETM01", deadPort)
+                Click(f, "Button1")
+                Assert.NotEqual("寄送完成", Assert.Single(Messages))
+                Messages.Clear()
+                Type(f, "Port", "abc")
                 Click(f, "Button1")
                 Assert.NotEqual("寄送完成", Assert.Single(Messages))
                 f.Close()

@@ -64,22 +64,21 @@ Public Class frmSendMail
 
     Private Sub sendMail(ByVal SendMode As SendType)
         Dim sMail As Mail.SmtpClient = New Mail.SmtpClient()
-        ' Port must hold a whole number. This conversion runs before the Try, so a bad port is not
-        ' caught by the handler below.
-        If MustAuth.Checked Then
-            sMail.ConnectionArgs = New Mail.ConnectionArgs( _
-                        HostName.Text, CType(Port.Text, Integer), _
-                        UserName.Text, Password.Text _
-                      )
-        Else
-            sMail.ConnectionArgs = New Mail.ConnectionArgs( _
-                        HostName.Text, CType(Port.Text, Integer) _
-                      )
-        End If
-
-        sMail.BodyFormat = Me.GetBodyFormat()
-
         Try
+            ' Port must hold a whole number. A bad port is caught by the handler below.
+            If MustAuth.Checked Then
+                sMail.ConnectionArgs = New Mail.ConnectionArgs( _
+                            HostName.Text, CType(Port.Text, Integer), _
+                            UserName.Text, Password.Text _
+                          )
+            Else
+                sMail.ConnectionArgs = New Mail.ConnectionArgs( _
+                            HostName.Text, CType(Port.Text, Integer) _
+                          )
+            End If
+
+            sMail.BodyFormat = Me.GetBodyFormat()
+
             sMail.FromName = FromName.Text
             sMail.FromAddress = FromAddress.Text
 
@@ -94,9 +93,11 @@ Public Class frmSendMail
 
             ' The time is added in the current culture's format.
             sMail.Subject = Subject.Text + " (" + DateTime.Now.ToString + ")"
-            ' The statement is rebuilt at send time from txBillNo. If it returns Nothing, that
-            ' concatenates as an empty string.
-            sMail.Body = Body.Text + "<BR><BR>" + GetBillData(txBillNo.Text)
+            ' The statement is rebuilt at send time from txBillNo. If it returns Nothing, no mail
+            ' is sent.
+            Dim billData As String = GetBillData(txBillNo.Text)
+            If billData Is Nothing Then Exit Sub
+            sMail.Body = Body.Text + "<BR><BR>" + billData
 
             Dim atts() As String
             ' Paths are separated by ";". Empty pieces are skipped, so "a.pdf;;b.doc" adds two
