@@ -58,8 +58,9 @@ Public Class frmShowRemind
     End Sub
 
     Private Sub bnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnOK.Click
-        Dim objFrm As New frmSetRemind
-        objFrm.ShowDialog()
+        Using objFrm As New frmSetRemind
+            objFrm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub MyXPButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyXPButton1.Click
