@@ -18,7 +18,7 @@ Public Class QBF140
     ''' <summary>
     ''' Zero as the default minimum drops negative amounts unless a lower value is set.
     ''' </summary>
-    Dim iExpenseAMT As Integer = 0
+    Dim iExpenseAMT As Long = 0
     Dim mStrExpenseType As String = ""
     Dim mStrBegItemNo As String = ""
     Dim mStrEndItemNo As String = Chr(255)
@@ -49,8 +49,8 @@ Public Class QBF140
         End Set
     End Property
 
-    WriteOnly Property ExpenseAMT() As Integer
-        Set(ByVal Value As Integer)
+    WriteOnly Property ExpenseAMT() As Long
+        Set(ByVal Value As Long)
             iExpenseAMT = Value
         End Set
     End Property
@@ -130,7 +130,7 @@ Public Class QBF140
                 .Add("@ExpenseName", SqlDbType.VarChar, 22).Value = "%" & mStrExpenseName & "%"
                 .Add("@BegDate", SqlDbType.DateTime, 4).Value = mStrBegDate
                 .Add("@EndDate", SqlDbType.DateTime, 4).Value = mStrEndDate
-                .Add("@ExpenseAMT", SqlDbType.Int, 4).Value = iExpenseAMT
+                .Add("@ExpenseAMT", SqlDbType.BigInt, 8).Value = iExpenseAMT
                 .Add("@ExpenseType", SqlDbType.VarChar, 1).Value = mStrExpenseType
             End With
 

@@ -49,11 +49,11 @@ Partial Public Class frmQBF140Query
         End Get
     End Property
 
-    Friend ReadOnly Property ExpenseAMT() As Integer
+    Friend ReadOnly Property ExpenseAMT() As Long
         Get
-            ' Relies on Load and Validating keeping the text numeric. CInt rounds to even ("2.5"
-            ' gives 2) and raises OverflowException beyond the Integer range.
-            Return CInt(txAMT.Text)
+            ' Relies on Load and Validating keeping the text numeric. CLng rounds to even ("2.5"
+            ' gives 2).
+            Return CLng(txAMT.Text)
         End Get
     End Property
 
