@@ -150,6 +150,7 @@ Partial Public Class frmQBF240Dlg
                     End If
                 End If
         End Select
+        dlg.Dispose()
     End Sub
 
     Private Sub bnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnOK.Click

@@ -126,6 +126,7 @@ Public Class frmQBF340Dlg
                     End If
                 End If
         End Select
+        frm.Dispose()
     End Sub
 
     Private Sub frmQBF340Dlg_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -113,6 +113,7 @@ Public Class frmQBF350Dlg
                     End If
                 End If
         End Select
+        frm.Dispose()
 
     End Sub
 

@@ -129,6 +129,7 @@ Public Class frmQBR111Dlg
                     End If
                 End If
         End Select
+        frm.Dispose()
     End Sub
 
     Private Sub bnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnOK.Click

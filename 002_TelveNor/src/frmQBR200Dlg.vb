@@ -130,6 +130,7 @@ Public Class frmQBR200Dlg
                     End If
                 End If
         End Select
+        frmSelect.Dispose()
 
     End Sub
 

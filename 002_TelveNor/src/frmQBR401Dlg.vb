@@ -89,6 +89,7 @@ Partial Public Class frmQBR401Dlg
                 End If
 
         End Select
+        frm.Dispose()
     End Sub
 
     Private Sub bnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bnOK.Click
