@@ -239,15 +239,13 @@ Public Class BAReport
                     With sdaBA.SelectCommand.Parameters
                         .Add("@BegID", SqlDbType.VarChar, 16).Value = mStrBegID
                         .Add("@EndID", SqlDbType.VarChar, 16).Value = mStrEndID
-                        ' Size 20 includes the two added % signs, and SqlClient cuts longer
-                        ' values to the size. A name of 19 or more characters loses the
-                        ' trailing %, so it then matches only names ending with the kept
-                        ' characters.
-                        .Add("@CustomerName", SqlDbType.VarChar, 20).Value = "%" & Me.mStrName & "%"
-                        .Add("@Email", SqlDbType.VarChar, 50).Value = "%" & mStrEmail & "%"
-                        .Add("@TEL", SqlDbType.VarChar, 20).Value = "%" & mStrTEL & "%"
+                        ' Each size leaves room for the two added % signs around a whole
+                        ' stored value.
+                        .Add("@CustomerName", SqlDbType.VarChar, 22).Value = "%" & Me.mStrName & "%"
+                        .Add("@Email", SqlDbType.VarChar, 102).Value = "%" & mStrEmail & "%"
+                        .Add("@TEL", SqlDbType.VarChar, 22).Value = "%" & mStrTEL & "%"
                         .Add("@Mobile", SqlDbType.VarChar, 10).Value = mStrMobile
-                        .Add("@Address", SqlDbType.VarChar, 100).Value = "%" & mStrAddress & "%"
+                        .Add("@Address", SqlDbType.VarChar, 102).Value = "%" & mStrAddress & "%"
                         ' RankNo, SiteNo, BillState and ExpenseType are one-character
                         ' parameters, so longer input is cut to its first character.
                         .Add("@RankNo", SqlDbType.VarChar, 1).Value = mStrRankNo
@@ -272,11 +270,11 @@ Public Class BAReport
                     With sdaBA.SelectCommand.Parameters
                         .Add("@BegID", SqlDbType.VarChar, 10).Value = mStrBegID
                         .Add("@EndID", SqlDbType.VarChar, 10).Value = mStrEndID
-                        .Add("@SupplierName", SqlDbType.VarChar, 20).Value = "%" & Me.mStrName & "%"
-                        .Add("@Email", SqlDbType.VarChar, 50).Value = "%" & mStrEmail & "%"
-                        .Add("@TEL", SqlDbType.VarChar, 20).Value = "%" & mStrTEL & "%"
+                        .Add("@SupplierName", SqlDbType.VarChar, 22).Value = "%" & Me.mStrName & "%"
+                        .Add("@Email", SqlDbType.VarChar, 102).Value = "%" & mStrEmail & "%"
+                        .Add("@TEL", SqlDbType.VarChar, 22).Value = "%" & mStrTEL & "%"
                         .Add("@Mobile", SqlDbType.VarChar, 10).Value = mStrMobile
-                        .Add("@Address", SqlDbType.VarChar, 100).Value = "%" & mStrAddress & "%"
+                        .Add("@Address", SqlDbType.VarChar, 102).Value = "%" & mStrAddress & "%"
                     End With
                 Case "QBF140"
                     strTable = "QBF140"
@@ -307,7 +305,7 @@ Public Class BAReport
                         sdaBA = New SqlDataAdapter(.ToString, ConnectionString)
                     End With
                     With sdaBA.SelectCommand.Parameters
-                        .Add("@ExpenseName", SqlDbType.VarChar, 20).Value = "%" & Me.mStrName & "%"
+                        .Add("@ExpenseName", SqlDbType.VarChar, 22).Value = "%" & Me.mStrName & "%"
                         ' IIf evaluates both arms and yields an Object: DBNull for an empty
                         ' string, otherwise the string. That string must convert to DateTime
                         ' when the command runs, or Fill ends in the catch below.
@@ -602,11 +600,11 @@ Public Class BAReport
                         .Add("@EndID", SqlDbType.VarChar, 12).Value = mStrEndID
                         .Add("@BegDate", SqlDbType.DateTime, 4).Value = IIf(mstrBegDate = "", DBNull.Value, mstrBegDate)
                         .Add("@EndDate", SqlDbType.DateTime, 4).Value = IIf(mstrEndDate = "", DBNull.Value, mstrEndDate)
-                        .Add("@CustomerName", SqlDbType.VarChar, 20).Value = "%" & Me.mStrName & "%"
+                        .Add("@CustomerName", SqlDbType.VarChar, 22).Value = "%" & Me.mStrName & "%"
                         .Add("@SiteNo", SqlDbType.VarChar, 1).Value = Me.mStrSiteNo
                         .Add("@BillState", SqlDbType.VarChar, 1).Value = Me.mStrBillState
-                        .Add("@rName", SqlDbType.VarChar, 20).Value = "%" & Me.mStrRName & "%"
-                        .Add("@rTel", SqlDbType.VarChar, 20).Value = "%" & mStrTEL & "%"
+                        .Add("@rName", SqlDbType.VarChar, 22).Value = "%" & Me.mStrRName & "%"
+                        .Add("@rTel", SqlDbType.VarChar, 22).Value = "%" & mStrTEL & "%"
                         .Add("@RankNo", SqlDbType.VarChar, 1).Value = Me.mStrRankNo
                         .Add("@BegCustomerID", SqlDbType.VarChar, 20).Value = Me.mStrBegCustomerID
                         .Add("@EndCustomerID", SqlDbType.VarChar, 20).Value = Me.mStrEndCustomerID
@@ -659,11 +657,11 @@ Public Class BAReport
                         .Add("@EndID", SqlDbType.VarChar, 12).Value = mStrEndID
                         .Add("@BegDate", SqlDbType.DateTime, 4).Value = IIf(mstrBegDate = "", DBNull.Value, mstrBegDate)
                         .Add("@EndDate", SqlDbType.DateTime, 4).Value = IIf(mstrEndDate = "", DBNull.Value, mstrEndDate)
-                        .Add("@CustomerName", SqlDbType.VarChar, 20).Value = "%" & Me.mStrName & "%"
+                        .Add("@CustomerName", SqlDbType.VarChar, 22).Value = "%" & Me.mStrName & "%"
                         .Add("@SiteNo", SqlDbType.VarChar, 1).Value = Me.mStrSiteNo
                         .Add("@BillState", SqlDbType.VarChar, 1).Value = Me.mStrBillState
-                        .Add("@rName", SqlDbType.VarChar, 20).Value = "%" & Me.mStrRName & "%"
-                        .Add("@rTel", SqlDbType.VarChar, 20).Value = "%" & mStrTEL & "%"
+                        .Add("@rName", SqlDbType.VarChar, 22).Value = "%" & Me.mStrRName & "%"
+                        .Add("@rTel", SqlDbType.VarChar, 22).Value = "%" & mStrTEL & "%"
                         .Add("@RankNo", SqlDbType.VarChar, 1).Value = Me.mStrRankNo
                         .Add("@BegCustomerID", SqlDbType.VarChar, 20).Value = Me.mStrBegCustomerID
                         .Add("@EndCustomerID", SqlDbType.VarChar, 20).Value = Me.mStrEndCustomerID

@@ -57,7 +57,7 @@ Public Class QBF100
             .Add("@BegID", SqlDbType.VarChar, 16).Value = mStrBegID
             .Add("@EndID", SqlDbType.VarChar, 16).Value = mStrEndID
             ' An empty RankName filter becomes "%%" and matches any non-empty name.
-            .Add("@RankName", SqlDbType.VarChar, 20).Value = "%" & mStrRankName & "%"
+            .Add("@RankName", SqlDbType.VarChar, 22).Value = "%" & mStrRankName & "%"
         End With
 
         sdaQBF100.Fill(ds, MasterTableName)

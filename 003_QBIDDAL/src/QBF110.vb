@@ -108,11 +108,11 @@ Public Class QBF110
             .Add("@EndID", SqlDbType.VarChar, 16).Value = mStrEndID
             ' The text filters are wrapped in % on both sides, so each one matches anywhere in
             ' the column. An empty filter becomes "%%", which matches any non-empty text.
-            .Add("@CustomerName", SqlDbType.VarChar, 20).Value = "%" & mStrCustomerName & "%"
-            .Add("@Email", SqlDbType.VarChar, 50).Value = "%" & mStrEmail & "%"
-            .Add("@TEL", SqlDbType.VarChar, 20).Value = "%" & mStrTEL & "%"
+            .Add("@CustomerName", SqlDbType.VarChar, 22).Value = "%" & mStrCustomerName & "%"
+            .Add("@Email", SqlDbType.VarChar, 102).Value = "%" & mStrEmail & "%"
+            .Add("@TEL", SqlDbType.VarChar, 22).Value = "%" & mStrTEL & "%"
             .Add("@Mobile", SqlDbType.VarChar, 10).Value = mStrMobile
-            .Add("@Address", SqlDbType.VarChar, 100).Value = "%" & mStrAddress & "%"
+            .Add("@Address", SqlDbType.VarChar, 102).Value = "%" & mStrAddress & "%"
             .Add("@RankNo", SqlDbType.VarChar, 1).Value = mStrRankNo
         End With
 

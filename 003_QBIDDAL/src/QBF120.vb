@@ -94,11 +94,11 @@ Public Class QBF120
         With inDs
             prmCollection.Add("@BegID", SqlDbType.NVarChar, 10).Value = mStrBegID
             prmCollection.Add("@EndID", SqlDbType.NVarChar, 10).Value = mStrEndID
-            prmCollection.Add("@SupplierName", SqlDbType.NVarChar, 20).Value = "%" & mStrSupplierName & "%"
-            prmCollection.Add("@Email", SqlDbType.NVarChar, 50).Value = "%" & mStrEmail & "%"
-            prmCollection.Add("@TEL", SqlDbType.NVarChar, 20).Value = "%" & mStrTEL & "%"
+            prmCollection.Add("@SupplierName", SqlDbType.NVarChar, 22).Value = "%" & mStrSupplierName & "%"
+            prmCollection.Add("@Email", SqlDbType.NVarChar, 102).Value = "%" & mStrEmail & "%"
+            prmCollection.Add("@TEL", SqlDbType.NVarChar, 22).Value = "%" & mStrTEL & "%"
             prmCollection.Add("@Mobile", SqlDbType.NVarChar, 10).Value = mStrMobile
-            prmCollection.Add("@Address", SqlDbType.NVarChar, 100).Value = "%" & mStrAddress & "%"
+            prmCollection.Add("@Address", SqlDbType.NVarChar, 102).Value = "%" & mStrAddress & "%"
 
             sdaQBF120.Fill(inDs, MasterTableName)
         End With
