@@ -56,6 +56,10 @@ Public Class DalDocumentTests
         Assert.Equal(33, CInt(Scalar("SELECT " & column & " FROM QBF250 WHERE BillNo = @p0", "DAL141B" & shareType & "1")))
         Assert.Equal(67, CInt(Scalar("SELECT " & column & " FROM QBF250 WHERE BillNo = @p0", "DAL141B" & shareType & "2")))
         Assert.True(CBool(Scalar("SELECT IsShare FROM QBF140 WHERE ExNo = @p0", exNo)))
+        ' Large amounts: the share times a line's sales passes the Integer range.
+        AddBill("DAL141B" & shareType & "3", #8/4/2030#, Nothing, item, 50000)
+        Assert.True(dal.ShareExpense(100000))
+        Assert.Equal(100 + 100000, CInt(Scalar("SELECT SUM(" & column & ") FROM QBF250 WHERE ItemNo = @p0", item)))
     End Sub
 
     <Fact>

@@ -273,12 +273,15 @@ Public Class ReportTests
         Dim r = Reports(FromMenu("frmQBR201Dlg"), Blank,
                         Fill("txBegID", "RPI2", "txEndID", "RPI2", "txBegDate", "2001/01/01", "txEndDate", "2001/12/31"),
                         Fill("txBegID", "", "txEndID", "", "txItemName", "原子筆"),
+                        Fill("txBegID", "RPI2", "txEndID", "RPI2"),
                         Fill("txCustomerName", "查無此人"))
         Assert.Equal("RPA01 RPA02", r(0).Keys("QBF250", "BillNo"))
         Assert.Equal("RPA02", r(1).Keys("QBF250", "BillNo"))
         Assert.Equal(1, r(1).Tables("QBF250").Rows.Count)
         Assert.Equal("RPA01", r(2).Keys("QBF250", "BillNo"))
-        Assert.Equal(0, r(3).Tables("QBF240").Rows.Count + r(3).Tables("QBF250").Rows.Count)
+        ' A name and an item range together: RPI1 is named so, but lies outside the range.
+        Assert.Equal(0, r(3).Tables("QBF250").Rows.Count)
+        Assert.Equal(0, r(4).Tables("QBF240").Rows.Count + r(4).Tables("QBF250").Rows.Count)
     End Sub
 
     <Fact>
