@@ -109,7 +109,7 @@ Public Class FormQBF100Test
                 Type(f, "txRankName", "無編號")
                 Messages.Clear()
                 Press(f, "tbSave")
-                Assert.Equal({"「RankNo」不可空白，請輸入資料！"}, Messages.ToArray())
+                Assert.Equal({"「等級編號」不可空白，請輸入資料！"}, Messages.ToArray())
                 Assert.Equal(WINBase.FormActionMode.Add, f.CurrActionMode)
                 Press(f, "tbCancel")
 

@@ -24,5 +24,6 @@ Module QueryPicker
             End If
             txBox.Focus()
         End If
+        frm.Dispose()
     End Sub
 End Module

@@ -89,6 +89,7 @@ Public Class frmMain
             If objPar.GetParValue("chkR" & CStr(intLoop)) = "1" Then
                 Dim frm As New frmShowRemind
                 frm.ShowDialog(Me)
+                frm.Dispose()
                 Exit Sub
             End If
         Next
@@ -99,6 +100,7 @@ Public Class frmMain
         Dim frm As Form = OpenScreen(CStr(CType(sender, ToolStripMenuItem).Tag))
         If TypeOf frm Is WINBase.PrintFormBase Then
             frm.ShowDialog(Me)
+            frm.Dispose()
         Else
             frm.MdiParent = Me
             frm.Show()

@@ -137,7 +137,7 @@ Public Class frmQBF100
         Dim objChineseF As New QBIDDAL.ErrorCatch
         '取得輸入欄位的中文名稱
         Dim strChineseField As String = objChineseF.GetCHFieldName(ColumnID)
-        MyBase.ShowMessageNoNullAllowed(ColumnID)
+        MyBase.ShowMessageNoNullAllowed(strChineseField)
     End Sub
 
     Protected Overrides Sub RunAfterAdd()

@@ -57,13 +57,13 @@ Partial Public Class frmQBF110
     End Sub
 
     Private Sub txCustomerID_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txCustomerID.Validating
-        ' No ID check in Undefined, Query or Delete mode, and in Modify only once the dataset has
-        ' changes.
+        ' No ID check in Undefined, Query or Delete mode, and in Modify only once the dataset or
+        ' the ID box has changes.
         Select Case CurrActionMode
             Case FormActionMode.Undefined, FormActionMode.Query, FormActionMode.Delete
                 Exit Sub
             Case FormActionMode.Modify
-                If Not dsQBF110.HasChanges Then
+                If Not dsQBF110.HasChanges AndAlso Not txCustomerID.Modified Then
                     Exit Sub
                 End If
         End Select
@@ -209,6 +209,7 @@ Partial Public Class frmQBF110
                 .RankNo = CStr(frmQuery.RankNo)
             End With
         End If
+        frmQuery.Dispose()
 
         RunLoadData()
     End Sub
@@ -216,6 +217,7 @@ Partial Public Class frmQBF110
     Protected Overrides Sub RunPrintReport()
         Dim frmReportDlg As New frmQBF110Dlg
         frmReportDlg.ShowDialog()
+        frmReportDlg.Dispose()
     End Sub
 
 End Class

@@ -111,6 +111,7 @@ Partial Public Class frmQBF120Query
 
 
         End Select
+        selectForm.Dispose()
 
     End Sub
 #End Region

@@ -159,6 +159,7 @@ Public Class frmQBF130
                 .SiteName = frmQBF130Query.SiteName
             End With
         End If
+        frmQBF130Query.Dispose()
         ' This reloads even when the query is cancelled, keeping the earlier criteria.
         RunLoadData()
     End Sub

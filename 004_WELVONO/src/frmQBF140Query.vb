@@ -80,6 +80,7 @@ Partial Public Class frmQBF140Query
                 txExpenseName.Focus()
             End If
         End If
+        frmSelectData.Dispose()
     End Sub
 
     Private Sub frmQBF140Query_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

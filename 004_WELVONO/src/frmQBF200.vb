@@ -168,7 +168,7 @@ Public Class frmQBF200
         Dim mstrCH As String
         Dim objErrorCatch As New QBIDDAL.ErrorCatch
         mstrCH = objErrorCatch.GetCHFieldName(ColumnID)
-        MyBase.ShowMessageNoNullAllowed(ColumnID)
+        MyBase.ShowMessageNoNullAllowed(mstrCH)
     End Sub
 
     Protected Overrides Sub RunAfterAdd()
@@ -188,6 +188,7 @@ Public Class frmQBF200
                 .CategoryName = frm.CategoryName
             End With
         End If
+        frm.Dispose()
         ' Data reloads even when the dialog is cancelled. The earlier search range and name
         ' are then kept.
         Me.RunLoadData()
@@ -204,6 +205,7 @@ Public Class frmQBF200
     Protected Overrides Sub RunPrintReport()
         Dim frm As New TelveNor.frmQBF200Dlg()
         Call frm.ShowDialog()
+        frm.Dispose()
     End Sub
 #End Region
 

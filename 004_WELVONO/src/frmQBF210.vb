@@ -163,7 +163,7 @@ Public Class frmQBF210
         Dim strchFieldName As String
 
         strchFieldName = objErr.GetCHFieldName(ColumnID)
-        MyBase.ShowMessageNoNullAllowed(ColumnID)
+        MyBase.ShowMessageNoNullAllowed(strchFieldName)
 
     End Sub
 

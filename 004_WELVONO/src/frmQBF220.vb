@@ -55,13 +55,13 @@ Public Class frmQBF220
     End Sub
 
     Private Sub txItemNo_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txItemNo.Validating
-        ' No check runs in UnAction, Remove or Init. In Modify it runs only when the dataset has
-        ' pending changes; Add and all other modes always check.
+        ' No check runs in UnAction, Remove or Init. In Modify it runs only when the dataset or
+        ' the code box has pending changes; Add and all other modes always check.
         Select Case CurrActionMode
             Case FormActionMode.UnAction, FormActionMode.Remove, FormActionMode.Init
                 Exit Sub
             Case FormActionMode.Modify
-                If Not Me.dsQBF220.HasChanges Then Exit Sub
+                If Not Me.dsQBF220.HasChanges AndAlso Not txItemNo.Modified Then Exit Sub
             Case Else
         End Select
         Dim OriValue, CurrValue As String
@@ -199,6 +199,7 @@ Public Class frmQBF220
             Case Keys.F10
                 OpenForm = New frmQBF200
                 OpenForm.ShowDialog()
+                OpenForm.Dispose()
             Case Else
         End Select
     End Sub
@@ -324,11 +325,13 @@ Public Class frmQBF220
             End With
         Else
         End If
+        objForm.Dispose()
         Me.RunLoadData()
     End Sub
     Protected Overrides Sub RunPrintReport()
         Dim objfrm As New frmQBF220Dlg
         objfrm.ShowDialog()
+        objfrm.Dispose()
     End Sub
     Protected Overrides Sub RunBeforeModify()
         butSaveImage.Enabled = True
@@ -414,6 +417,7 @@ Public Class frmQBF220
                 End If
             End If
         End If
+        objForm.Dispose()
     End Sub
 
 
@@ -481,8 +485,10 @@ Public Class frmQBF220
                 Me.lblFileName.Text = "png"
 
                 ByteBuffer = ms.ToArray
+                FormImageMerge.Dispose()
                 Return ByteBuffer
             Else
+                FormImageMerge.Dispose()
             End If
         End If
 

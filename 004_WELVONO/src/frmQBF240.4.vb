@@ -269,8 +269,8 @@ Partial Public Class frmQBF240
             ShareData = New frmSelectData(intWidth, intHeight, OpenID)
             ShareData.SetParentForm = Me
 
-            ' Lot mode starts the picker from grid column 0. Item mode starts it from column 1 and
-            ' writes back the ID and name.
+            ' Both modes start the picker from grid column 0, the item code. Item mode writes back
+            ' the ID and name.
             If OpenID = "OpenPurchase" Then
                 If Not IsDBNull(DataGrid1(DataGrid1.CurrentCell.RowNumber, 0)) Then
                     ShareData.OriDataID = DataGrid1(DataGrid1.CurrentCell.RowNumber, 0)
@@ -281,8 +281,8 @@ Partial Public Class frmQBF240
                     End If
                 End If
             Else
-                If Not IsDBNull(DataGrid1(DataGrid1.CurrentCell.RowNumber, 1)) Then
-                    ShareData.OriDataID = DataGrid1(DataGrid1.CurrentCell.RowNumber, 1)
+                If Not IsDBNull(DataGrid1(DataGrid1.CurrentCell.RowNumber, 0)) Then
+                    ShareData.OriDataID = DataGrid1(DataGrid1.CurrentCell.RowNumber, 0)
                 End If
                 If ShareData.ShowDialog = DialogResult.OK Then
                     If ShareData.DataID <> "" Then
@@ -482,6 +482,7 @@ Partial Public Class frmQBF240
                 .ShowHasAR = CType(frmQuery.ShowHasAR, Boolean)
             End With
         End If
+        frmQuery.Dispose()
         ' Reloads even when the query is cancelled, using whatever criteria objQBF240 already
         ' holds.
         RunLoadData()
@@ -490,6 +491,7 @@ Partial Public Class frmQBF240
     Protected Overrides Sub RunPrintReport()
         Dim PrintDlg As New TelveNor.frmQBF240Dlg
         PrintDlg.ShowDialog()
+        PrintDlg.Dispose()
     End Sub
 
     Protected Overrides Sub RunAfterAdd()

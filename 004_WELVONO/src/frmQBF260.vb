@@ -229,8 +229,8 @@ Public Class frmQBF260
         selPanel.SetParentForm = Me
         With DataGrid1
             ' The column indexes follow the table style order: 0 is ItemNo and 1 is ItemName.
-            If Not IsDBNull(.Item(.CurrentCell.RowNumber, 1)) Then
-                selPanel.OriDataID = .Item(.CurrentCell.RowNumber, 1)
+            If Not IsDBNull(.Item(.CurrentCell.RowNumber, 0)) Then
+                selPanel.OriDataID = .Item(.CurrentCell.RowNumber, 0)
             End If
         End With
         If selPanel.ShowDialog = DialogResult.OK Then
@@ -243,6 +243,7 @@ Public Class frmQBF260
                 End With
             End If
         End If
+        selPanel.Dispose()
     End Sub
     Protected Overrides Sub RunLoadData()
 
@@ -335,6 +336,7 @@ Public Class frmQBF260
                 .ShowStillAP = frmQuery.ShowStillAP
             End With
         End If
+        frmQuery.Dispose()
         ' The data reloads whether or not the dialog returned OK. On cancel the previous filter
         ' values on objQBF260 still apply.
         Me.RunLoadData()
@@ -342,6 +344,7 @@ Public Class frmQBF260
     Protected Overrides Sub RunPrintReport()
         Dim frmDlg As New TelveNor.frmQBF260Dlg
         frmDlg.ShowDialog()
+        frmDlg.Dispose()
     End Sub
     Protected Overrides Sub RunAfterAdd()
         txPurchaseDate.Text = CurrDate
@@ -439,6 +442,7 @@ Public Class frmQBF260
                             End If
                         End If
                 End Select
+                selPanel.Dispose()
         End Select
     End Sub
 End Class

@@ -308,6 +308,7 @@ Public Class frmQBF340
             End With
 
         End If
+        objForm.Dispose()
         ' The data reloads in both cases; on Cancel, criteria set by an earlier lookup stay in
         ' effect.
         RunLoadData()
@@ -316,6 +317,7 @@ Public Class frmQBF340
     Protected Overrides Sub RunPrintReport()
         Dim frmDlg As New TelveNor.frmQBF340Dlg
 		frmDlg.ShowDialog()
+		frmDlg.Dispose()
     End Sub
 
 End Class

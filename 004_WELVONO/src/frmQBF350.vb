@@ -197,6 +197,7 @@ Public Class frmQBF350
                 .EndItemNo = frmQ.EndItemNo
             End With
         End If
+        frmQ.Dispose()
 
         ' This reloads even when the query is cancelled, using the previous criteria.
         Me.RunLoadData()
@@ -207,6 +208,7 @@ Public Class frmQBF350
 
         Dim frmP As New TelveNor.frmQBF350Dlg
         frmP.ShowDialog()
+        frmP.Dispose()
 
     End Sub
 
@@ -275,6 +277,7 @@ Public Class frmQBF350
                 Me.DataGrid1.Item(Me.DataGrid1.CurrentCell.RowNumber, 1) = frmlook.DataName
             End If
         End If
+        frmlook.Dispose()
 
     End Sub
 

@@ -156,6 +156,7 @@ Public Class frmQBF560
                     DataGrid1(DataGrid1.CurrentCell.RowNumber, 1) = frm.DataName
                 End If
             End If
+            frm.Dispose()
         End If
     End Sub
 
@@ -240,10 +241,12 @@ Public Class frmQBF560
             ' RunLoadData rebuilds the dataset and all bindings after the query criteria are set.
             RunLoadData()
         End If
+        objQuery.Dispose()
     End Sub
     Protected Overrides Sub RunPrintReport()
         Dim objDlg As New TelveNor.frmQBF560Dlg
         objDlg.ShowDialog()
+        objDlg.Dispose()
     End Sub
 
     Protected Overrides Sub RunAfterAdd()
@@ -305,6 +308,7 @@ Public Class frmQBF560
                             End If
                         End If
                 End Select
+                frm.Dispose()
         End Select
     End Sub
 

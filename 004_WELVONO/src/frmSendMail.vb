@@ -332,6 +332,7 @@ Public Class frmSendMail
                     End If
                 End If
         End Select
+        selForm.Dispose()
     End Sub
 
     Private Sub bnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bnCancel.Click
