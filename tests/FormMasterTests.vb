@@ -3,7 +3,7 @@ Imports WELVONO
 Imports QBIDDAL
 
 ''' <summary>
-''' The master-data screens (issue 6) driven as a user would: query dialog, add with the next
+''' The master-data screens driven as a user would: query dialog, add with the next
 ''' number, the screen's own duplicate message, change, delete; the item screen's code lookups
 ''' and pictures; the expense screen and its sharing over sold lines. (Each print button is
 ''' taken by ReportTests.)
