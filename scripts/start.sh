@@ -16,4 +16,4 @@ for i in $(seq 1 120); do
   sleep 0.5
 done
 export MONO_IOMAP=all http_proxy=http://127.0.0.1:14380
-mono 004_WELVONO/src/bin/Release/WELVONO.exe "$@"
+mono WELVONO/bin/Release/WELVONO.exe "$@"

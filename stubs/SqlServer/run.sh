@@ -1,6 +1,6 @@
 #!/bin/sh
 # Starts the SQL Server stand-in: run.sh PORT DBFILE. Builds it first when the build is missing or older than its
-# sources; a new DBFILE gets the program's schema (003_QBIDDAL/db/QBID.sql). It prints "listening on 127.0.0.1:PORT"
+# sources; a new DBFILE gets the program's schema (QBIDDAL/db/QBID.sql). It prints "listening on 127.0.0.1:PORT"
 # once it accepts connections.
 set -e
 here=$(cd "$(dirname "$0")" && pwd)
@@ -13,4 +13,4 @@ if [ ! -f "$out/SqlServer.dll" ] || [ -n "$(find "$here" -maxdepth 1 \( -name '*
   fi
   rm -f "$log"
 fi
-exec dotnet "$out/SqlServer.dll" "$1" "$2" "$here/../../003_QBIDDAL/db/QBID.sql"
+exec dotnet "$out/SqlServer.dll" "$1" "$2" "$here/../../QBIDDAL/db/QBID.sql"
