@@ -5,7 +5,7 @@ Imports System.Data.SqlClient
 Imports CrystalDecisions.Shared
 Imports CrystalDecisions.ReportSource
 Imports WINBase
-Imports MyXButton
+Imports MyXPButton
 Imports TelveNor
 Imports QBIDPub
 Imports SQLHelper
