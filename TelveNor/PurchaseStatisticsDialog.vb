@@ -154,7 +154,7 @@ Public Class PurchaseStatisticsDialog
         frmRpt.Show()
     End Sub
 
-    Private Sub frmQBR100Dlg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub PurchaseStatisticsDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.cboReportType.SelectedIndex = 0
     End Sub
 End Class

@@ -158,7 +158,7 @@ Public Class frmQBR200Dlg
 		OutputForm.Show()
 	End Sub
 
-    Private Sub frmQBR100Dlg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmQBR200Dlg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cboReportType.SelectedIndex = 0
     End Sub
 

@@ -11,7 +11,7 @@ Partial Public Class frmQBF240
 
     Private WithEvents bmMaster As BindingManagerBase
 
-    Private Sub frmQBF250_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmQBF240_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SetTextBoxSelectionLength(Me.TabControl1)
         SetGridUIFormat(Me.DataGrid1)
         MyBase.RunKeydown = False

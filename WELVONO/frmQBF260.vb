@@ -23,7 +23,7 @@ Public Class frmQBF260
         End If
     End Sub
 
-    Private Sub frmQBF270_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmQBF260_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SetTextBoxSelectionLength(GroupBox1)
         SetGridUIFormat(DataGrid1)
         ' The detail ColumnChanged handler does nothing until this flag is True.

@@ -22,7 +22,7 @@ Public Class frmQBF560
 
 #End Region
 
-    Private Sub frmQBF570_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmQBF560_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SetTextBoxSelectionLength(GroupBox1)
         SetGridUIFormat(DataGrid1)
         QBF570HasChange = True

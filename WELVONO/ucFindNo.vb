@@ -3,7 +3,7 @@ Imports System.ComponentModel
 Public Class ucFindNo
 
     Private _Tooltip As String = "搜尋號碼"
-    Private Sub ucbntFindNo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ucFindNo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Shrinks the 32x32 designer size to the 18x18 icon on load.
         Me.Height = FindNo.Height
         Me.Width = FindNo.Width
