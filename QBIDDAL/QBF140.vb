@@ -220,7 +220,7 @@ Public Class QBF140
         Dim objUtility As New Utility
 
         Dim strSqlCmd As New StringBuilder
-        Dim AcctNo As String = ""
+        Dim strNewID As String = ""
         Dim cmdAdd As SqlCommand
         Dim rstData As SqlDataReader
 
@@ -247,8 +247,8 @@ Public Class QBF140
             If rstData.Read Then
                 If TypeOf rstData.Item("MaxID") Is DBNull Then
                 Else
-                    AcctNo = CStr(CStr(rstData("MaxID"))).Trim
-                    AcctNo = objUtility.AutoIncreseNo(AcctNo)
+                    strNewID = CStr(CStr(rstData("MaxID"))).Trim
+                    strNewID = objUtility.AutoIncreseNo(strNewID)
                 End If
             End If
             rstData.Close()
@@ -263,16 +263,16 @@ Public Class QBF140
         ' Closed after the Try, so this also runs when an error was caught.
         cn.Close()
 
-        If AcctNo = "" Then
+        If strNewID = "" Then
             If strCriterial = "" Then
-                AcctNo = "1"
+                strNewID = "1"
             Else
-                AcctNo = strCriterial
-                AcctNo = objUtility.FullString(AcctNo, 1)
+                strNewID = strCriterial
+                strNewID = objUtility.FullString(strNewID, 1)
             End If
         End If
 
-        Return AcctNo
+        Return strNewID
     End Function
 
     ''' <summary>

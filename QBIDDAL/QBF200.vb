@@ -157,7 +157,7 @@ Public Class QBF200
         Dim objUtility As New Utility
 
         Dim strSqlCmd As New StringBuilder
-        Dim Accn As String = ""
+        Dim strNewID As String = ""
         Dim cmdAdd As SqlCommand
         Dim rstData As SqlDataReader
 
@@ -187,11 +187,11 @@ Public Class QBF200
             rstData = cmdAdd.ExecuteReader(System.Data.CommandBehavior.CloseConnection)
 
             If rstData.Read Then
-                ' MAX returns NULL when no row matches, which leaves Accn empty.
+                ' MAX returns NULL when no row matches, which leaves strNewID empty.
                 If TypeOf rstData.Item("MaxID") Is DBNull Then
                    Else
-                    Accn = CStr(CStr(rstData("MaxID"))).Trim
-                    Accn = objUtility.AutoIncreseNo(Accn)
+                    strNewID = CStr(CStr(rstData("MaxID"))).Trim
+                    strNewID = objUtility.AutoIncreseNo(strNewID)
                 End If
             End If
             rstData.Close()
@@ -206,19 +206,19 @@ Public Class QBF200
             cn.Close()
         End Try
 
-        ' Accn is also empty after a caught error, so a number is returned even when the query
+        ' strNewID is also empty after a caught error, so a number is returned even when the query
         ' failed. With no prefix it is "0001"; otherwise it is built from the prefix by FullString
         ' with length 10.
-        If Accn = "" Then
+        If strNewID = "" Then
             If strCriterial = "" Then
-                Accn = "0001"
+                strNewID = "0001"
             Else
-                Accn = strCriterial
-                Accn = objUtility.FullString(Accn, 10)
+                strNewID = strCriterial
+                strNewID = objUtility.FullString(strNewID, 10)
             End If
         End If
 
-        Return Accn
+        Return strNewID
     End Function
 
 #Region " Update DB "

@@ -368,18 +368,18 @@ Public Class QBF260
 
     Protected Overrides Function RunModifyData(ByRef inDS As System.Data.DataSet) As Boolean
         Try
-            Dim Cstudent As DataTable
+            Dim dtChanges As DataTable
             ' The header's modified rows are sent (a new header is saved at once by UpdateMaster),
             ' then every change of the lines: added, modified and deleted. Update runs on the copies
             ' from GetChanges, so rows in inDS keep their states.
-            Cstudent = inDS.Tables(MasterTableName).GetChanges(DataRowState.Modified)
-            If Not Cstudent Is Nothing Then
-                sdaQBF260.Update(Cstudent)
+            dtChanges = inDS.Tables(MasterTableName).GetChanges(DataRowState.Modified)
+            If Not dtChanges Is Nothing Then
+                sdaQBF260.Update(dtChanges)
             End If
 
-            Cstudent = inDS.Tables(DetailTableName).GetChanges()
-            If Not Cstudent Is Nothing Then
-                sdaQBF270.Update(Cstudent)
+            dtChanges = inDS.Tables(DetailTableName).GetChanges()
+            If Not dtChanges Is Nothing Then
+                sdaQBF270.Update(dtChanges)
             End If
 
         Catch exp As Exception

@@ -405,11 +405,11 @@ Partial Public Class frmQBF240
                 Exit Sub
             Case WINBase.FormActionMode.FinishUp
         End Select
-        Dim bTerm As String
+        Dim strBillNo As String
         Dim Pos As Integer
         Dim OldBillNo As String
-        bTerm = UCase(Me.txBillNo.Text.Trim)
-        If bTerm <> "" Then
+        strBillNo = UCase(Me.txBillNo.Text.Trim)
+        If strBillNo <> "" Then
             ' In Audit mode the number is always checked for duplicates. In other modes an
             ' unchanged number (compared upper-cased and trimmed) skips the check.
             If Me.CurrActionMode <> WINBase.FormActionMode.Audit Then
@@ -419,11 +419,11 @@ Partial Public Class frmQBF240
                 If Not TypeOf Me.dsQBF240.Tables("QBF240").Rows(Pos).Item("BillNo") Is DBNull Then
                     OldBillNo = UCase(CStr(Me.dsQBF240.Tables("QBF240").Rows(Pos).Item("BillNo"))).Trim
                 End If
-                If bTerm = OldBillNo Then
+                If strBillNo = OldBillNo Then
                     Exit Sub
                 End If
             End If
-            If Not objQBF240.CheckBillNo(bTerm) Then
+            If Not objQBF240.CheckBillNo(strBillNo) Then
                 ShowErrorMessage("訂單編號輸入重覆")
                 If Me.CurrActionMode <> WINBase.FormActionMode.Audit Then
                     ' Outside Audit mode a duplicate restores the row's previous values. e.Cancel

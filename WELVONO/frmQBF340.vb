@@ -23,7 +23,7 @@ Public Class frmQBF340
         End Select
 
         Dim strID As String = UCase(txBidNo.Text.Trim) '取出輸入的前置詞
-        Dim strCoid As String
+        Dim strOldID As String
         If strID <> "" Then '沒輸入資料不用檢查
 
             If Not CurrActionMode = glbEnuActionModeAdd Then '修改資料時
@@ -34,9 +34,9 @@ Public Class frmQBF340
                 ' record's own number is not reported as a duplicate.
                 If Not TypeOf (dsQBF340.Tables("QBF340").Rows(intPosition).Item("BidNo")) Is DBNull Then
 
-                    strCoid = UCase(dsQBF340.Tables("QBF340").Rows(intPosition).Item("BidNo")).ToString.Trim
+                    strOldID = UCase(dsQBF340.Tables("QBF340").Rows(intPosition).Item("BidNo")).ToString.Trim
                 End If
-                If strID = strCoid Then
+                If strID = strOldID Then
                     Exit Sub
                 End If
             End If
@@ -75,7 +75,7 @@ Public Class frmQBF340
         Dim strReturn As String
         Dim intPosition As Integer = bmMaster.Position '目前位置
         Dim strID As String = "" '空值
-        Dim strCoid As String = "" '空值
+        Dim strOldID As String = "" '空值
 
         strID = CType(sender, System.Windows.Forms.TextBox).Text
         Try
@@ -87,9 +87,9 @@ Public Class frmQBF340
 
                         If Not CurrActionMode = glbEnuActionModeAdd Then '判斷是否為修改datagrid資料，是的話再判斷前置詞是否有改變
                             If Not TypeOf (dsQBF340.Tables("QBF340").Rows(intPosition).Item("SiteNo")) Is DBNull Then
-                                strCoid = UCase(dsQBF340.Tables("QBF340").Rows(intPosition).Item("SiteNo"))
+                                strOldID = UCase(dsQBF340.Tables("QBF340").Rows(intPosition).Item("SiteNo"))
                             End If
-                            If strID = strCoid Then '沒改變，則離開
+                            If strID = strOldID Then '沒改變，則離開
                                 Exit Sub
                             End If
                         End If
@@ -112,9 +112,9 @@ Public Class frmQBF340
 
                         If Not CurrActionMode = glbEnuActionModeAdd Then '判斷是否為修改datagrid資料，是的話再判斷前置詞是否有改變
                             If Not TypeOf (dsQBF340.Tables("QBF340").Rows(intPosition).Item("ItemNo")) Is DBNull Then
-                                strCoid = UCase(dsQBF340.Tables("QBF340").Rows(intPosition).Item("ItemNo"))
+                                strOldID = UCase(dsQBF340.Tables("QBF340").Rows(intPosition).Item("ItemNo"))
                             End If
-                            If strID = strCoid Then '沒改變，則離開
+                            If strID = strOldID Then '沒改變，則離開
                                 Exit Sub
                             End If
                         End If
@@ -135,9 +135,9 @@ Public Class frmQBF340
                         If Not TypeOf (dsQBF340.Tables("QBF340").Rows(intPosition).Item("Days")) Is DBNull Then
                             ' Days is compared as text against the stored value, so an unchanged
                             ' count skips recomputing the end time.
-                            strCoid = UCase(dsQBF340.Tables("QBF340").Rows(intPosition).Item("Days"))
+                            strOldID = UCase(dsQBF340.Tables("QBF340").Rows(intPosition).Item("Days"))
                         End If
-                        If strID = strCoid Then '沒改變，則離開
+                        If strID = strOldID Then '沒改變，則離開
                             Exit Sub
                         End If
                     End If
