@@ -247,7 +247,7 @@ Public Class QBF140
             If rstData.Read Then
                 If TypeOf rstData.Item("MaxID") Is DBNull Then
                 Else
-                    strNewID = CStr(CStr(rstData("MaxID"))).Trim
+                    strNewID = CStr(rstData("MaxID")).Trim
                     strNewID = objUtility.AutoIncreseNo(strNewID)
                 End If
             End If

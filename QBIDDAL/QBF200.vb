@@ -190,7 +190,7 @@ Public Class QBF200
                 ' MAX returns NULL when no row matches, which leaves strNewID empty.
                 If TypeOf rstData.Item("MaxID") Is DBNull Then
                    Else
-                    strNewID = CStr(CStr(rstData("MaxID"))).Trim
+                    strNewID = CStr(rstData("MaxID")).Trim
                     strNewID = objUtility.AutoIncreseNo(strNewID)
                 End If
             End If

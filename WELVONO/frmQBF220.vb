@@ -51,7 +51,7 @@ Public Class frmQBF220
 
     Private Sub txIsShowImage_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txIsShowImage.TextChanged
         ' Only the text "true", in any case, checks the box; empty or other text unchecks it.
-        Me.chk.Checked = IIf(Me.txIsShowImage.Text.ToLower = "true", True, False)
+        Me.chk.Checked = (Me.txIsShowImage.Text.ToLower = "true")
     End Sub
 
     Private Sub txItemNo_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txItemNo.Validating
@@ -690,7 +690,7 @@ Public Class frmQBF220
 
 
     Private Sub txSaveImage_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txSaveImage.TextChanged
-        Me.chkSaveImage.Checked = IIf(Me.txSaveImage.Text.ToLower = "true", True, False)
+        Me.chkSaveImage.Checked = (Me.txSaveImage.Text.ToLower = "true")
     End Sub
     Private Sub chkSaveImage_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSaveImage.CheckedChanged
         txSaveImage.Text = CType(chkSaveImage.Checked, String)

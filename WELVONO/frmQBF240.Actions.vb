@@ -20,7 +20,7 @@ Partial Public Class frmQBF240
         ' session.
         If CurrOpenString = "" Then
             Dim objQBFPar As New QBIDDAL.QBFPar
-            rOpenPurchase.Checked = IIf(objQBFPar.GetParValue("OpenString") = "OpenPurchase", True, False)
+            rOpenPurchase.Checked = (objQBFPar.GetParValue("OpenString") = "OpenPurchase")
         End If
         ' The background thread hides buttons when adding is disabled and more than 10 bills are
         ' loaded.

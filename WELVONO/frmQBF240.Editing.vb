@@ -348,10 +348,10 @@ Partial Public Class frmQBF240
             Case WINBase.FormActionMode.Edit, WINBase.FormActionMode.FinishUp
                 ' Each stage button stays enabled only while its own date is empty, and only in
                 ' Edit or FinishUp mode.
-                myButtonEnabled(0) = CBool(IIf(Me.lblContactDate.Text = "", True, False))
-                myButtonEnabled(1) = CBool(IIf(Me.lblSendDate.Text = "", True, False))
-                myButtonEnabled(2) = CBool(IIf(Me.lblReceiveDate.Text = "", True, False))
-                myButtonEnabled(3) = CBool(IIf(Me.lblFinishDate.Text = "", True, False))
+                myButtonEnabled(0) = (Me.lblContactDate.Text = "")
+                myButtonEnabled(1) = (Me.lblSendDate.Text = "")
+                myButtonEnabled(2) = (Me.lblReceiveDate.Text = "")
+                myButtonEnabled(3) = (Me.lblFinishDate.Text = "")
             Case Else
                 myButtonEnabled(0) = False
                 myButtonEnabled(1) = False

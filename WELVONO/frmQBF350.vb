@@ -178,8 +178,8 @@ Public Class frmQBF350
 
         Me.SetControlEnabled(Me.DataGrid1)
 
-        Me.cboID.Enabled = IIf(Me.CurrActionMode = WINBase.FormActionMode.Modify, False, True)
-        Me.butShift.Enabled = IIf(Me.CurrActionMode = WINBase.FormActionMode.Lookup, False, True)
+        Me.cboID.Enabled = (Me.CurrActionMode <> WINBase.FormActionMode.Modify)
+        Me.butShift.Enabled = (Me.CurrActionMode <> WINBase.FormActionMode.Lookup)
 
     End Sub
 

@@ -293,7 +293,7 @@ Public Class frmSendMail
         Body.Text = GetSetting("Body")
         ' Convert.ToString turns a never-saved value into an empty string, so authentication stays
         ' off.
-        MustAuth.Checked = IIf(Convert.ToString(GetSetting("SMTPAuth")).ToLower = "true", True, False)
+        MustAuth.Checked = (Convert.ToString(GetSetting("SMTPAuth")).ToLower = "true")
         FromName.Text = GetSetting("FromName")
         FromAddress.Text = GetSetting("FromAddress")
     End Sub

@@ -28,7 +28,7 @@ Public Class frmSetRemind
                 chk = ctl
                 strRemn = objPar.GetParValue(chk.Name)
                 ' Any value other than "1", including an empty one, loads as unchecked.
-                chk.Checked = IIf(strRemn = "1", True, False)
+                chk.Checked = (strRemn = "1")
             End If
         Next
         chkR1.Checked = (objPar.GetParValue(chkR1.Name) = "1")

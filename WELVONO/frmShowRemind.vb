@@ -30,7 +30,7 @@ Public Class frmShowRemind
             lb = New Label
             strChk = "chkR" & CStr(iPos + 1)
             dv = objPar.GetRemind(CStr(iPos))
-            If CBool(IIf(objPar.GetParValue(strChk) = "1", True, False)) Then
+            If objPar.GetParValue(strChk) = "1" Then
                 ' Each enabled reminder's view must hold at least one row with MyCount and
                 ' Caption.
                 iCnt = CInt(dv(0).Item("MyCount"))
