@@ -396,7 +396,6 @@ Public Class QBF240
 	Public Function CheckBillNo(ByVal CurrentNo As String) As Boolean
 		Dim cmd As SqlCommand
 		Dim cn As SqlConnection
-		Dim intCount As Integer
 		Dim blnNoExist As Boolean = False
 
 		cn = New SqlConnection(ConnectionString)
@@ -520,7 +519,6 @@ Public Class QBF240
 	Protected Overrides Function UpdateDataSet(ByRef inDS As System.Data.DataSet) As Boolean
 		If inDS Is Nothing Then Exit Function
 
-		Dim tmpTable As String = MasterTableName
 		Dim status As Boolean = False
 
 		Try

@@ -396,7 +396,6 @@ Public Class QBF260
     Protected Overrides Function UpdateDataSet(ByRef inDS As DataSet) As Boolean
         ' A missing dataset returns False, the default Boolean.
         If inDS Is Nothing Then Exit Function
-        Dim ExcStr As String = MasterTableName
         Dim BResult As Boolean = False
         Try
             If sdaQBF260 Is Nothing Then CreateDataSet()

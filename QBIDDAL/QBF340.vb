@@ -339,7 +339,6 @@ Public Class QBF340
     End Function
     Protected Overrides Function UpdateDataSet(ByRef inDS As System.Data.DataSet) As Boolean
         If inDS Is Nothing Then Return False
-        Dim strTableName As String = MasterTableName
         Dim bResult As Boolean = False
         Try
             ' Update needs the commands set up by CreateDataSet, so a fresh adapter without them

@@ -337,7 +337,6 @@ Public Class QBF560
     Protected Overrides Function UpdateDataSet(ByRef inDS As System.Data.DataSet) As Boolean
         ' A missing DataSet returns False.
         If inDS Is Nothing Then Exit Function
-        Dim strTable As String = MasterTableName
 
         Dim m_Return As Boolean = False
         Try

@@ -65,7 +65,6 @@ Public Class frmQBF220
             Case Else
         End Select
         Dim OriValue, CurrValue As String
-        Dim drvTemp As DataRowView
         Dim CurrRow As Integer
         ' The code is trimmed and upper-cased before comparing, so "ab01 " counts the same as a
         ' stored "AB01".

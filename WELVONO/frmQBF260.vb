@@ -51,11 +51,10 @@ Public Class frmQBF260
 
     Private Sub txPurchaseDate_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
     Handles txSupplierID.Validating, txPurchaseDate.Validating, txFees.Validating, txPaymentAMT.Validating
-        Dim strValue, strUserID, strSQL As String
+        Dim strValue, strUserID As String
         Dim iCount As Integer
         Dim strOri As String
         Dim rowCurrent As DataRow
-        Dim propName As String
 
         Select Case Me.CurrActionMode
             Case FormActionMode.BrowseMode, FormActionMode.QueryMode, FormActionMode.SearchMode
@@ -151,12 +150,9 @@ Public Class frmQBF260
     Private Sub dtQBF270_ColumnChanged(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs) _
     Handles dtQBF270.ColumnChanged
         Dim strValue As String
-        Dim rowCurrent, rowUpper As DataRow
+        Dim rowCurrent As DataRow
         Dim iSEQCurrent, iSEQUpper As Integer
-        Dim strData() As String
         Dim strMessage As String
-        Dim strTemp As String
-        Dim iTest As Integer
         Try
             ' The handler writes SEQ, AMT, Price, ItemNo and ItemName on the same row, and each
             ' write raises ColumnChanged again. Clearing this flag stops that re-entry, and the
@@ -220,7 +216,6 @@ Public Class frmQBF260
         End If
         Dim selPanel As frmSelectData
         Dim xPos, yPos As Integer
-        Dim cellCurrent As DataGridCell
         ' This commits the pending cell edit before the lookup dialog opens.
         bmDetail.EndCurrentEdit()
         xPos = 3 + Me.Location.X + GroupBox1.Location.X + txSupplierID.Location.X
@@ -419,7 +414,7 @@ Public Class frmQBF260
         ShowSelectForm(sender)
     End Sub
     Private Sub ShowSelectForm(ByVal sender As Object)
-        Dim xPos, yPos, iCtrlLen As Integer
+        Dim xPos, yPos As Integer
         Dim strCtrlType As String
         Dim selPanel As frmSelectData
         Select Case Me.CurrActionMode

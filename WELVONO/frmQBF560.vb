@@ -162,7 +162,7 @@ Public Class frmQBF560
 
     Protected Overrides Sub RunLoadData()
 
-        Dim ctl, ctlTmp As Control, txTmp As TextBox, IDal As QBOSSIDAL.IDAL, tblTmp As DataTable
+        Dim ctl As Control, txTmp As TextBox, tblTmp As DataTable
         dsQBF560 = objQBF560.CreateDataSet
         For Each ctl In GroupBox1.Controls
             ' Each TextBox in GroupBox1 binds to the column named by its name from the third
