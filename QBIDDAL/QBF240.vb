@@ -108,7 +108,6 @@ Public Class QBF240
 		Dim oDR As DataRelation
 
 		Dim strMbrCol As String
-		Dim strCtntCol As String
 
 		Dim strSQL As New StringBuilder
 		Dim tmpSQL As String = SetSQL()
@@ -147,11 +146,10 @@ Public Class QBF240
 		sdaQBF250.Fill(oDS, DetailTableName)
 
 		strMbrCol = "BillNo"
-		strCtntCol = "BillOrder"
 
 		' The BillOrder relation needs each detail BillNo to exist in the master table. The shared
 		' filter guarantees this.
-		oDR = CreateDataRelation(oDS.Tables(MasterTableName), oDS.Tables(DetailTableName), strMbrCol, strCtntCol)
+		oDR = CreateDataRelation(oDS.Tables(MasterTableName), oDS.Tables(DetailTableName), strMbrCol, "BillOrder")
 
 		oDS.Relations.Add(oDR)
 

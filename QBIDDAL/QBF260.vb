@@ -82,7 +82,7 @@ Public Class QBF260
     Public Overrides Function CreateDataSet() As DataSet
         Dim MyDataSet As New DataSet
         Dim dtmaster, dtsub As DataTable
-        Dim ParentCol, ChildCol As String
+        Dim ParentCol As String
         Dim dsrelation As DataRelation
         Dim sbSql As New System.Text.StringBuilder
         ' Master and detail queries share this WHERE clause, so the lines loaded belong exactly to
@@ -119,9 +119,8 @@ Public Class QBF260
         dtmaster = MyDataSet.Tables(MasterTableName)
         dtsub = MyDataSet.Tables(DetailTableName)
         ParentCol = "PurchaseNo"
-        ChildCol = "PurchaseOrder"
 
-        dsrelation = CreateDataRelation(dtmaster, dtsub, ParentCol, ChildCol)
+        dsrelation = CreateDataRelation(dtmaster, dtsub, ParentCol, "PurchaseOrder")
 
         MyDataSet.Relations.Add(dsrelation)
         sdaQBF270.Fill(MyDataSet, "QBF260.PurchaseOrder")

@@ -61,7 +61,7 @@ Public Class QBF340
     Public Overrides Function CreateDataSet() As DataSet
         Dim dsData As DataSet = New DataSet
         Dim sbSQL As StringBuilder = New StringBuilder
-        Dim strParent, strChild As String
+        Dim strParent As String
         Dim drv As DataRelation
         Dim dtMaster, dtDetail As DataTable
         ' One WHERE clause serves both queries, so the lines loaded are exactly those of the
@@ -93,8 +93,7 @@ Public Class QBF340
             dtMaster = dsData.Tables(MasterTableName)
             dtDetail = dsData.Tables(DetailTableName)
             strParent = "BidNo"
-            strChild = "BidOrder"
-            drv = CreateDataRelation(dtMaster, dtDetail, strParent, strChild)
+            drv = CreateDataRelation(dtMaster, dtDetail, strParent, "BidOrder")
             dsData.Relations.Add(drv)
             sdaQBF350.Fill(dsData, "QBF340.BidOrder")
             ' The adapters above are new objects with no save commands, so the commands must be

@@ -64,7 +64,7 @@ Public Class QBF560
         Dim objDS As New DataSet()
         Dim objDTMaster As DataTable
         Dim objDTDetail As DataTable
-        Dim strParentTabName, strChildTabName As String
+        Dim strParentTabName As String
         Dim objDataRelation As DataRelation
         Dim objSB As New System.Text.StringBuilder
         ' Master and detail share one WHERE clause, so line items load only for returns that pass
@@ -100,8 +100,7 @@ Public Class QBF560
         objDTDetail = objDS.Tables(DetailTableName)
 
         strParentTabName = "BackNo"
-        strChildTabName = "BackOrder"
-        objDataRelation = CreateDataRelation(objDTMaster, objDTDetail, strParentTabName, strChildTabName)
+        objDataRelation = CreateDataRelation(objDTMaster, objDTDetail, strParentTabName, "BackOrder")
         objDS.Relations.Add(objDataRelation)
 
         sdaQBF570.Fill(objDS, "QBF560.BackOrder")
