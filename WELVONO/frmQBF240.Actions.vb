@@ -162,7 +162,7 @@ Partial Public Class frmQBF240
                             End If
                     End Select
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message, "訊息", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    ShowErrorMessage(ex.Message)
                     e.Cancel = True
                 End Try
         End Select

@@ -88,7 +88,7 @@ Public Class frmQBF560
                             End If
                     End Select
                 Catch exp As Exception
-                    MessageBox.Show(exp.Message)
+                    ShowErrorMessage(exp.Message)
                     e.Cancel = True
                 End Try
         End Select
