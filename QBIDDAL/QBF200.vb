@@ -291,7 +291,7 @@ Public Class QBF200
 
         blnDone = False
         Try
-            If sdaQBF200 Is Nothing OrElse sdaQBF200.InsertCommand Is Nothing Then
+            If sdaQBF200.InsertCommand Is Nothing Then
                 CreateDataSet()
             End If
             ' Rows are written with the commands from the last CreateDataSet call on this

@@ -299,8 +299,8 @@ Public Class QBF340
                 .Add("@BillNo", SqlDbType.VarChar, 12).Value = strBillNo
                 .Add("@BillDate", SqlDbType.DateTime, 12).Value = strBillNoDate
             End With
-            ' The count is the total rows reported by the procedure's statements, and success needs at
-            ' least three.
+            ' The count is the total rows reported by the procedure's statements, and success needs
+            ' at least three.
             bResult = (cmd.ExecuteNonQuery >= 3)
 
         Finally
