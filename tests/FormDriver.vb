@@ -113,4 +113,16 @@ Public Module FormDriver
         Pump()
         Return frm
     End Function
+
+    ''' <summary>Answers the query dialog: fills the named boxes, then OK.</summary>
+    Public Function Query(ByVal ParamArray boxes() As String) As Func(Of Form, Boolean)
+        Return Function(d As Form)
+                   If Not TypeOf d Is WINBase.QueryFormBase Then Return False
+                   For i As Integer = 0 To boxes.Length - 1 Step 2
+                       Ctl(Of TextBox)(d, boxes(i)).Text = boxes(i + 1)
+                   Next
+                   d.DialogResult = DialogResult.OK
+                   Return True
+               End Function
+    End Function
 End Module

@@ -19,18 +19,6 @@ Public Class FormMasterTests
         Return CInt(DalDb.Scalar("SELECT COUNT(*) FROM " & table & " WHERE " & column & " = @p0", value))
     End Function
 
-    ''' <summary>Answers the query dialog: fills the named boxes, then OK.</summary>
-    Private Shared Function Query(ByVal ParamArray boxes() As String) As Func(Of Form, Boolean)
-        Return Function(d As Form)
-                   If Not TypeOf d Is WINBase.QueryFormBase Then Return False
-                   For i As Integer = 0 To boxes.Length - 1 Step 2
-                       Ctl(Of TextBox)(d, boxes(i)).Text = boxes(i + 1)
-                   Next
-                   d.DialogResult = DialogResult.OK
-                   Return True
-               End Function
-    End Function
-
     ''' <summary>Answers Mono's file dialog with a path (its file name box, then Open or Save).</summary>
     Private Shared Function PickFile(ByVal d As Form, ByVal path As String) As Boolean
         If Not d.GetType().FullName.Contains("CommonDialog") Then Return False

@@ -212,13 +212,7 @@ Public Class FormTransTests
                            Click(f, "butShift")
                            ' After a query that finds no listing, 結轉訂單 has nothing to turn.
                            Messages.Clear()
-                           FormDriver.Answer = Function(d As Form)
-                                                   If Not TypeOf d Is frmQBF340Query Then Return False
-                                                   Ctl(Of TextBox)(d, "txBegID").Text = "FTNONE"
-                                                   Ctl(Of TextBox)(d, "txEndID").Text = "FTNONE"
-                                                   d.DialogResult = DialogResult.OK
-                                                   Return True
-                                               End Function
+                           FormDriver.Answer = Query("txBegID", "FTNONE", "txEndID", "FTNONE")
                            Press(f, "tbQuery")
                            Click(f, "butShift")
                            Assert.Empty(Messages)
@@ -237,13 +231,7 @@ Public Class FormTransTests
         AddItem("FTI5", "白色杯子")
         FormDriver.Run(Sub()
                            Dim f As frmQBF560 = Open(Of frmQBF560)()
-                           FormDriver.Answer = Function(d As Form)
-                                                   If Not TypeOf d Is frmQBF560Query Then Return False
-                                                   Ctl(Of TextBox)(d, "txBegID").Text = "FTNONE"
-                                                   Ctl(Of TextBox)(d, "txEndID").Text = "FTNONE"
-                                                   d.DialogResult = DialogResult.OK
-                                                   Return True
-                                               End Function
+                           FormDriver.Answer = Query("txBegID", "FTNONE", "txEndID", "FTNONE")
                            Press(f, "tbQuery")
                            Assert.Equal(0, Lines(f).Count)
                            Press(f, "tbAdd")
