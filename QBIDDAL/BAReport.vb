@@ -205,7 +205,7 @@ Public Class BAReport
     End Property
     ''' <summary>
     ''' Returns one DataTable per query, named after the report code or the source table. Any
-    ''' failure yields an empty or partial DataSet instead of an exception.
+    ''' failure is thrown on to the caller, which shows it.
     ''' </summary>
     Public Function CreateDataSet(ByVal strReportName As String) As DataSet
         Dim dataset As New DataSet
@@ -308,7 +308,7 @@ Public Class BAReport
                         .Add("@ExpenseName", SqlDbType.VarChar, 22).Value = "%" & Me.mStrName & "%"
                         ' IIf evaluates both arms and yields an Object: DBNull for an empty
                         ' string, otherwise the string. That string must convert to DateTime
-                        ' when the command runs, or Fill ends in the catch below.
+                        ' when the command runs, or Fill throws.
                         .Add("@BegDate", SqlDbType.DateTime, 4).Value = IIf(mstrBegDate = "", DBNull.Value, mstrBegDate)
                         .Add("@EndDate", SqlDbType.DateTime, 4).Value = IIf(mstrEndDate = "", DBNull.Value, mstrEndDate)
                         .Add("@ExpenseAMT", SqlDbType.BigInt, 8).Value = iExpenseAMT
@@ -679,8 +679,7 @@ Public Class BAReport
                     With sdaQBR400.Parameters
                         ' These dates skip the empty-to-NULL handling used elsewhere, so
                         ' BegDate and EndDate must hold valid dates for this report. An empty
-                        ' string fails the conversion, and the DataSet comes back without the
-                        ' table.
+                        ' string fails the conversion, and the error is thrown.
                         .Add("@BegDate", SqlDbType.SmallDateTime).Value = mstrBegDate
                         .Add("@EndDate", SqlDbType.SmallDateTime).Value = mstrEndDate
                         .Add("@BegItemNo", SqlDbType.VarChar, 20).Value = mStrBegItemNo
@@ -708,7 +707,7 @@ Public Class BAReport
                     End With
                     With sdaBA.SelectCommand.Parameters
                         ' Both dates are required here too; an empty value fails the
-                        ' conversion and the catch returns the DataSet without QBR403.
+                        ' conversion and the error is thrown.
                         .Add("@BegDate", SqlDbType.SmallDateTime).Value = mstrBegDate
                         .Add("@EndDate", SqlDbType.SmallDateTime).Value = mstrEndDate
                         .Add("@BegItemNo", SqlDbType.VarChar, 20).Value = Me.mStrBegItemNo
@@ -736,7 +735,7 @@ Public Class BAReport
             ' the detail table is already in the DataSet before the header table is added.
             sdaBA.Fill(dataset, strTable)
         Catch Ex As Exception
-            Dim strEx As String = Ex.Message
+            Throw
         End Try
         Return dataset
     End Function
@@ -835,8 +834,7 @@ Public Class BAReport
                     cnnQBR402.Open()
                     With sdaBA_QBR402.Parameters
                         ' These dates are passed as they are, so both must be valid for
-                        ' QBR402; an empty value fails the conversion and the table is missing
-                        ' from the result.
+                        ' QBR402; an empty value fails the conversion and the error is thrown.
                         .Add("@BegDate", SqlDbType.SmallDateTime).Value = mstrBegDate
                         .Add("@EndDate", SqlDbType.SmallDateTime).Value = mstrEndDate
                         .Add("@BegItemNo", SqlDbType.VarChar, 20).Value = mStrBegItemNo
@@ -846,11 +844,10 @@ Public Class BAReport
                     sdaBA = New SqlDataAdapter(sdaBA_QBR402)
                     cnnQBR402.Close()
             End Select
-            ' As in CreateDataSet, any failure is swallowed by the catch below, and the
-            ' DataSet may come back empty.
+            ' As in CreateDataSet, any failure is thrown on to the caller.
             sdaBA.Fill(dataset, strTable)
         Catch Ex As Exception
-            Dim strEx As String = Ex.Message
+            Throw
         End Try
         Return dataset
     End Function

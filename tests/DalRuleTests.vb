@@ -43,13 +43,13 @@ Public Class DalRuleTests
         Assert.Throws(Of InvalidCastException)(Function() New Utility().FormatDateString("no date"))
     End Sub
 
-    ''' <summary>A list or report name the code does not know gives an empty DataSet, not an
-    ''' exception.</summary>
+    ''' <summary>A list name the code does not know gives an empty DataSet; a report name it does
+    ''' not know is an error thrown to the report window, not an empty report.</summary>
     <Fact>
-    Public Sub UnknownNames_GiveEmptyDataSets()
+    Public Sub UnknownNames_EmptyListButReportError()
         Assert.Equal(0, New SelectData().CreateDataSet("Whatever").Tables.Count)
-        Assert.Equal(0, New BAReport().CreateDataSet("Whatever").Tables.Count)
-        Assert.Equal(0, New BAReport().CreateDataSet_MR("Whatever").Tables.Count)
+        Assert.ThrowsAny(Of Exception)(Function() New BAReport().CreateDataSet("Whatever"))
+        Assert.ThrowsAny(Of Exception)(Function() New BAReport().CreateDataSet_MR("Whatever"))
     End Sub
 End Class
 

@@ -338,6 +338,27 @@ Public Class ReportTests
         Assert.Equal(0, r(2).Tables("QBR403").Rows.Count)
     End Sub
 
+    ''' <summary>A date the database can't take shows the error box instead of an empty report,
+    ''' through CreateDataSet (QBR201) and CreateDataSet_MR (QBR200).</summary>
+    <Theory>
+    <InlineData("frmQBR201Dlg")>
+    <InlineData("frmQBR200Dlg")>
+    Public Sub BadDate_ShowsTheError(ByVal dialog As String)
+        Dim work = Sub(dlg As Form)
+                       Fill("txBegDate", "2001/13/01")(dlg)
+                       Ctl(Of Button)(dlg, "bnOK").PerformClick()
+                       Pump()
+                       Application.OpenForms.OfType(Of ReportForm)().Last().Close()
+                       dlg.Close()
+                   End Sub
+        FormDriver.Run(Sub()
+                           FormDriver.Answer = Function(dlg As Form) TypeOf dlg Is WINBase.PrintFormBase AndAlso
+                                                   dlg.BeginInvoke(New MethodInvoker(Sub() work(dlg))) IsNot Nothing
+                           FromMenu(dialog)(Nothing)
+                           Assert.Single(FormDriver.Messages)
+                       End Sub)
+    End Sub
+
     ''' <summary>Every drop button of every dialog opens the lookup popup with the list its name
     ''' asks for, and the row picked lands in one of the dialog's boxes.</summary>
     <Fact>
