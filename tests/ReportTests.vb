@@ -23,9 +23,17 @@ End Class
 Public Class ReportTests
     Implements IClassFixture(Of DbFixture)
 
-    ''' <summary>Opens a dialog (open), then for each filter set in turn fills it, presses 確定 and
-    ''' reads the preview window, which it then closes.</summary>
+    ''' <summary>Previews, with no message box shown meanwhile.</summary>
     Private Shared Function Reports(ByVal open As Action(Of Action), ByVal ParamArray fills() As Action(Of Form)) As List(Of Shown)
+        Dim result As List(Of Shown) = Previews(open, fills)
+        Assert.Empty(FormDriver.Messages)
+        Return result
+    End Function
+
+    ''' <summary>Opens a dialog (open), then for each filter set in turn fills it, presses 確定 and
+    ''' reads the preview window, which it then closes. The message boxes shown stay in
+    ''' FormDriver.Messages.</summary>
+    Private Shared Function Previews(ByVal open As Action(Of Action), ByVal ParamArray fills() As Action(Of Form)) As List(Of Shown)
         Dim result As New List(Of Shown)
         Dim failure As Exception = Nothing
         Dim work = Sub(dlg As Form)
@@ -49,7 +57,6 @@ Public Class ReportTests
                            FormDriver.Answer = Function(dlg As Form) TypeOf dlg Is WINBase.PrintFormBase AndAlso
                                                    dlg.BeginInvoke(New MethodInvoker(Sub() work(dlg))) IsNot Nothing
                            open(Nothing)
-                           Assert.Empty(FormDriver.Messages)
                        End Sub)
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
         Return result
@@ -344,19 +351,8 @@ Public Class ReportTests
     <InlineData("frmQBR201Dlg")>
     <InlineData("frmQBR200Dlg")>
     Public Sub BadDate_ShowsTheError(ByVal dialog As String)
-        Dim work = Sub(dlg As Form)
-                       Fill("txBegDate", "2001/13/01")(dlg)
-                       Ctl(Of Button)(dlg, "bnOK").PerformClick()
-                       Pump()
-                       Application.OpenForms.OfType(Of ReportForm)().Last().Close()
-                       dlg.Close()
-                   End Sub
-        FormDriver.Run(Sub()
-                           FormDriver.Answer = Function(dlg As Form) TypeOf dlg Is WINBase.PrintFormBase AndAlso
-                                                   dlg.BeginInvoke(New MethodInvoker(Sub() work(dlg))) IsNot Nothing
-                           FromMenu(dialog)(Nothing)
-                           Assert.Single(FormDriver.Messages)
-                       End Sub)
+        Previews(FromMenu(dialog), Fill("txBegDate", "2001/13/01"))
+        Assert.Single(FormDriver.Messages)
     End Sub
 
     ''' <summary>Every drop button of every dialog opens the lookup popup with the list its name
